@@ -1,0 +1,393 @@
+Imports System.IO
+Imports System.Threading
+
+Public Class photo_rate
+    Dim int As Integer = 0
+    Dim dInfo As DirectoryInfo
+    Dim files21() As FileInfo
+    Dim dInfo99 As DirectoryInfo
+    Dim files99() As FileInfo
+    Public dir1 As String = Applist.photo_data_dir
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Me.Close()
+    End Sub
+
+    Private Sub photo_rate_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        Timer1.Stop()
+        PictureBox1.ImageLocation = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Needs at least one file in Applist.book_for_folder, and every file there must open as an
+    ''' image, since files21(0) and Image.FromFile are used unchecked.
+    ''' </summary>
+    Private Sub Form3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim str As String
+        int = 0
+        Label7.Text = ""
+        TextBox1.Select()
+        Me.Text = "EvraNo Photo Organizer on your PC - " & Applist.sel_tag
+        get_tag_list()
+
+        dInfo = New DirectoryInfo(Applist.book_for_folder)
+        files21 = dInfo.GetFiles("*.*", SearchOption.TopDirectoryOnly)
+
+        ' Portrait photos get 450 px width, others 800, with the height keeping the ratio:
+        ' 3000x4000 gives 450x600, and 4000x3000 gives 800x600.
+        PictureBox1.ImageLocation = files21(0).FullName
+        Dim img As Image = Image.FromFile(files21(0).FullName)
+        If img.Width < img.Height Then
+            PictureBox1.Width = 450
+            PictureBox1.Height = (450 * img.Height) / img.Width
+        Else
+            PictureBox1.Width = 800
+            PictureBox1.Height = (800 * img.Height) / img.Width
+        End If
+        ' The image is opened only to read its size and is disposed at once so the file is not
+        ' held open.
+        img.Dispose()
+        Label4.Text = " of " & files21.Count()
+        ComboBox1.Items.Clear()
+        ' The list holds 1-based Integer photo numbers, while int is the 0-based index into
+        ' files21. Photo number n is files21(n - 1).
+        For i As Integer = 0 To files21.Count - 1
+            ComboBox1.Items.Add(i + 1)
+        Next
+        ComboBox1.SelectedIndex = int
+        ComboBox2.SelectedIndex = 1
+
+        str = ""
+        str = read_file(Applist.book_for_folder & "\captions\" & files21(0).Name.Substring(0, files21(0).Name.IndexOf(files21(0).Extension)) & ".txt", 0)
+        TextBox1.Text = str
+
+    End Sub
+
+    ''' <summary>
+    ''' Preselects "000-Recycle Bin" if that folder exists, otherwise the first folder.
+    ''' </summary>
+    Sub get_tag_list()
+        Dim dinfoc As DirectoryInfo
+        Dim dcs() As DirectoryInfo
+        Dim selindex As Integer
+
+        dinfoc = New DirectoryInfo(dir1)
+        dcs = dinfoc.GetDirectories("*", SearchOption.TopDirectoryOnly)
+        ComboBox3.Items.Clear()
+        For i As Integer = 0 To dcs.Count - 1
+            ComboBox3.Items.Add(dcs(i).Name)
+            If dcs(i).Name = "000-Recycle Bin" Then
+                selindex = i
+            End If
+        Next
+        ComboBox3.SelectedIndex = selindex
+    End Sub
+
+    Private Sub slideshow(ByVal rating As Object, ByVal seconds As Object)
+        dInfo99 = New DirectoryInfo(dir1 & rating & "\")
+        files99 = dInfo99.GetFiles("*.jpg", SearchOption.AllDirectories)
+        For Each file1 As FileInfo In files99
+            PictureBox1.ImageLocation = file1.FullName
+            Thread.Sleep(seconds * 1000)
+        Next
+    End Sub
+
+    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        TextBox1.Select()
+        Label7.Text = ""
+        Save_caption()
+        load_next_photo()
+
+    End Sub
+    Private Sub Save_caption()
+        Dim realfile21 As FileStream
+        Dim realwrite As StreamWriter
+
+        ' A caption is written if there is text or a caption file already exists, so clearing the
+        ' text empties an old caption. The name drops the last 4 characters: "beach.jpg" becomes
+        ' "beach.txt".
+        If TextBox1.Text > "" Or File.Exists(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt") Then
+            If Not Directory.Exists(Applist.book_for_folder & "\captions\") Then
+                Directory.CreateDirectory(Applist.book_for_folder & "\captions\")
+            End If
+
+            ' FileMode.Create replaces any earlier caption.
+            realfile21 = New FileStream(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt", FileMode.Create, FileAccess.Write)
+            realwrite = New StreamWriter(realfile21)
+            realwrite.WriteLine(TextBox1.Text)
+            realwrite.Close()
+            realfile21.Close()
+        End If
+
+    End Sub
+    ''' <summary>
+    ''' Shows files21(int + 1), so callers set int to one less than the index they want. With int =
+    ''' 3 it shows files21(4) and selects number 5.
+    ''' </summary>
+    Private Sub load_next_photo()
+        Dim str As String
+
+        TextBox1.Text = ""
+        ComboBox1.SelectedItem = int + 2
+
+        ' Past the last photo, int moves beyond the end of files21 and the window closes.
+        If int >= files21.Count - 1 Then
+            PictureBox1.ImageLocation = Nothing
+            int = int + 1
+            MsgBox("No more photos in this folder. Press Ok to continue.")
+            Me.Close()
+        Else
+            int = int + 1
+            PictureBox1.ImageLocation = Nothing
+            If File.Exists(files21(int).FullName) Then
+                PictureBox1.Load(files21(int).FullName)
+                Dim img As Image = Image.FromFile(files21(int).FullName)
+
+                If img.Width < img.Height Then
+                    PictureBox1.Width = 450
+                    PictureBox1.Height = (450 * img.Height) / img.Width
+                Else
+                    PictureBox1.Width = 800
+                    PictureBox1.Height = (800 * img.Height) / img.Width
+                End If
+                img.Dispose()
+
+                str = ""
+                str = read_file(files21(int).DirectoryName & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt", 0)
+                TextBox1.Text = str
+
+            Else
+                ' Reached when a listed file was moved away after files21 was read, for example by
+                ' the Move button.
+                MsgBox("This photo is no longer available in this PhotoBook. It may have been moved to another Book or the Recycle Bin")
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Returns "" when the file is missing. When html is true the lines are joined with
+    ''' "&lt;br&gt;" for the photo book, otherwise with CRLF for the text box.
+    ''' </summary>
+    Private Function read_file(ByVal sfilename, ByVal html) As String
+        Dim realfile As FileStream
+        Dim realread As StreamReader
+        Dim rline As String
+        Dim str As String = ""
+        If File.Exists(sfilename) Then
+            rline = ""
+            realfile = New FileStream(sfilename, FileMode.Open, FileAccess.Read)
+            realread = New StreamReader(realfile)
+            realread.BaseStream.Seek(0, SeekOrigin.Begin)
+            rline = realread.ReadLine
+            str = rline
+            rline = realread.ReadLine
+            Do While Not rline Is Nothing
+                If html Then
+                    str = str & "<br>" & rline
+                Else
+                    str = str & vbCrLf & rline
+                End If
+                rline = realread.ReadLine
+            Loop
+            realread.Close()
+            realfile.Close()
+        End If
+        read_file = str
+    End Function
+    Private Sub Button2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    End Sub
+
+    Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Me.Close()
+    End Sub
+
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+
+        Button1.Select()
+        TextBox1.Select()
+        'reduce by 1, to display a photo which is taken earlier
+
+        If int >= 1 Then
+            ' int minus 2, plus the 1 that load_next_photo adds, shows the previous photo.
+            int = int - 2
+            load_next_photo()
+
+        Else
+            MsgBox("First photo is already displayed")
+        End If
+
+    End Sub
+
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+        Button1.Select()
+        TextBox1.Select()
+        Dim x As Integer = 2000
+
+        ' ComboBox2 offers 1 to 9 seconds, and the load default of index 1 is 2 seconds.
+        x = ComboBox2.SelectedItem
+        Timer1.Interval = (x * 1000)
+        Timer1.Start()
+    End Sub
+
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+        Button1.Select()
+        TextBox1.Select()
+
+        ' Keeps the chosen number between 1 and the photo count before using it.
+        If ComboBox1.SelectedItem > files21.Count Then
+            ComboBox1.SelectedItem = files21.Count
+        End If
+
+        If ComboBox1.SelectedItem < 0 Then
+            ComboBox1.SelectedItem = 1
+        End If
+
+        If Not IsNumeric(ComboBox1.SelectedItem) Then
+            ComboBox1.SelectedItem = 1
+        End If
+
+        If ComboBox1.SelectedItem >= 1 Then
+            ' int = n - 2, plus 1 in load_next_photo, shows photo number n, which is files21(n -
+            ' 1).
+            int = ComboBox1.SelectedItem - 2
+            load_next_photo()
+        Else
+            MsgBox("First photo is already displayed")
+        End If
+    End Sub
+
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+
+        ' The selected number is the photo now shown. Setting int to n - 1 moves to photo n + 1,
+        ' and the timer stops once the last photo is selected.
+        If ComboBox1.SelectedItem >= 1 And ComboBox1.SelectedItem <= files21.Count Then
+            If ComboBox1.SelectedItem = files21.Count Then
+                Timer1.Stop()
+            Else
+                int = ComboBox1.SelectedItem - 1
+                load_next_photo()
+            End If
+        End If
+    End Sub
+
+
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
+        Timer1.Stop()
+        Button1.Select()
+        TextBox1.Select()
+    End Sub
+
+
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+        'move function. 
+        subs.cd(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr)
+        If Not File.Exists(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\" & files21(int).Name) Then
+            File.Move(files21(int).FullName, dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\" & files21(int).Name)
+
+
+        End If
+
+        If Not Directory.Exists(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\") Then
+            Directory.CreateDirectory(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\")
+
+        End If
+        ' The caption moves with the photo into the target's captions folder.
+        If File.Exists(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt") Then
+
+            File.Move(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt", dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt")
+        End If
+
+        ' The moved photo is gone from this folder, so the next one is shown.
+        load_next_photo()
+        Label7.Text = "Moved"
+
+    End Sub
+
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
+        'copy file
+        subs.cd(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr)
+        ' Copies skip files already at the target, and the same goes for captions.
+        If Not File.Exists(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\" & files21(int).Name) Then
+            File.Copy(files21(int).FullName, dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\" & files21(int).Name, True)
+        End If
+
+        If Not Directory.Exists(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\") Then
+            Directory.CreateDirectory(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\")
+        End If
+        If File.Exists(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt") Then
+            If Not File.Exists(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt") Then
+
+                File.Copy(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt", dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt")
+            End If
+        End If
+        Label7.Text = "Copied"
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If msg_show.msg_toshow(msg_show.msg_view_photobook) Then
+            msg_show.msgnum = msg_show.msg_view_photobook
+            msg_show.msg1 = "PhotoBook will open in your browser shortly depending on your computer processor speed. You can then print, view or copy and paste into any other application"
+            msg_show.ShowDialog()
+        End If
+
+        If Directory.Exists(Applist.book_for_folder) Then
+
+            Dim dinfotest As DirectoryInfo
+            dinfotest = New DirectoryInfo(Applist.book_for_folder)
+            Dim filestest() As FileInfo
+            filestest = dinfotest.GetFiles("*.*")
+            If filestest.Count > 0 Then
+                Dim realwrite As StreamWriter = New StreamWriter(Applist.photo_data_dir & "photobook.html")
+                Dim capt As String
+                Dim width, height As Integer
+                width = 450
+                height = 338
+                realwrite.Write("<html><head><title>Photo Organizer PhotoBook by EvraNo LLC</title></head><body><table border=0 cellpadding=5>")
+                ' Two photos per table row. With an odd count the last row has one cell.
+                For i As Integer = 0 To filestest.Count - 1 Step 2
+                    realwrite.Write("<tr>")
+                    capt = ""
+                    capt = read_file(filestest(i).DirectoryName & "\captions\" & filestest(i).Name.Substring(0, filestest(i).Name.IndexOf(filestest(i).Extension)) & ".txt", 1)
+
+                    Dim img As Image = Image.FromFile(filestest(i).FullName)
+                    ' Sizes fit a 450 px cell. 4000x3000 gives 450x338. For portrait, 3000x4000
+                    ' gives height 450*3000/4000 = 338 after rounding, then width 338*3000/4000 =
+                    ' 254.
+                    If img.Width < img.Height Then
+                        height = (450 * img.Width) / img.Height
+                        width = (height * img.Width) / img.Height
+                    Else
+                        height = (450 * img.Height) / img.Width
+                        width = 450
+                    End If
+
+                    realwrite.WriteLine("<td valign=top width=450> <img src=""file:///" & filestest(i).FullName & """ width=" & width & """ height=" & height & " ><br>" & capt & "</td>")
+                    If i < filestest.Count - 1 Then
+                        capt = ""
+                        capt = read_file(filestest(i + 1).DirectoryName & "\captions\" & filestest(i + 1).Name.Substring(0, filestest(i + 1).Name.IndexOf(filestest(i + 1).Extension)) & ".txt", 1)
+                        Dim img1 As Image = Image.FromFile(filestest(i + 1).FullName)
+                        If img1.Width < img1.Height Then
+                            height = (450 * img1.Width) / img1.Height
+                            width = (height * img1.Width) / img1.Height
+                        Else
+                            height = (450 * img1.Height) / img1.Width
+                            width = 450
+                        End If
+                        realwrite.WriteLine("<td valign=top width=450><img src=""file:///" & filestest(i + 1).FullName & """ width=" & width & """ height=" & height & " ><br>" & capt & "</td>")
+                    End If
+                    realwrite.Write("</tr>")
+                Next
+                realwrite.Write("</table></body></html>")
+                realwrite.Close()
+
+                ' Opens the page with the default program for .html files.
+                Process.Start(Applist.photo_data_dir & "photobook.html")
+
+            Else
+                MsgBox("No photos found for PhotoBook. Please check the Year selection for PhotoBook on top.")
+            End If
+        Else
+            MsgBox("No photos found for PhotoBook. Please check the Year selection for PhotoBook on top.")
+
+        End If
+    End Sub
+End Class
