@@ -11,9 +11,12 @@ Partial Public Class Applist
     Public main_dir As String
     Public dir As String
     Public dirv3 As String
-    Public Key() As Byte
+    Public Key(7) As Byte
     Private valid_key As Boolean
     Public trial_days_left As Integer
+    Public dirv3_old, photo_dir, photo_data_dir, photo_flag_dir As String
+    Public photo_first_time As Boolean
+    Public book_for_folder, sel_yr, sel_tag As String
 
     Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
         dts.main_app = "Football data -Personal Football Notes"

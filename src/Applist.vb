@@ -46,8 +46,12 @@ Partial Public Class Applist
     ''' and the password check runs last because a failed check closes the form and exits.
     ''' </summary>
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        dir = "C:/EvraNo Data Tracking Apps/"
+        dir = IO.Path.GetFullPath("C:/EvraNo Data Tracking Apps/")
         dirv3 = dir & "EvraNo Data Tracking Apps v3/"
+        main_dir = dir
+        photo_dir = dir & "EvraNo Photo Organizer" & "/"
+        photo_data_dir = photo_dir & "data\"
+        photo_flag_dir = photo_dir & "flags\"
         dirv3_old = "C:/EvraNo Data Tracking Apps v3/"
         first_time_install = False
 

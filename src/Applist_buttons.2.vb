@@ -12,6 +12,8 @@ Partial Public Class Applist_buttons
     Public password As String
     Dim valid_key As Boolean
     Public app_name As String
+    Public main_dir, dirv3_old, photo_dir, photo_data_dir As String
+    Public continue_status, first_time_install, photo_first_time As Boolean
 
     Public Sub check_trial(key_num, key_den)
         If Not IO.File.Exists(dirv3 & "settings/enc_disp_off.txt") Then

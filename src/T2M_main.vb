@@ -108,7 +108,7 @@ Partial Public Class T2M_main
         Dim dir As New System.IO.DirectoryInfo(main_dir + subdir)
         files = dir.GetFiles("*.*")
         'Sort the records
-        Array.Sort(files, New clsCompareFileInfo_1())
+        Array.Sort(files, New clsCompareFileInfo())
 
     End Sub
 
@@ -354,7 +354,7 @@ Partial Public Class T2M_main
         efiles = edir.GetFiles("*.txt")
         'sort the events in the order of the dates
         If efiles.Count > 0 Then
-            Array.Sort(efiles, New clsComparestringInfo())
+            Array.Sort(efiles, New clsCompareFileInfo())
 
             ' Names in events/ need at least 21 characters and, when the two ten-character slices
             ' differ, a "___", for the same Substring reasons as in show_upcoming_tasks.
@@ -413,7 +413,7 @@ Partial Public Class T2M_main
         tfiles = edir.GetFiles("*.txt")
         'sort the tasks in the order of the dates
         If tfiles.Count > 0 Then
-            Array.Sort(tfiles, New clsComparestringInfo())
+            Array.Sort(tfiles, New clsCompareFileInfo())
 
   
             For Each tfile As System.IO.FileInfo In tfiles

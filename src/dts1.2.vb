@@ -5,9 +5,9 @@ Partial Public Class dts1
     Inherits System.Windows.Forms.Form
 
     Public password As String
-    Private tlp_detail As TableLayoutPanel
+    Private tlp_detail As New TableLayoutPanel
     Public subdir As String
-    Private ButtonCopy As System.Windows.Forms.Button
+    Private ButtonCopy As New System.Windows.Forms.Button
     Private for_clipboard As String
     Private only_filename_data As String
 

@@ -6,7 +6,7 @@ Imports System.Security.Cryptography
 Partial Public Class dts1
     Inherits System.Windows.Forms.Form
     Public app_name, subdirkey As String
-    Public LabelApp As System.Windows.Forms.Label
+    Public LabelApp As New System.Windows.Forms.Label
     ''' <summary>
     ''' Writes a fresh temp.xml whose empty child elements list the fields for the record kind in
     ''' app_name. If app_name matches none of the six names exactly, no file is written. The names

@@ -5,13 +5,17 @@ Imports System.Xml
 Partial Public Class dts1
     Inherits System.Windows.Forms.Form
 
-    Public Key As Byte()
-    Public iv As Byte()
-    Dim chkbox_enc As CheckBox
+    Public Key(7) As Byte
+    Public iv() As Byte = {&H23, &H75, &H21, &HAA, &H44, &H36, &H33, &HAB}
+    Dim chkbox_enc As New CheckBox
     Public maindirprint As String
     Public sort_col, sort_num As Integer
     Public app_folder As String
     Public stage_name As String
+    Public dir, dirv3, selected_filename, selected_folder, main_app, selection As String
+    Public online_app_id As String
+    Public prev_sort_num, max_allowed, trial_days As Integer
+    Public continue_status As Boolean
 
     Friend WithEvents ListView1 As System.Windows.Forms.ListView
 
@@ -231,7 +235,7 @@ Partial Public Class dts1
             MsgBox("Please check at least 1 item from the list below and try again.", MsgBoxStyle.OkOnly, app_folder)
         End If
     End Sub
-    Private Sub ButtonAttach_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonAttach_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
         If tlp_detail.Controls(1).Text = "" Or tlp_detail.Controls(3).Text = "" Or tlp_detail.Controls(5).Text = "" Then
             MsgBox("First 3 fields are required")
@@ -402,7 +406,7 @@ Partial Public Class dts1
             MsgBox("Please check at least 1 item from the list below and try again.", MsgBoxStyle.OkOnly, app_folder)
         End If
     End Sub
-    Private Sub ButtonCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel9.Click
         'This is a reading mode help (without scrolling)
 
         Dim str As String = ""
@@ -415,7 +419,7 @@ Partial Public Class dts1
         System.Diagnostics.Process.Start(maindirprint & "Reading_mode.txt") 'write to a file and open in default application
 
     End Sub
-    Private Sub ButtonGo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonGo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         fill_list()
     End Sub
     Private Sub CheckBox1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)

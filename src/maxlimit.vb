@@ -1,4 +1,4 @@
-Public Class maxlimitold
+Public Class maxlimit
     Dim cr_time As DateTime
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click

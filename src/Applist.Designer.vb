@@ -1,5 +1,21 @@
-Partial Class Applist_buttons
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Applist
     Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -10,6 +26,10 @@ Partial Class Applist_buttons
         Me.CheckBox1 = New System.Windows.Forms.CheckBox()
         Me.Label16 = New System.Windows.Forms.Label()
         Me.Buttonphoto = New System.Windows.Forms.Button()
+        Me.Button41 = New System.Windows.Forms.Button()
+        Me.Button43 = New System.Windows.Forms.Button()
+        Me.Button44 = New System.Windows.Forms.Button()
+        Me.Button45 = New System.Windows.Forms.Button()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.PasswordProtectToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
@@ -68,8 +88,6 @@ Partial Class Applist_buttons
         Me.FlowLayoutPanel1 = New System.Windows.Forms.FlowLayoutPanel()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.LinkLabel2 = New System.Windows.Forms.LinkLabel()
-        Me.CheckBox2 = New System.Windows.Forms.CheckBox()
-        Me.Buttonhead = New System.Windows.Forms.Button()
         Me.MenuStrip1.SuspendLayout()
         Me.FlowLayoutPanel2.SuspendLayout()
         Me.FlowLayoutPanel1.SuspendLayout()
@@ -121,6 +139,66 @@ Partial Class Applist_buttons
         Me.Buttonphoto.TabIndex = 56
         Me.Buttonphoto.Text = "Photo Organizer and PhotoBook Creator"
         Me.Buttonphoto.UseVisualStyleBackColor = False
+        '
+        'Button41
+        '
+        Me.Button41.BackColor = System.Drawing.Color.MintCream
+        Me.Button41.FlatAppearance.BorderColor = System.Drawing.Color.Red
+        Me.Button41.FlatAppearance.BorderSize = 2
+        Me.Button41.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button41.ForeColor = System.Drawing.Color.Maroon
+        Me.Button41.ImageAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.Button41.Location = New System.Drawing.Point(330, 45)
+        Me.Button41.Name = "Button41"
+        Me.Button41.Size = New System.Drawing.Size(321, 36)
+        Me.Button41.TabIndex = 57
+        Me.Button41.Text = "Email Templates Mgmt"
+        Me.Button41.UseVisualStyleBackColor = False
+        '
+        'Button43
+        '
+        Me.Button43.BackColor = System.Drawing.Color.MintCream
+        Me.Button43.FlatAppearance.BorderColor = System.Drawing.Color.Red
+        Me.Button43.FlatAppearance.BorderSize = 2
+        Me.Button43.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button43.ForeColor = System.Drawing.Color.Maroon
+        Me.Button43.ImageAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.Button43.Location = New System.Drawing.Point(657, 45)
+        Me.Button43.Name = "Button43"
+        Me.Button43.Size = New System.Drawing.Size(321, 36)
+        Me.Button43.TabIndex = 58
+        Me.Button43.Text = "Intelli Custom Resumes"
+        Me.Button43.UseVisualStyleBackColor = False
+        '
+        'Button44
+        '
+        Me.Button44.BackColor = System.Drawing.Color.MintCream
+        Me.Button44.FlatAppearance.BorderColor = System.Drawing.Color.Red
+        Me.Button44.FlatAppearance.BorderSize = 2
+        Me.Button44.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button44.ForeColor = System.Drawing.Color.Maroon
+        Me.Button44.ImageAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.Button44.Location = New System.Drawing.Point(3, 87)
+        Me.Button44.Name = "Button44"
+        Me.Button44.Size = New System.Drawing.Size(321, 36)
+        Me.Button44.TabIndex = 68
+        Me.Button44.Text = "Save2Spend Budgeting"
+        Me.Button44.UseVisualStyleBackColor = False
+        '
+        'Button45
+        '
+        Me.Button45.BackColor = System.Drawing.Color.MintCream
+        Me.Button45.FlatAppearance.BorderColor = System.Drawing.Color.Red
+        Me.Button45.FlatAppearance.BorderSize = 2
+        Me.Button45.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button45.ForeColor = System.Drawing.Color.Maroon
+        Me.Button45.ImageAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.Button45.Location = New System.Drawing.Point(330, 87)
+        Me.Button45.Name = "Button45"
+        Me.Button45.Size = New System.Drawing.Size(321, 36)
+        Me.Button45.TabIndex = 69
+        Me.Button45.Text = "Team2Manage for Managers"
+        Me.Button45.UseVisualStyleBackColor = False
         '
         'MenuStrip1
         '
@@ -786,7 +864,7 @@ Partial Class Applist_buttons
         Me.LinkLabel1.Size = New System.Drawing.Size(185, 13)
         Me.LinkLabel1.TabIndex = 49
         Me.LinkLabel1.TabStop = True
-        Me.LinkLabel1.Text = "Online Storage for all Apps (Free Trial)"
+        Me.LinkLabel1.Text = "Buy an unlock key for all Apps"
         '
         'Label1
         '
@@ -826,9 +904,13 @@ Partial Class Applist_buttons
         Me.FlowLayoutPanel1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.FlowLayoutPanel1.Controls.Add(Me.Label5)
         Me.FlowLayoutPanel1.Controls.Add(Me.Buttonphoto)
-        Me.FlowLayoutPanel1.Location = New System.Drawing.Point(4, 297)
+        Me.FlowLayoutPanel1.Controls.Add(Me.Button41)
+        Me.FlowLayoutPanel1.Controls.Add(Me.Button43)
+        Me.FlowLayoutPanel1.Controls.Add(Me.Button44)
+        Me.FlowLayoutPanel1.Controls.Add(Me.Button45)
+        Me.FlowLayoutPanel1.Location = New System.Drawing.Point(4, 127)
         Me.FlowLayoutPanel1.Name = "FlowLayoutPanel1"
-        Me.FlowLayoutPanel1.Size = New System.Drawing.Size(976, 107)
+        Me.FlowLayoutPanel1.Size = New System.Drawing.Size(976, 167)
         Me.FlowLayoutPanel1.TabIndex = 64
         '
         'Label5
@@ -852,41 +934,14 @@ Partial Class Applist_buttons
         Me.LinkLabel2.Size = New System.Drawing.Size(176, 13)
         Me.LinkLabel2.TabIndex = 65
         Me.LinkLabel2.TabStop = True
-        Me.LinkLabel2.Text = "Online Storage Available (Free Trial)"
+        Me.LinkLabel2.Text = "Enter master key"
         '
-        'CheckBox2
-        '
-        Me.CheckBox2.AutoSize = True
-        Me.CheckBox2.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.CheckBox2.ForeColor = System.Drawing.Color.Red
-        Me.CheckBox2.Location = New System.Drawing.Point(8, 263)
-        Me.CheckBox2.Name = "CheckBox2"
-        Me.CheckBox2.Size = New System.Drawing.Size(343, 28)
-        Me.CheckBox2.TabIndex = 67
-        Me.CheckBox2.Text = "Enable Free Trial of ALL Apps below:"
-        Me.CheckBox2.UseVisualStyleBackColor = True
-        '
-        'Buttonhead
-        '
-        Me.Buttonhead.BackColor = System.Drawing.Color.MintCream
-        Me.Buttonhead.FlatAppearance.BorderColor = System.Drawing.Color.Red
-        Me.Buttonhead.FlatAppearance.BorderSize = 2
-        Me.Buttonhead.ForeColor = System.Drawing.Color.Maroon
-        Me.Buttonhead.Location = New System.Drawing.Point(335, 120)
-        Me.Buttonhead.Name = "Buttonhead"
-        Me.Buttonhead.Size = New System.Drawing.Size(99, 36)
-        Me.Buttonhead.TabIndex = 68
-        Me.Buttonhead.Text = "Personal Address History"
-        Me.Buttonhead.UseVisualStyleBackColor = False
-        '
-        'Applist_buttons
+        'Applist
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.AutoScroll = True
         Me.ClientSize = New System.Drawing.Size(992, 746)
-        Me.Controls.Add(Me.Buttonhead)
-        Me.Controls.Add(Me.CheckBox2)
         Me.Controls.Add(Me.LinkLabel2)
         Me.Controls.Add(Me.FlowLayoutPanel1)
         Me.Controls.Add(Me.Label4)
@@ -911,4 +966,56 @@ Partial Class Applist_buttons
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents LinkLabel9 As System.Windows.Forms.LinkLabel
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Buttonphoto As System.Windows.Forms.Button
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents PasswordProtectToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SetPasswordToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PurchaseAnyAppOnSaleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CustomAppsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents Button9 As System.Windows.Forms.Button
+    Friend WithEvents Button10 As System.Windows.Forms.Button
+    Friend WithEvents Button11 As System.Windows.Forms.Button
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents Button13 As System.Windows.Forms.Button
+    Friend WithEvents Button14 As System.Windows.Forms.Button
+    Friend WithEvents Button15 As System.Windows.Forms.Button
+    Friend WithEvents Button16 As System.Windows.Forms.Button
+    Friend WithEvents Button17 As System.Windows.Forms.Button
+    Friend WithEvents Button18 As System.Windows.Forms.Button
+    Friend WithEvents Button19 As System.Windows.Forms.Button
+    Friend WithEvents Button20 As System.Windows.Forms.Button
+    Friend WithEvents Button21 As System.Windows.Forms.Button
+    Friend WithEvents Button22 As System.Windows.Forms.Button
+    Friend WithEvents Button23 As System.Windows.Forms.Button
+    Friend WithEvents Button24 As System.Windows.Forms.Button
+    Friend WithEvents Button25 As System.Windows.Forms.Button
+    Friend WithEvents Button26 As System.Windows.Forms.Button
+    Friend WithEvents Button27 As System.Windows.Forms.Button
+    Friend WithEvents Button28 As System.Windows.Forms.Button
+    Friend WithEvents Button29 As System.Windows.Forms.Button
+    Friend WithEvents Button30 As System.Windows.Forms.Button
+    Friend WithEvents Button31 As System.Windows.Forms.Button
+    Friend WithEvents Button32 As System.Windows.Forms.Button
+    Friend WithEvents Button33 As System.Windows.Forms.Button
+    Friend WithEvents Button34 As System.Windows.Forms.Button
+    Friend WithEvents Button35 As System.Windows.Forms.Button
+    Friend WithEvents Button36 As System.Windows.Forms.Button
+    Friend WithEvents Button37 As System.Windows.Forms.Button
+    Friend WithEvents Button38 As System.Windows.Forms.Button
+    Friend WithEvents Button39 As System.Windows.Forms.Button
+    Friend WithEvents Button40 As System.Windows.Forms.Button
 End Class

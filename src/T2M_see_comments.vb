@@ -1,0 +1,48 @@
+Imports System.IO
+Imports System.Security.Cryptography
+Public Class T2M_see_comments
+
+    Private Sub T2M_see_comments_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        'show the saved performance comments of the member (T2M_main.subdir is the member folder followed by "/")
+        Label1.Text = "Performance comments for " & Replace(T2M_main.subdir, "/", "")
+        TextBox1.Text = ""
+        If File.Exists(T2M_main.data_dir & T2M_main.subdir & "comments.txt") Then
+            Dim fs As New FileStream(T2M_main.data_dir & T2M_main.subdir & "comments.txt", FileMode.Open, FileAccess.Read)
+            Dim sr As New StreamReader(fs)
+            TextBox1.Text = dts.SymmetricDecryption(sr.ReadToEnd())
+            sr.Close()
+            fs.Close()
+        End If
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        'save the comments encrypted
+        Dim fs As New FileStream(T2M_main.data_dir & T2M_main.subdir & "comments.txt", FileMode.Create, FileAccess.Write)
+        Dim sw As New StreamWriter(fs)
+        sw.Write(SymmetricEncryption(TextBox1.Text))
+        sw.Close()
+        fs.Close()
+
+        MsgBox("Comments saved")
+    End Sub
+
+    Private Function SymmetricEncryption(ByVal str As String) As String
+        'encrypt the way dts.SymmetricDecryption decrypts (no password: plain text)
+        If dts.password > "" Then
+            dts.CreateKey(dts.password)
+            Dim ms As New MemoryStream
+            Dim des As New DESCryptoServiceProvider
+            Dim cs As New CryptoStream(ms, des.CreateEncryptor(dts.Key, dts.iv), CryptoStreamMode.Write)
+            Dim sw As New StreamWriter(cs)
+            sw.Write(str)
+            sw.Close()
+            Return Convert.ToBase64String(ms.ToArray())
+        Else
+            Return str
+        End If
+    End Function
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Me.Close()
+    End Sub
+End Class
