@@ -36,7 +36,7 @@ Public Module Ui
                          finished.Set()
                      End Try
                  End Sub)
-        If Not finished.Wait(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("test did not finish")
+        If Not finished.Wait(TimeSpan.FromSeconds(60)) Then Throw New TimeoutException("test did not finish")
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
@@ -74,4 +74,51 @@ Public Module Ui
             End If
         End If
     End Sub
+End Module
+
+''' <summary>Starts the launcher the way the program does: its default instance as the main form.</summary>
+Friend Module Program
+    Public ReadOnly Property Forms As Data_Tracking_App.My.MyProject.MyForms
+        Get
+            Return Data_Tracking_App.My.MyProject.Forms
+        End Get
+    End Property
+
+    ''' <summary>First start: answers the e-mail dialog and sets the password, then shows the launcher.</summary>
+    Public Function FirstStart(ByVal d As Dialogs, ByVal password As String) As Applist
+        d.Answer("get_emailid", Sub(f) CType(f, get_emailid).Button1.PerformClick())
+        d.Answer("MsgBox")
+        d.Answer("password_set", Sub(f)
+                                     Dim p = CType(f, password_set)
+                                     p.TextBox1.Text = password
+                                     p.TextBox2.Text = password
+                                     p.Button1.PerformClick()
+                                 End Sub)
+        d.Answer("MsgBox")
+        Return Start()
+    End Function
+
+    ''' <summary>Later start: the password prompt is answered with password; the dialogs named in after follow.</summary>
+    Public Function LaterStart(ByVal d As Dialogs, ByVal password As String, ByVal ParamArray after As String()) As Applist
+        d.Answer("get_pass", Sub(f)
+                                 Dim p = CType(f, get_pass)
+                                 p.TextBox1.Text = password
+                                 p.Button1.PerformClick()
+                             End Sub)
+        For Each kind In after
+            d.Answer(kind)
+        Next
+        Return Start()
+    End Function
+
+    Public Function Start() As Applist
+        Dim app = Forms.Applist
+        Try
+            app.Show()
+        Catch ex As ObjectDisposedException
+            ' The launcher closed itself while loading (a refused password).
+        End Try
+        Application.DoEvents()
+        Return app
+    End Function
 End Module
