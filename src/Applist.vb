@@ -210,6 +210,7 @@ Partial Public Class Applist
         dts.main_app = ""
         If Not IO.Directory.Exists(main_dir) Then IO.Directory.CreateDirectory(main_dir)
         If Not IO.Directory.Exists(photo_dir) Then IO.Directory.CreateDirectory(photo_dir)
+        subs.cd(photo_dir & "key/")
         ' photo_first_time is True only when the data folder is created on this click. That way
         ' the folder picker appears once, on the first unlocked open.
         If Not (IO.Directory.Exists(photo_data_dir)) Then

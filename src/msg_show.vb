@@ -19,6 +19,7 @@ Public Class msg_show
   
     Private Sub msg_show_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Label1.Text = msg1
+        CheckBox1.Checked = False
         Me.Text = msg1
     End Sub
 

@@ -16,7 +16,7 @@ Public Class photo_view
 
     Sub photo_view_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Button1.Select()
-        subs.cd(Applist.photo_data_dir & "Recycle Bin")
+        subs.cd(Applist.photo_data_dir & "000-Recycle Bin")
         Dim dirinfo = New IO.DirectoryInfo(dir1)
 
         Dim subdirs = dirinfo.GetDirectories("*", SearchOption.TopDirectoryOnly)
@@ -27,8 +27,8 @@ Public Class photo_view
         TableLayoutPanel1.Visible = False
         TableLayoutPanel1.Controls.Clear()
         create_header("PhotoBooks", 0)
-        ' Column 0 holds the album names, and columns 1 to 19 count down from the current year.
-        For i = 1 To 19
+        ' Column 0 holds the album names, and columns 1 to 20 count down from the current year.
+        For i = 1 To 20
             create_header(Today.Year + 1 - i, i)
         Next
 
