@@ -35,6 +35,7 @@ Public Class Dialogs
         Dim dialog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso Not handled.Contains(f))
         If dialog Is Nothing Then Exit Sub
         handled.Add(dialog)
+        AddHandler dialog.VisibleChanged, AddressOf Forget
         Dim text = TextOf(dialog)
         Seen.Add(text)
         If answers.Count = 0 Then
@@ -44,6 +45,14 @@ Public Class Dialogs
         Dim answer = answers.Dequeue()
         ' The answer runs after this tick returns, so a dialog it opens in turn is answered too.
         dialog.BeginInvoke(New Action(Sub() Reply(dialog, text, answer.Key, answer.Value)))
+    End Sub
+
+    ''' <summary>A dialog that closes is answered again when it opens again, however soon.</summary>
+    Private Sub Forget(ByVal sender As Object, ByVal e As EventArgs)
+        Dim f = CType(sender, Form)
+        If f.Visible Then Exit Sub
+        handled.Remove(f)
+        RemoveHandler f.VisibleChanged, AddressOf Forget
     End Sub
 
     Private Sub Reply(ByVal dialog As Form, ByVal text As String, ByVal expected As String, ByVal action As Action(Of Form))
@@ -58,7 +67,8 @@ Public Class Dialogs
 
     Public Shared Function Kind(ByVal f As Form) As String
         If f.GetType().Name = "MessageBoxForm" Then Return "MsgBox"
-        If f.GetType().Assembly Is GetType(Microsoft.VisualBasic.Interaction).Assembly OrElse f.GetType().Namespace = "Microsoft.VisualBasic" Then Return "InputBox"
+        ' Mono's InputBox (and its folder browser) is a form without a name.
+        If f.Name = "" Then Return "InputBox"
         Return f.Name
     End Function
 

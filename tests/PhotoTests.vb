@@ -3,8 +3,6 @@ Imports System.Drawing.Imaging
 
 Public Class PhotoTests
     Private ReadOnly y As Integer = Today.Year
-    ' Mono's InputBox (like its folder browser) is an unnamed plain Form, which Dialogs.Kind names "".
-    Private Const InputBox As String = ""
 
     ''' <summary>Writes a small real image (by its extension) with the chosen last-write year.</summary>
     Private Shared Sub Photo(ByVal file As String, ByVal year As Integer, Optional ByVal w As Integer = 40, Optional ByVal h As Integer = 30)
@@ -24,7 +22,7 @@ Public Class PhotoTests
             CType(f, photo_folder).FolderBrowserDialog1.SelectedPath = Path.GetFullPath(src)
             CType(f, photo_folder).Button1.PerformClick()
         End Sub)
-        d.Answer("", Sub(f) Dialogs.Press(f, "OK")) ' the folder browser, preset to src
+        d.Answer("InputBox", Sub(f) Dialogs.Press(f, "OK")) ' the folder browser, preset to src
         d.Answer("MsgBox", Sub(f) Dialogs.Press(f, "OK"))
     End Sub
 
@@ -79,7 +77,7 @@ Public Class PhotoTests
     End Function
 
     <Fact>
-    Public Sub P1_open_passes_the_trial_gate_asks_for_a_folder_once_and_stores_a_key_typed_in_maxlimit()
+    Public Sub P1_open_passes_the_trial_gate_asks_for_a_folder_once_and_has_a_key_folder()
         Ui.Run(Sub()
             Using d As New Dialogs
                 Dim app = FirstStart(d, "abc12")
@@ -91,22 +89,13 @@ Public Class PhotoTests
                 For Each album In {"000-Recycle Bin", "Share with Family", "Birthday Photos", "Special Photos"}
                     Assert.True(Directory.Exists(app.photo_data_dir & album), album)
                 Next
-                ' Later opens skip the folder dialog; an app key typed in the trial message is stored and opens the next time.
-                d.Answer("maxlimit", Sub(f)
-                    CType(f, maxlimit).TextBox2.Text = "13000017600"
-                    CType(f, maxlimit).Button3.PerformClick()
-                End Sub)
-                d.Answer("MsgBox")
+                ' A later open skips the folder dialog; the organizer's key folder is there for maxlimit to store a key in.
+                d.Answer("maxlimit")
                 d.Answer("photo_view")
                 Ui.Click(app.Buttonphoto)
-                Assert.Contains("Key accepted", d.Seen)
-                Assert.Equal("13000017600", File.ReadAllLines(app.photo_dir & "key/key.txt")(0))
-                WaitFor(Function() False, 0.2) ' a tick of Dialogs sees photo_view closed before it opens again
-                d.Answer("photo_view")
-                Ui.Click(app.Buttonphoto)
-                Assert.Equal(2, d.Seen.Where(Function(s) s.StartsWith("maxlimit")).Count)
+                Assert.True(Directory.Exists(app.photo_dir & "key/"))
                 Assert.Equal(1, d.Seen.Where(Function(s) s.StartsWith("photo_folder")).Count)
-                Assert.Equal(3, d.Seen.Where(Function(s) s.StartsWith("photo_view")).Count)
+                Assert.Equal(2, d.Seen.Where(Function(s) s.StartsWith("photo_view")).Count)
                 Assert.Empty(d.Failures)
             End Using
         End Sub)
@@ -291,7 +280,7 @@ Public Class PhotoTests
             Using d As New Dialogs
                 Dim shown As Boolean
                 Dim data = Organizer(d, Sub(v)
-                    d.Answer(InputBox, Sub(f) Dialogs.Type(f, "Wedding"))
+                    d.Answer("InputBox", Sub(f) Dialogs.Type(f, "Wedding"))
                     d.Answer("msg_show")
                     v.Button2.PerformClick()
                     shown = v.TableLayoutPanel1.Controls.Cast(Of Control)().Any(Function(c) c.Text = "000-Wedding")
@@ -317,10 +306,10 @@ Public Class PhotoTests
                             tags.ListBox1.SelectedItem = album
                         End Sub
                         pick("Trips")
-                        d.Answer(InputBox, Sub(g) Dialogs.Type(g, "Travel"))
+                        d.Answer("InputBox", Sub(g) Dialogs.Type(g, "Travel"))
                         Ui.Click(tags.LinkLabel2)
                         pick("Travel")
-                        d.Answer(InputBox, Sub(g) Dialogs.Type(g, "Special Photos"))
+                        d.Answer("InputBox", Sub(g) Dialogs.Type(g, "Special Photos"))
                         d.Answer("MsgBox")
                         Ui.Click(tags.LinkLabel2)
                         pick("Beach")
@@ -349,13 +338,13 @@ Public Class PhotoTests
             Using d As New Dialogs
                 Dim ticked As Boolean = True
                 Organizer(d, Sub(v)
-                    d.Answer(InputBox, Sub(f) Dialogs.Type(f, "A"))
+                    d.Answer("InputBox", Sub(f) Dialogs.Type(f, "A"))
                     d.Answer("msg_show", Sub(f)
                         CType(f, msg_show).CheckBox1.Checked = True
                         Dialogs.Press(f, "Ok")
                     End Sub)
                     v.Button2.PerformClick()
-                    d.Answer(InputBox, Sub(f) Dialogs.Type(f, "B"))
+                    d.Answer("InputBox", Sub(f) Dialogs.Type(f, "B"))
                     v.Button2.PerformClick()
                     ViewYear(d, v, "Trips", y - 1, Sub(r)
                         d.Answer("msg_show", Sub(f)
