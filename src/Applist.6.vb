@@ -19,6 +19,7 @@ Partial Public Class Applist
                 Directory.Move("C:/EvraNo Email Templates/", formdir)
                 subs.cd(formdirkey)
             Else
+                ECCM_Main.first_time_install = True
                 subs.cd(formdir)
                 subs.cd(formdirkey)
             End If

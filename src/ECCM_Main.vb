@@ -76,9 +76,11 @@ Public Class ECCM_Main
     End Sub
 
     ''' <summary>
-    ''' The trailing "/" is required because every path is built by appending a file name.
+    ''' The trailing "/" is required because every path is built by appending a file name. This is the
+    ''' folder the launcher's Button41_Click_1 sets up; it sets first_time_install when it creates it.
     ''' </summary>
-    Public subdir As String = "C:/EvraNo Email Templates/"
+    Public subdir As String = Applist.dir + "Email Templates Mgmt/"
+    Public first_time_install As Boolean
 
     ''' <summary>
     ''' Writes one sample without filtering the name, so sample names must already be valid file
@@ -104,7 +106,7 @@ Public Class ECCM_Main
 
     ''' <summary>
     ''' Also used as a refresh after save and delete. Samples are written only when the folder is
-    ''' missing. A deleted sample comes back only if the whole folder is removed.
+    ''' missing or new. A deleted sample comes back only if the whole folder is removed.
     ''' </summary>
     Private Sub ECCM_Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim df As DirectoryInfo
@@ -112,7 +114,8 @@ Public Class ECCM_Main
         Dim fi As FileInfo()
         Dim linkLabelItem As LinkLabel
 
-        If Not Directory.Exists(subdir) Then
+        If Not Directory.Exists(subdir) Or first_time_install Then
+            first_time_install = False
             Directory.CreateDirectory(subdir)
             create_preloaded_templates("Hi there", "Hi     ," + Environment.NewLine + Environment.NewLine + "Long time since we have been in touch. How's everything? Please let me know a good time to talk on the phone" + Environment.NewLine + Environment.NewLine + "Sincerely," + Environment.NewLine + "<name>")
             create_preloaded_templates("Happy Birthday", "Hi     ," + Environment.NewLine + Environment.NewLine + "I want to wish you a very Happy Birthday and a great year ahead." + Environment.NewLine + Environment.NewLine + "Sincerely," + Environment.NewLine + " ")

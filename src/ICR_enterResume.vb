@@ -16,6 +16,7 @@ Public Class ICR_enterResume
         If resumename > "" Then
             Dim proceed As Boolean
             Dim r As Regex = New Regex("[^A-Za-z0-9]")
+            resumename = r.Replace(resumename, " ")
             If File.Exists(ICR_main.subdirresumes & r.Replace(resumename, " ") & ".txt") Then
                 If MsgBox("File with same name already exists, Overwrite?", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
                     proceed = True

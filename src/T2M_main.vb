@@ -67,6 +67,7 @@ Partial Public Class T2M_main
         'with the directory name serve as the tag for the button
         'This button is clickable and will open the title member window upon clicking
         Dim flpnum As Integer = 1
+        Panel1.Controls.Clear()
         For Each directory1 In directories1
             ' The flow panel must be added to Panel1 before the add_button calls, because they
             ' find it by name. Rows are 50 px apart: the third member's row starts at y = 5 + 50 *
