@@ -215,11 +215,6 @@ Public Class OtherAppsTests
                                     End Sub)
         d.Answer("MsgBox")
         Ui.Click(m.Button1)
-        ' Dialogs sees the dialog closed only on a tick, before the same form opens again.
-        Dim until = Now.AddMilliseconds(200)
-        Do While Now < until
-            Application.DoEvents()
-        Loop
     End Sub
 
     <Fact>
