@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Security.Cryptography
 Imports System.Text.RegularExpressions
 Public Class T2M_Events11
 
@@ -21,28 +20,12 @@ Public Class T2M_Events11
 
         Dim fs As New FileStream(filename, FileMode.Create, FileAccess.Write)
         Dim sw As New StreamWriter(fs)
-        sw.WriteLine(SymmetricEncryption(member_name & "___" & TextBox1.Text))
+        sw.WriteLine(T2M_main.SymmetricEncryption(member_name & "___" & TextBox1.Text))
         sw.Close()
         fs.Close()
 
         MsgBox("Task saved")
     End Sub
-
-    Private Function SymmetricEncryption(ByVal str As String) As String
-        'encrypt the way dts.SymmetricDecryption decrypts (no password: plain text)
-        If dts.password > "" Then
-            dts.CreateKey(dts.password)
-            Dim ms As New MemoryStream
-            Dim des As New DESCryptoServiceProvider
-            Dim cs As New CryptoStream(ms, des.CreateEncryptor(dts.Key, dts.iv), CryptoStreamMode.Write)
-            Dim sw As New StreamWriter(cs)
-            sw.Write(str)
-            sw.Close()
-            Return Convert.ToBase64String(ms.ToArray())
-        Else
-            Return str
-        End If
-    End Function
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Me.Close()

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Security.Cryptography
 Partial Public Class T2M_main
     ''' <summary>
     ''' Field initializers run when the form is constructed, so Applist.dir must already hold its
@@ -532,4 +533,20 @@ Partial Public Class T2M_main
 
 
     End Sub
+
+    Public Function SymmetricEncryption(ByVal str As String) As String
+        'encrypts what the Team2Manage forms save, the way dts.SymmetricDecryption decrypts (no password: plain text)
+        If dts.password > "" Then
+            dts.CreateKey(dts.password)
+            Dim ms As New MemoryStream
+            Dim des As New DESCryptoServiceProvider
+            Dim cs As New CryptoStream(ms, des.CreateEncryptor(dts.Key, dts.iv), CryptoStreamMode.Write)
+            Dim sw As New StreamWriter(cs)
+            sw.Write(str)
+            sw.Close()
+            Return Convert.ToBase64String(ms.ToArray())
+        Else
+            Return str
+        End If
+    End Function
 End Class

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Security.Cryptography
 Public Class T2M_see_comments
 
     Private Sub T2M_see_comments_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -19,28 +18,12 @@ Public Class T2M_see_comments
         'save the comments encrypted
         Dim fs As New FileStream(T2M_main.data_dir & T2M_main.subdir & "comments.txt", FileMode.Create, FileAccess.Write)
         Dim sw As New StreamWriter(fs)
-        sw.Write(SymmetricEncryption(TextBox1.Text))
+        sw.Write(T2M_main.SymmetricEncryption(TextBox1.Text))
         sw.Close()
         fs.Close()
 
         MsgBox("Comments saved")
     End Sub
-
-    Private Function SymmetricEncryption(ByVal str As String) As String
-        'encrypt the way dts.SymmetricDecryption decrypts (no password: plain text)
-        If dts.password > "" Then
-            dts.CreateKey(dts.password)
-            Dim ms As New MemoryStream
-            Dim des As New DESCryptoServiceProvider
-            Dim cs As New CryptoStream(ms, des.CreateEncryptor(dts.Key, dts.iv), CryptoStreamMode.Write)
-            Dim sw As New StreamWriter(cs)
-            sw.Write(str)
-            sw.Close()
-            Return Convert.ToBase64String(ms.ToArray())
-        Else
-            Return str
-        End If
-    End Function
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Me.Close()
