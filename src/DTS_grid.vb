@@ -22,6 +22,8 @@ Public Class DTS_grid
         readdir = New IO.DirectoryInfo(dts.subdirkey + "stages/")
         Dim todo_di As New IO.DirectoryInfo(dts1.subdirkey + "todo/")
         Dim diar1() As System.IO.FileInfo = readdir.GetFiles("*", IO.SearchOption.TopDirectoryOnly)
+        ' Rows follow the categories' name order, as in dts1, DTS_set_cat and workflow.
+        Array.Sort(diar1, New clsCompareFileInfo())
         ' The table stays hidden while it is rebuilt, so it is not redrawn after every control is
         ' added.
         TableLayoutPanel1.Visible = False

@@ -257,7 +257,7 @@ Partial Public Class dts1
                 If FD.FileName.Substring(FD.FileName.LastIndexOf(".") + 1) = "xml" Then
                     MsgBox("Attachments cannot be .xml files.")
                 Else
-                    Dim copy_filename As String = FD.FileName.Substring(FD.FileName.LastIndexOf("\") + 1)
+                    Dim copy_filename As String = Path.GetFileName(FD.FileName)
                     doc_name = doc_name & " " & copy_filename
                     If File.Exists(doc_name) Then
                         MsgBox("File Already exists as an attachment to this record, please select a different data record if needed.")
