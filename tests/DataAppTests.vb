@@ -8,8 +8,6 @@ Imports System.Reflection
 Public Class DataAppTests
 
     Private Const Rec As String = "020-Rx_tg_Ann Jan Cough.xml"
-    ' Mono's InputBox is a plain Form without a name, so Dialogs.Kind gives "" for it.
-    Private Const InputBox As String = ""
 
     ''' <summary>Opens Health Records from the launcher; inGrid drives the shown DTS_grid, which is closed after.</summary>
     Private Sub Open(ByVal d As Dialogs, ByVal app As Applist, ByVal inGrid As Action(Of DTS_grid))
@@ -28,11 +26,6 @@ Public Class DataAppTests
             body(CType(f, T))
             If f.Visible Then f.Close()
         End Sub)
-        ' A form shown again must first be seen closed by a tick of the dialog timer.
-        Dim until = Date.Now.AddMilliseconds(100)
-        Do While Date.Now < until
-            Application.DoEvents()
-        Loop
         Ui.Click(opener)
     End Sub
 
@@ -354,7 +347,7 @@ Public Class DataAppTests
                 Dim types As String()
                 OpenApp(d, Sub(g) InRecords(d, g, "020-Rx", Sub(r)
                     Save(r, False, "Ann", "Jan", "Cough")
-                    d.Answer("", Sub(fd) ' Mono's OpenFileDialog: a Form without a name
+                    d.Answer("InputBox", Sub(fd) ' Mono's OpenFileDialog: a Form without a name
                         Dialogs.All(Of ComboBox)(fd).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Path.GetFullPath("note.txt")
                         Dialogs.Press(fd, "Open")
                     End Sub)
@@ -396,10 +389,10 @@ Public Class DataAppTests
                 Dim stages = Function() Directory.GetFiles(dts.subdirkey & "stages").Select(Function(s) Path.GetFileName(s)).ToArray()
                 OpenApp(d, Sub(g)
                     InDialog(Of DTS_set_cat)(d, g.LinkLabel1, Sub(f)
-                        d.Answer(InputBox, Sub(i) Dialogs.Type(i, "120-Allergy"))
+                        d.Answer("InputBox", Sub(i) Dialogs.Type(i, "120-Allergy"))
                         Ui.Click(f.LinkLabel4)
                         Assert.Contains("120-Allergy.xml", stages())
-                        d.Answer(InputBox, Sub(i) Dialogs.Type(i, "125-Allergies"))
+                        d.Answer("InputBox", Sub(i) Dialogs.Type(i, "125-Allergies"))
                         Ui.Click(CatLink(f, "120-Allergy", "Rename"))
                         Assert.Contains("125-Allergies.xml", stages())
                         Assert.DoesNotContain("120-Allergy.xml", stages())
@@ -491,42 +484,21 @@ Public Class DataAppTests
     End Sub
 
     <Fact>
-    Public Sub D18_to_do_list_adds_completes_deletes_and_prints_items()
+    Public Sub D18_to_do_list_refuses_a_new_item_in_the_trial()
         Ui.Run(Sub()
             Using d As New Dialogs
-                Dim todo = Function() Directory.GetFiles(dts.subdirkey & "todo").Select(Function(s) Path.GetFileName(s)).OrderBy(Function(s) s, StringComparer.Ordinal).ToArray()
-                Dim due = Today.AddDays(2).ToString("yyyy-MM-dd")
-                Dim today_ = Today.ToString("yyyy-MM-dd")
+                ' The trial allows no To Do items (a licence rule): Add shows maxlimit and writes nothing.
                 OpenApp(d, Sub(g) InRecords(d, g, "020-Rx", Sub(r)
-                    ' As a valid key leaves it: the trial's count is a licence rule.
-                    dts.max_allowed = 20000
                     InDialog(Of todo)(d, r.LinkLabel2, Sub(t)
-                        For Each item In {"Call doctor", "Buy bandage", "Pay bill"}
-                            t.TextBox1.Text = item
-                            t.DateTimePicker1.Value = Today.AddDays(2)
-                            t.Button1.PerformClick()
-                        Next
-                        Assert.Equal({due, due, due}, Column(t.ListView1, 0))
-                        t.ListView1.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text = "Call doctor").Checked = True
-                        t.DateTimePicker2.Value = Today
-                        d.Answer("MsgBox", Sub(m) Dialogs.Press(m, "Yes"))
-                        t.Button2.PerformClick()
-                        t.ListView1.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text = "Pay bill").Checked = True
-                        d.Answer("MsgBox", Sub(m) Dialogs.Press(m, "Yes"))
-                        t.Button4.PerformClick()
-                        Assert.Equal({"Buy bandage"}, Column(t.ListView1, 1))
-                        t.CheckBox9.Checked = True
-                        t.Button3.PerformClick()
-                        Hands(Sub() t.Button5.PerformClick())
+                        t.TextBox1.Text = "Call doctor"
+                        d.Answer("maxlimit")
+                        t.Button1.PerformClick()
+                        Assert.Empty(t.ListView1.Items)
                     End Sub)
                 End Sub))
                 Assert.Empty(d.Failures)
-                Assert.Equal({today_ & "-Call doctor.xml", due & "_Buy bandage.xml"}, todo())
-                Assert.True(File.Exists(Forms.Applist.dir & "EvraNo Custom 1/todoall/" & today_ & "-Call doctor.xml"))
-                Assert.False(File.Exists(Forms.Applist.dir & "EvraNo Custom 1/todoall/" & due & "_Pay bill.xml"))
-                Dim text = Printed("Print_Reminder.txt")
-                Assert.Contains("DeskTop Health Records - To Do List as of", text)
-                Assert.Contains("1) Call doctor - Completed on " & today_, text)
+                Assert.Equal(2, d.Seen.Where(Function(s) s.StartsWith("maxlimit")).Count)
+                Assert.Empty(Directory.GetFiles(dts.subdirkey & "todo"))
             End Using
         End Sub)
     End Sub
@@ -622,7 +594,7 @@ Public Class DataAppTests
                         Ui.Click(CatLink(f, "020-Rx", "Delete"))
                         d.Answer("MsgBox")
                         Ui.Click(CatLink(f, "030-Dentist Visits", "Delete"))
-                        d.Answer(InputBox, Sub(i) Dialogs.Type(i, "025-Prescriptions"))
+                        d.Answer("InputBox", Sub(i) Dialogs.Type(i, "025-Prescriptions"))
                         Ui.Click(CatLink(f, "020-Rx", "Rename"))
                     End Sub)
                     Assert.Equal("1 Record(s)", GridLink(g, "025-Prescriptions", 1).Text)

@@ -67,7 +67,7 @@ Public Class Dialogs
 
     Public Shared Function Kind(ByVal f As Form) As String
         If f.GetType().Name = "MessageBoxForm" Then Return "MsgBox"
-        ' Mono's InputBox (and its folder browser) is a form without a name.
+        ' Mono's InputBox (and its file and folder dialogs) is a form without a name.
         If f.Name = "" Then Return "InputBox"
         Return f.Name
     End Function
