@@ -154,7 +154,7 @@ Public Class S2S_main
         Dim diar_spending_che As IO.FileInfo() = di_spending_che.GetFiles("*.xml")
         For Each di_spending_che1 As IO.FileInfo In diar_spending_che
             ' Budget comes from the .xml file name in the spending folder. Actual spent comes from
-            ' a .txt file in the same folder whose name starts with the same description.
+            ' the .txt file in the same folder named "<description>___<spent>.txt".
             Dim li_spend_che As ListViewItem = ListView1.Items.Add((di_spending_che1.Name.Substring(0, di_spending_che1.Name.IndexOf("___"))))
             li_spend_che.BackColor = Color.LightCyan
             'adds the budget amount to the listview file from the file name on the right of "___"
@@ -163,7 +163,7 @@ Public Class S2S_main
             Dim amount_spend_bud As Integer = (di_spending_che1.Name.Substring(di_spending_che1.Name.IndexOf("___") + 3)).Substring(0, (di_spending_che1.Name.Substring(di_spending_che1.Name.IndexOf("___") + 3)).IndexOf(".xml"))
             amount_spend_avail = amount_spend_avail + amount_spend_bud
             'add the spent value to the list box
-            Dim diar_spending_amount_che As IO.FileInfo() = di_spending_che.GetFiles((di_spending_che1.Name.Substring(0, di_spending_che1.Name.IndexOf("___")) & "*.txt"))
+            Dim diar_spending_amount_che As IO.FileInfo() = di_spending_che.GetFiles((di_spending_che1.Name.Substring(0, di_spending_che1.Name.IndexOf("___")) & "___*.txt"))
             If diar_spending_amount_che.Count > 0 Then
                 Dim di_spending_che2 As IO.FileInfo = diar_spending_amount_che(0)
                 'add the spend file amount to the listview file from the .txt file with the matching first part of the string

@@ -222,12 +222,13 @@ Public Class S2s_allocate
         If ListView1.FocusedItem Is Nothing = False Then
             If MsgBox("Delete " + ListView1.FocusedItem.SubItems(0).Text + ", Yes to confirm", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 Dim temp_reg As String
-                ' The file name is rebuilt from the displayed description and amount. A ".txt"
-                ' file with the same stem is removed along with it.
+                ' The file name is rebuilt from the displayed description and amount. The
+                ' category's spent ".txt" file is removed along with it, whatever its amount.
                 temp_reg = ListView1.FocusedItem.SubItems(0).Text + "___" + ListView1.FocusedItem.SubItems(1).Text + ".xml"
                 File.Delete(S2S_main.data1_dir_spending + temp_reg)
-                temp_reg = ListView1.FocusedItem.SubItems(0).Text + "___" + ListView1.FocusedItem.SubItems(1).Text + ".txt"
-                If File.Exists(S2S_main.data1_dir_spending + temp_reg) = True Then File.Delete(S2S_main.data1_dir_spending + temp_reg)
+                For Each temp_reg In Directory.GetFiles(S2S_main.data1_dir_spending, ListView1.FocusedItem.SubItems(0).Text + "___*.txt")
+                    File.Delete(temp_reg)
+                Next
                 load_list_exp()
             End If
         Else
@@ -276,8 +277,8 @@ Public Class S2s_allocate
         Dim rep As String = ""
         'creating html exporting file
         rep = rep + "<html><head><title>Save2Spend by EvraNo LLC: Budget for " + S2S_main.sel_month + "/" + S2S_main.sel_year + "</title></head><body>"
-        ' The income figure is read from the main screen's label text as displayed.
-        rep = rep + "<table border=0><tr><td><b>Save2Spend by EvraNo LLC: Budget for " + S2S_main.sel_month + "/" + S2S_main.sel_year + "         Income: " + S2S_main.Labeli.Text + "</b></br></td></tr></table>"
+        ' The income is the month's total kept by both the new-month dialog and the main screen.
+        rep = rep + "<table border=0><tr><td><b>Save2Spend by EvraNo LLC: Budget for " + S2S_main.sel_month + "/" + S2S_main.sel_year + "         Income: " + Format(S2S_main.total_income, "###,##0") + "</b></br></td></tr></table>"
         rep = rep + "<table border=1><tr><td valign=top>"
         rep = rep + "<table border=0><tr><td colspan=2><b>Spending:" + Labelsp.Text + "</b></br></td></tr>"
 
