@@ -1,7 +1,5 @@
 ''' <summary>Save2Spend (jobs S1-S9), opened from the launcher's Button44 after a first start.</summary>
 Public Class Save2SpendTests
-    ' Mono's InputBox is a plain, unnamed Form, which Dialogs.Kind names "".
-    Private Const InputBox As String = ""
 
     ''' <summary>Opens Save2Spend on a first start: the new month asks for income 3000, then the budget screen runs inBudget and the main screen inMain.</summary>
     Private Shared Sub Open(ByVal d As Dialogs, ByVal inMain As Action(Of S2S_main), Optional ByVal inBudget As Action(Of S2s_allocate) = Nothing)
@@ -34,26 +32,15 @@ Public Class Save2SpendTests
     ''' <summary>Switches the main screen to month/year (a year other than this one). A month first seen on the way is
     ''' closed unset; the target month asks for income and its budget screen runs inBudget.</summary>
     Private Shared Sub Switch(ByVal d As Dialogs, ByVal m As S2S_main, ByVal month As String, ByVal year As String, ByVal income As String, Optional ByVal inBudget As Action(Of S2s_allocate) = Nothing)
-        Pump()
         m.ComboBox1.SelectedItem = month
-        Pump()
         d.Answer("new_month1", Sub(f) NewMonth(f, income))
         OnBudget(d, inBudget)
         m.ComboBox2.SelectedItem = year
-        Pump()
-    End Sub
-
-    ''' <summary>Lets the dialog timer tick, so a dialog (same default instance) shown again at once is seen as new.</summary>
-    Private Shared Sub Pump()
-        Dim until = Now.AddMilliseconds(150)
-        Do While Now < until
-            Application.DoEvents()
-        Loop
     End Sub
 
     ''' <summary>Clicks the row (or the link when row is Nothing), types text into the InputBox it opens, then closes the dialogs of kinds after.</summary>
     Private Shared Sub Enter(ByVal d As Dialogs, ByVal c As Control, ByVal row As String, ByVal text As String, ByVal ParamArray after As String())
-        d.Answer(InputBox, Sub(f) Dialogs.Type(f, text))
+        d.Answer("InputBox", Sub(f) Dialogs.Type(f, text))
         For Each kind In after
             d.Answer(kind)
         Next
@@ -255,7 +242,6 @@ Public Class Save2SpendTests
                                    Switch(d, m, "11", "2030", "1000")
                                    Assert.Equal({"203011", "1,000"}, {m.this_month, m.Labeli.Text})
                                    m.ComboBox1.SelectedItem = Now.Month.ToString
-                                   Pump()
                                    m.ComboBox2.SelectedItem = Now.Year.ToString
                                    Assert.Equal({Now.Year & Now.Month, "3,000"}, {m.this_month, m.Labeli.Text})
                                End Sub)
