@@ -210,7 +210,7 @@ Partial Public Class Applist
         If valid_key Then
             set_stages(dts.app_name)
 
-            If dts1.app_folder.Substring(0, 14) = "EvraNo Cus" Then ''begining substring of EvraNo Custom files
+            If dts1.app_folder.Substring(0, 10) = "EvraNo Cus" Then ''begining substring of EvraNo Custom files
                 If Not File.Exists(dts1.subdirkey & "temp" & ".xml") Then
 
                     Custom.ShowDialog()

@@ -186,7 +186,7 @@ Partial Public Class Applist
             key = sr.ReadLine
             sr.Close()
             fs.Close()
-            If (IsNumeric(key)) And key.Length = 11 Then
+            If (IsNumeric(key)) AndAlso key.Length = 11 Then
                 num1 = key.Substring(0, 5)
                 num2 = key.Substring(5, 6)
                 If (CInt(num1 * key_num / key_den) <> num2) Then

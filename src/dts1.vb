@@ -50,7 +50,7 @@ Partial Public Class dts1
             Set_temp_file()
             Set_temp_file_business()
             Set_temp_file_sports()
-            If LabelApp.Text.Substring(0, 14) = "EvraNo Cus" Then
+            If LabelApp.Text.Substring(0, 10) = "EvraNo Cus" Then
                 Custom.ShowDialog()
             End If
         End If

@@ -100,12 +100,12 @@ Partial Class maxlimit
         '
         'Label2
         '
-        Me.Label2.AutoSize = True
+        Me.Label2.AutoSize = False
         Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label2.ForeColor = System.Drawing.Color.Maroon
-        Me.Label2.Location = New System.Drawing.Point(30, 23)
+        Me.Label2.Location = New System.Drawing.Point(30, 185)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(173, 20)
+        Me.Label2.Size = New System.Drawing.Size(810, 66)
         Me.Label2.TabIndex = 78
         Me.Label2.Text = "UNLOCK ALL APPS:"
         '

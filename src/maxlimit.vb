@@ -18,7 +18,7 @@ Public Class maxlimit
         Else
             key = TextBox2.Text
         End If
-        If IsNumeric(key) And key.Length = 11 Then
+        If IsNumeric(key) AndAlso key.Length = 11 Then
             Dim key_id As Integer = key.Substring(0, 5)
             Dim chk_sum As Integer = key.Substring(5, 6)
             Dim chk_sumc As Integer = (key_id * dts.key_num / dts.key_den)
@@ -83,6 +83,7 @@ Public Class maxlimit
 
     Private Sub LinkLabel1_LinkClicked_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Dim subdirs() As String
+        subs.cd(Applist.dirv3 & "key_number_day")
         subdirs = System.IO.Directory.GetFiles(Applist.dirv3 & "key_number_day/")
         Dim subtotal As Integer
         subtotal = subdirs.Count
@@ -93,6 +94,7 @@ Public Class maxlimit
         Dim key As String
         key = TextBox1.Text
         If key > "" Then
+            subs.cd(Applist.dirv3 & "key_number_day")
             'Check for already existing key
             If System.IO.File.Exists(Applist.dirv3 & "key_number_day/" & key & ".txt") = False Then
                 System.IO.File.Create(Applist.dirv3 & "key_number_day/" & key & ".txt")
@@ -117,6 +119,7 @@ Public Class maxlimit
         Dim key As String
         key = TextBox3.Text
         If key > "" Then
+            subs.cd(Applist.dirv3 & "key_number")
             'Check for already existing key
             If System.IO.File.Exists(Applist.dirv3 & "key_number/" & key & ".txt") = False Then
                 System.IO.File.Create(Applist.dirv3 & "key_number/" & key & ".txt")
