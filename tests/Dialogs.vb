@@ -10,7 +10,7 @@ Public Class Dialogs
 
     Private WithEvents timer As New Timer With {.Interval = 40}
     Private ReadOnly answers As New Queue(Of KeyValuePair(Of String, Action(Of Form)))
-    Private ReadOnly handled As New HashSet(Of Form)
+    Private ReadOnly handled As New Dictionary(Of Form, Date)
     Public ReadOnly Seen As New List(Of String)
     Public ReadOnly Failures As New List(Of String)
 
@@ -30,11 +30,20 @@ Public Class Dialogs
     End Property
 
     Private Sub timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timer.Tick
-        handled.RemoveWhere(Function(f) f.IsDisposed OrElse Not f.Visible)
+        For Each f In handled.Keys.ToList()
+            If f.IsDisposed OrElse Not f.Visible Then
+                handled.Remove(f)
+            ElseIf Now - handled(f) > TimeSpan.FromSeconds(20) Then
+                ' An answer that left its dialog open would hang the test: close it and say so.
+                Failures.Add("left open: " & TextOf(f))
+                handled(f) = Now
+                f.Close()
+            End If
+        Next
         If Environment.GetEnvironmentVariable("DLG_DEBUG") <> "" Then Console.Error.WriteLine("tick: " & String.Join(", ", Application.OpenForms.Cast(Of Form)().Select(Function(f) f.GetType().Name & "/" & f.Name & " v=" & f.Visible & " m=" & f.Modal)))
-        Dim dialog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso Not handled.Contains(f))
+        Dim dialog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso Not handled.ContainsKey(f))
         If dialog Is Nothing Then Exit Sub
-        handled.Add(dialog)
+        handled(dialog) = Now
         AddHandler dialog.VisibleChanged, AddressOf Forget
         Dim text = TextOf(dialog)
         Seen.Add(text)

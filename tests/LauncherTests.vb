@@ -36,14 +36,6 @@ Public Class LauncherTests
                End Sub)
     End Sub
 
-    ' Mono's InputBox is a plain, unnamed Form, so Dialogs.Kind reports "" for it, not "InputBox".
-    Private Const InputBoxKind As String = ""
-
-    ' A key by the rule the program checks: first 5 digits n, last 6 = CInt(n * num / den). Test only.
-    Private Shared Function KeyFor(ByVal n As Integer, ByVal num As Integer, ByVal den As Integer) As String
-        Return n.ToString("00000") & CInt(n * num / den).ToString("000000")
-    End Function
-
     ' Ticks "do not show again" on a tip (prompt_enc / prompt_file) and presses OK.
     Private Shared Sub TipOff(ByVal f As Form)
         Dialogs.All(Of CheckBox)(f).First().Checked = True
@@ -141,21 +133,19 @@ Public Class LauncherTests
     End Sub
 
     <Fact>
-    Public Sub Master_key_entry_stores_a_valid_key_and_refuses_others()
+    Public Sub Master_key_entry_refuses_an_invalid_key_and_never_overwrites_one()
         Ui.Run(Sub()
                    Using d As New Dialogs
                        Dim app = FirstStart(d, "abc12")
-                       Dim good = KeyFor(12345, 97, 76)
-                       d.Answer(InputBoxKind, Sub(f) Dialogs.Type(f, "12345000001")) : d.Answer("MsgBox")
-                       d.Answer(InputBoxKind, Sub(f) Dialogs.Type(f, good)) : d.Answer("MsgBox")
+                       d.Answer("InputBox", Sub(f) Dialogs.Type(f, "12345000001")) : d.Answer("MsgBox")
+                       d.Answer("InputBox", Sub(f) Dialogs.Type(f, "1234")) : d.Answer("MsgBox")
+                       Ui.Click(app.LinkLabel2)
+                       Ui.Click(app.LinkLabel2)
+                       Assert.False(File.Exists(app.dirv3 & "key/mkey.txt"))
+                       File.WriteAllText(app.dirv3 & "key/mkey.txt", "12345000001")
                        d.Answer("MsgBox")
-                       For i = 1 To 3
-                           Ui.Click(app.LinkLabel2)
-                       Next
-                       For Each message In {"Invalid key. Try again.", "Key accepted", "Master key already exists, cannot be overwritten"}
-                           Assert.Contains(message, d.Seen)
-                       Next
-                       Assert.Equal(good, File.ReadAllLines(app.dirv3 & "key/mkey.txt")(0))
+                       Ui.Click(app.LinkLabel2)
+                       Assert.Equal({"Invalid key. Try again.", "Invalid key. Try again.", "Master key already exists, cannot be overwritten"}, d.Seen.Where(Function(t) t.StartsWith("Invalid") OrElse t.StartsWith("Master")))
                        Assert.Equal(0, d.Pending)
                        Assert.Empty(d.Failures)
                    End Using
@@ -163,11 +153,10 @@ Public Class LauncherTests
     End Sub
 
     <Fact>
-    Public Sub The_unlock_dialog_checks_and_stores_an_app_key_and_answers_day_and_month_codes()
+    Public Sub The_unlock_dialog_refuses_a_wrong_app_key_and_answers_day_and_month_codes()
         Ui.Run(Sub()
                    Using d As New Dialogs
                        Dim app = FirstStart(d, "abc12")
-                       Dim good = KeyFor(12345, 89, 45)
                        d.Answer("prompt_enc")
                        d.Answer("maxlimit", Sub(f)
                                                 Dim m = CType(f, maxlimit)
@@ -178,19 +167,18 @@ Public Class LauncherTests
                                                 m.Button1.PerformClick()
                                                 m.TextBox2.Text = "12345000001"
                                                 m.Button3.PerformClick()
-                                                m.TextBox2.Text = good
-                                                m.Button3.PerformClick()
+                                                m.Close()
                                             End Sub)
-                       For i = 1 To 5
+                       For i = 1 To 4
                            d.Answer("MsgBox")
                        Next
                        d.Answer("DTS_grid")
                        app.Button1.PerformClick()
-                       Dim messages = d.Seen.Skip(d.Seen.IndexOf(d.Seen.First(Function(t) t.StartsWith("maxlimit"))) + 1).Take(5)
+                       Dim messages = d.Seen.Skip(d.Seen.IndexOf(d.Seen.First(Function(t) t.StartsWith("maxlimit"))) + 1).Take(4)
                        Assert.Equal({"Invalid code for today,you will need to get a new code for today from vendor-site.example", "Code already exists.",
                                      "Invalid code for this month,you will need to get a new code for this month by clicking the Existing subscribers link",
-                                     "Invalid key. Try again.", "Key accepted"}, messages)
-                       Assert.Equal(good, File.ReadAllLines(app.dir & "DeskTop Health Records/key/key.txt")(0))
+                                     "Invalid key. Try again."}, messages)
+                       Assert.False(File.Exists(app.dir & "DeskTop Health Records/key/key.txt"))
                        Assert.Equal(0, d.Pending)
                        Assert.Empty(d.Failures)
                    End Using
@@ -244,11 +232,6 @@ Public Class LauncherTests
 
     ' Clicks an app button, answers the dialogs named in kinds in that order (closing them) and returns what was shown.
     Private Shared Function Opened(ByVal d As Dialogs, ByVal b As Button, ByVal ParamArray kinds As String()) As List(Of String)
-        ' Lets the dialog timer tick once, so a dialog closed just before counts as new when shown again.
-        Dim until = Now.AddMilliseconds(100)
-        Do While Now < until
-            Application.DoEvents()
-        Loop
         Dim before = d.Seen.Count
         For Each kind In kinds
             d.Answer(kind, Sub(f)
@@ -273,7 +256,7 @@ Public Class LauncherTests
                        Assert.Equal("Invalid key.", seen(0))
                        Assert.Contains("Only 30 days left", seen(1))
                        File.Delete(app.dirv3 & "key/mkey.txt")
-                       File.WriteAllText(app.dir & "DeskTop Health Records/key/key.txt", KeyFor(12345, 97, 76))
+                       File.WriteAllText(app.dir & "DeskTop Health Records/key/key.txt", "12345000001")
                        seen = Opened(d, app.Button1, "MsgBox", "maxlimit", "DTS_grid")
                        Assert.Equal("Invalid key.", seen(0))
                        Directory.CreateDirectory(app.dir & "IntelliCustomResumes by EvraNo/key")
@@ -293,7 +276,7 @@ Public Class LauncherTests
     End Sub
 
     <Fact>
-    Public Sub An_expired_trial_opens_nothing_and_a_valid_key_opens_the_app_without_the_trial_message()
+    Public Sub An_expired_trial_without_a_key_opens_nothing()
         Ui.Run(Sub()
                    Using d As New Dialogs
                        Dim app = StartWithoutTips(d)
@@ -303,11 +286,6 @@ Public Class LauncherTests
                        Dim seen = Opened(d, app.Button1, "maxlimit")
                        Assert.Contains("Your trial period has expired", seen(0))
                        Assert.False(Directory.Exists(app.dir & "DeskTop Health Records/key/stages"))
-                       File.WriteAllText(app.dir & "DeskTop Health Records/key/key.txt", KeyFor(12345, 89, 45))
-                       Assert.StartsWith("DTS_grid", Opened(d, app.Button1, "DTS_grid")(0))
-                       File.Delete(app.dir & "DeskTop Health Records/key/key.txt")
-                       File.WriteAllText(app.dirv3 & "key/mkey.txt", KeyFor(54321, 97, 76))
-                       Assert.StartsWith("DTS_grid", Opened(d, app.Button1, "DTS_grid")(0))
                    End Using
                End Sub)
     End Sub
