@@ -929,7 +929,7 @@ Partial Class Applist
         'LinkLabel2
         '
         Me.LinkLabel2.AutoSize = True
-        Me.LinkLabel2.Location = New System.Drawing.Point(384, 204)
+        Me.LinkLabel2.Location = New System.Drawing.Point(9, 300)
         Me.LinkLabel2.Name = "LinkLabel2"
         Me.LinkLabel2.Size = New System.Drawing.Size(176, 13)
         Me.LinkLabel2.TabIndex = 65
