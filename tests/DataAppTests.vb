@@ -1,4 +1,3 @@
-Imports System.ComponentModel
 Imports System.Reflection
 
 ''' <summary>
@@ -73,13 +72,6 @@ Public Class DataAppTests
     End Function
 
     ''' <summary>Runs a job that writes its file and then hands it to Process.Start, which fails under Mono.</summary>
-    Private Sub Hands(ByVal job As Action)
-        Try
-            job()
-        Catch ex As Exception When TypeOf ex.GetBaseException() Is Win32Exception
-        End Try
-    End Sub
-
     Private Function Printed(ByVal name As String) As String
         Return File.ReadAllText(dts.maindirprint & name)
     End Function
@@ -272,7 +264,7 @@ Public Class DataAppTests
                 OpenApp(d, Sub(g) InRecords(d, g, "020-Rx", Sub(r)
                     Save(r, True, "Ann", "Jan", "Cough")
                     r.ListView1.Items(0).Checked = True
-                    Hands(Sub() Ui.Click(r.LinkLabel4))
+                    Ui.Desktop(Sub() Ui.Click(r.LinkLabel4))
                 End Sub))
                 Assert.Empty(d.Failures)
                 Dim text = Printed("Print_Selections.txt")
@@ -291,7 +283,7 @@ Public Class DataAppTests
                     Save(r, True, "Ann", "Jan", "Cough")
                     r.ListView1.Items(0).Checked = True
                     d.Answer("MsgBox")
-                    Hands(Sub() Ui.Click(r.LinkLabel5))
+                    Ui.Desktop(Sub() Ui.Click(r.LinkLabel5))
                 End Sub))
                 Assert.Empty(d.Failures)
                 Assert.Contains(d.Seen, Function(s) s.StartsWith("A Text file with data selected should open"))
@@ -308,7 +300,7 @@ Public Class DataAppTests
                     Save(r, True, "Ann", "Jan", "Cough")
                     Save(r, False, "Bob", "Feb", "Fever")
                     r.CheckBox2.Checked = True
-                    Hands(Sub() Ui.Click(r.LinkLabel6))
+                    Ui.Desktop(Sub() Ui.Click(r.LinkLabel6))
                 End Sub))
                 Assert.Empty(d.Failures)
                 Dim html = Printed("exportall.html")
@@ -356,7 +348,7 @@ Public Class DataAppTests
                     types = Column(r.ListView1, 1)
                     r.ListView1.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text = "attachment").Selected = True
                     d.Answer("MsgBox", Sub(m) Dialogs.Press(m, "OK"))
-                    Hands(Sub() Protected_(r.ListView1, "OnItemActivate", EventArgs.Empty))
+                    Ui.Desktop(Sub() Protected_(r.ListView1, "OnItemActivate", EventArgs.Empty))
                 End Sub))
                 Assert.Empty(d.Failures)
                 Assert.Contains("File Attached successfully", d.Seen)
@@ -373,7 +365,7 @@ Public Class DataAppTests
             Using d As New Dialogs
                 OpenApp(d, Sub(g)
                     SaveRecord(d, g, True)
-                    InDialog(Of dts1)(d, GridLink(g, Rec, -1), Sub(r) Hands(Sub() Ui.Click(r.LinkLabel9)))
+                    InDialog(Of dts1)(d, GridLink(g, Rec, -1), Sub(r) Ui.Desktop(Sub() Ui.Click(r.LinkLabel9)))
                 End Sub)
                 Assert.Empty(d.Failures)
                 Dim lines = Printed("Reading_mode.txt").Split({vbCrLf}, StringSplitOptions.None)
@@ -420,11 +412,11 @@ Public Class DataAppTests
                     Remind(d, t, "Book visit", 5)
                     Assert.Equal({"020-Rx_tg_" & due & "_Refill pills.xml"}, todo().Where(Function(n) n.Contains("Refill")))
                     Assert.Equal({"020-Rx", "020-Rx"}, Column(t.ListView1, 1))
-                    Hands(Sub() Ui.Click(t.LinkLabel3))
+                    Ui.Desktop(Sub() Ui.Click(t.LinkLabel3))
                     t.ListView1.Items(0).Checked = True
                     t.Button2.PerformClick()
                     Assert.Equal({"020-Rx_tg_" & Today.ToString("yyyy-MM-dd") & "_Refill pills.xml"}, done())
-                    Hands(Sub() Ui.Click(t.LinkLabel6))
+                    Ui.Desktop(Sub() Ui.Click(t.LinkLabel6))
                     t.ListView1.Items(0).Checked = True
                     d.Answer("MsgBox", Sub(m) Dialogs.Press(m, "Yes"))
                     t.Button4.PerformClick()
@@ -457,8 +449,8 @@ Public Class DataAppTests
                         list.SetItemChecked(list.Items.IndexOf("Ann Jan Cough.xml"), True)
                         w.ComboBox1.SelectedItem = "120-Referrals"
                         w.Button3.PerformClick()
-                        Hands(Sub() w.Button5.PerformClick())
-                        Hands(Sub() w.Button6.PerformClick())
+                        Ui.Desktop(Sub() w.Button5.PerformClick())
+                        Ui.Desktop(Sub() w.Button6.PerformClick())
                         w.ComboBox2.Text = "110-Misc"
                         d.Answer("MsgBox", Sub(m) Dialogs.Press(m, "OK"))
                         d.Answer("MsgBox")

@@ -58,10 +58,7 @@ Public Class OtherAppsTests
     ''' <summary>Clicks a print link; the list goes to a temporary .txt file handed to the desktop (which fails under Mono). Returns the file's text.</summary>
     Private Shared Function Printed(ByVal link As LinkLabel) As String
         Dim before = Directory.GetFiles(Path.GetTempPath(), "tmp*.txt")
-        Try
-            Ui.Click(link)
-        Catch ex As Reflection.TargetInvocationException When TypeOf ex.InnerException Is ComponentModel.Win32Exception
-        End Try
+        Ui.Desktop(Sub() Ui.Click(link))
         Dim file = Directory.GetFiles(Path.GetTempPath(), "tmp*.txt").Except(before).Single()
         Printed = IO.File.ReadAllText(file)
         IO.File.Delete(file)

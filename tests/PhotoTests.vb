@@ -1,4 +1,3 @@
-Imports System.ComponentModel
 Imports System.Drawing.Imaging
 
 Public Class PhotoTests
@@ -256,10 +255,7 @@ Public Class PhotoTests
                     r.TextBox1.Text = "Second"
                     r.Button1.PerformClick()
                     d.Answer("msg_show")
-                    Try
-                        r.Button2.PerformClick()
-                    Catch ex As Win32Exception
-                    End Try
+                    Ui.Desktop(Sub() r.Button2.PerformClick())
                 End Sub)).photo_data_dir
                 Dim page = File.ReadAllText(data & "photobook.html")
                 Dim cells = Text.RegularExpressions.Regex.Matches(page, "<img src=""file:///[^""]*/([^/""]+)""[^>]*><br>(.*?)</td>")
@@ -351,10 +347,7 @@ Public Class PhotoTests
                             ticked = CType(f, msg_show).CheckBox1.Checked
                             Dialogs.Press(f, "Ok")
                         End Sub)
-                        Try
-                            r.Button2.PerformClick()
-                        Catch ex As Win32Exception
-                        End Try
+                        Ui.Desktop(Sub() r.Button2.PerformClick())
                     End Sub)
                 End Sub)
                 Assert.Equal(1, d.Seen.Where(Function(s) s.StartsWith("msg_show: PhotoBook created.")).Count)

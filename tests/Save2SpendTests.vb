@@ -69,10 +69,7 @@ Public Class Save2SpendTests
 
     ''' <summary>A print writes its page, then hands it to Process.Start, which fails under Mono.</summary>
     Private Shared Function Print(ByVal link As LinkLabel, ByVal page As String) As String
-        Try
-            Ui.Click(link)
-        Catch ex As Exception When TypeOf ex.GetBaseException() Is System.ComponentModel.Win32Exception
-        End Try
+        Ui.Desktop(Sub() Ui.Click(link))
         Return File.ReadAllText(page)
     End Function
 

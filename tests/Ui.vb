@@ -60,6 +60,14 @@ Public Module Ui
         Next
     End Sub
 
+    ''' <summary>Runs a job that ends by handing its file or address to the desktop (Process.Start), which fails under Mono.</summary>
+    Public Sub Desktop(ByVal job As Action)
+        Try
+            job()
+        Catch ex As Exception When TypeOf ex.GetBaseException() Is ComponentModel.Win32Exception
+        End Try
+    End Sub
+
     ''' <summary>Sends a click to a control as the user's click does.</summary>
     Public Sub Click(ByVal c As Control)
         If TypeOf c Is Button Then
