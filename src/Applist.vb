@@ -98,8 +98,8 @@ Partial Public Class Applist
         If IO.File.Exists(dirv3 & "key/pwd.txt") Then
             check_pass()
             If continue_status = False Then
-                Me.Close()
-                Application.Exit()
+                BeginInvoke(New MethodInvoker(AddressOf Me.Close))
+                Exit Sub
             End If
         Else
             MsgBox("For security reasons, you have to create a password (will be used for encryption and access), Click Ok to continue")

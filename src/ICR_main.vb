@@ -52,6 +52,7 @@ Public Class ICR_main
         'IntelliMATCH: compare the selected resume with the job description
         intelli = True
         ICR_enterResume.ShowDialog()
+        load_resumes()
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked

@@ -74,6 +74,7 @@ Public Class S2S_main
 
         ' Setting each SelectedItem raises SelectedIndexChanged. The handlers reload only once
         ' both boxes hold a value, so the second assignment triggers a full reload.
+        ComboBox2.SelectedIndex = -1
         ComboBox1.SelectedItem = (Now.Month.ToString)
         ComboBox2.SelectedItem = (Now.Year.ToString)
         Call load_top_bar()

@@ -47,6 +47,7 @@ Partial Public Class T2M_main
             'This is the first time this App is run.
             'we will give the user a chance to create a member profile
             T2M_new_members.ShowDialog()
+            first_time_install = False
         End If
         load_buttons()
         'show upcoming events.

@@ -406,7 +406,7 @@ Partial Public Class dts1
             MsgBox("Please check at least 1 item from the list below and try again.", MsgBoxStyle.OkOnly, app_folder)
         End If
     End Sub
-    Private Sub ButtonCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel9.Click
+    Private Sub ButtonCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel9.LinkClicked
         'This is a reading mode help (without scrolling)
 
         Dim str As String = ""

@@ -249,7 +249,7 @@ Partial Public Class dts1
     Private Sub ButtonWorkflow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         workflow.ShowDialog()
     End Sub
-    Private Sub ButtonToDo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel2.Click
+    Private Sub ButtonToDo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel2.LinkClicked
         todo.ShowDialog()
     End Sub
 

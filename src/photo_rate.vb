@@ -360,7 +360,7 @@ Public Class photo_rate
                         width = 450
                     End If
 
-                    realwrite.WriteLine("<td valign=top width=450> <img src=""file:///" & filestest(i).FullName & """ width=" & width & """ height=" & height & " ><br>" & capt & "</td>")
+                    realwrite.WriteLine("<td valign=top width=450> <img src=""file:///" & filestest(i).FullName & """ width=" & width & " height=" & height & " ><br>" & capt & "</td>")
                     If i < filestest.Count - 1 Then
                         capt = ""
                         capt = read_file(filestest(i + 1).DirectoryName & "\captions\" & filestest(i + 1).Name.Substring(0, filestest(i + 1).Name.IndexOf(filestest(i + 1).Extension)) & ".txt", 1)
@@ -372,7 +372,7 @@ Public Class photo_rate
                             height = (450 * img1.Height) / img1.Width
                             width = 450
                         End If
-                        realwrite.WriteLine("<td valign=top width=450><img src=""file:///" & filestest(i + 1).FullName & """ width=" & width & """ height=" & height & " ><br>" & capt & "</td>")
+                        realwrite.WriteLine("<td valign=top width=450><img src=""file:///" & filestest(i + 1).FullName & """ width=" & width & " height=" & height & " ><br>" & capt & "</td>")
                     End If
                     realwrite.Write("</tr>")
                 Next

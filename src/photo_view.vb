@@ -84,7 +84,7 @@ Public Class photo_view
 
         Dim flink = New LinkLabel
         flink.ForeColor = Color.DarkMagenta
-        AddHandler flink.LinkClicked, AddressOf flink_LinkClicked
+        AddHandler flink.LinkClicked, AddressOf flink2_LinkClicked
         ' The full year folder path is carried in the link so the click handler can work out the
         ' tag and year.
         flink.Links(0).LinkData = dir1 & tag_name & "\" & yr

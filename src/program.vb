@@ -304,7 +304,7 @@ Partial Public Class dts1
         End If
     End Sub
 
-    Private Sub LL1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel1.Click
+    Private Sub LL1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel1.LinkClicked
         workflow.ShowDialog()
     End Sub
 
@@ -378,7 +378,7 @@ Partial Public Class dts1
         End If
     End Sub
 
-    Private Sub Buttonback_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LinkLabel8.Click
+    Private Sub Buttonback_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LinkLabel8.LinkClicked
         Me.Close()
     End Sub
 

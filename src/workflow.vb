@@ -12,7 +12,7 @@ Public Class workflow
         Me.Text = dts.LabelApp.Text + " - Folders / Workflow Management"
 
         list_stages()
-        ' list_stages always creates 000-Unassigned.xml, so the list has at least one item and
+        ' list_stages always creates 00-Unassigned.xml, so the list has at least one item and
         ' index 0 cannot be out of range.
         ComboBox1.SelectedItem = ComboBox1.Items(0)
         fill_checklistboxes()
@@ -77,9 +77,9 @@ Public Class workflow
             Dim dir2 As New IO.DirectoryInfo(dts.subdir)
             Dim files2() As IO.FileInfo
 
-            'ensures that the 000-Unassigned doesn't check for _tg_ to avoid not catching loose files that are not tagged
-            If files(x).Name.Substring(0, files(x).Name.IndexOf(".xml")) = "000-Unassigned" Then
-                ' 000-Unassigned lists every file in the records folder and keeps only those
+            'ensures that the 00-Unassigned doesn't check for _tg_ to avoid not catching loose files that are not tagged
+            If files(x).Name.Substring(0, files(x).Name.IndexOf(".xml")) = "00-Unassigned" Then
+                ' 00-Unassigned lists every file in the records folder and keeps only those
                 ' without "_tg_" below. Tagged files belong to other stages.
                 files2 = dir2.GetFiles("**.*")
             Else
@@ -90,8 +90,8 @@ Public Class workflow
             ' Tagged stages show the name without its prefix. "Review_tg_report.xml" appears as
             ' "report.xml", and the +4 skips the length of "_tg_".
             For Each f In files2
-                If files(x).Name.Substring(0, files(x).Name.IndexOf(".xml")) = "000-Unassigned" Then
-                    'if loose files in the 000-Unassigned folder.
+                If files(x).Name.Substring(0, files(x).Name.IndexOf(".xml")) = "00-Unassigned" Then
+                    'if loose files in the 00-Unassigned folder.
                     If f.Name.IndexOf("_tg_") = -1 Then
                         CheckedListBox1.Items.Add(f.Name)
                     End If
@@ -105,17 +105,17 @@ Public Class workflow
     End Sub
 
     ''' <summary>
-    ''' This refills both combo boxes from the stage files and makes sure 000-Unassigned always
+    ''' This refills both combo boxes from the stage files and makes sure 00-Unassigned always
     ''' exists.
     ''' </summary>
     Private Sub list_stages()
         If Not IO.Directory.Exists(dts.subdirkey + "stages/") Then
             IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
         End If
-        If Not IO.File.Exists(dts.subdirkey + "stages/" + "000-Unassigned.xml") Then
+        If Not IO.File.Exists(dts.subdirkey + "stages/" + "00-Unassigned.xml") Then
             ' The stage file is only a marker. The shown code reads its name and never its
             ' content, so an empty file is enough.
-            Dim xmlDocwriter = New System.Xml.XmlTextWriter(dts.subdirkey + "stages/" + "000-Unassigned.xml", Nothing)
+            Dim xmlDocwriter = New System.Xml.XmlTextWriter(dts.subdirkey + "stages/" + "00-Unassigned.xml", Nothing)
             xmlDocwriter.Close()
         End If
         Dim dir As New IO.DirectoryInfo(dts.subdirkey + "stages/")
@@ -162,7 +162,7 @@ Public Class workflow
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         If ComboBox2.Text > "" Then
             'delete a workflow stage folder
-            If ComboBox2.Text <> "000-Unassigned" Then
+            If ComboBox2.Text <> "00-Unassigned" Then
                 If IO.File.Exists(dts.subdirkey + "stages/" + ComboBox2.Text + ".xml") Then
                     Dim dir As New IO.DirectoryInfo(dts.subdir)
                     Dim files() As IO.FileInfo
@@ -186,7 +186,7 @@ Public Class workflow
                     MsgBox("This Workflow stage doesn't exist.")
                 End If
             Else
-                MsgBox("000-Unassigned Stage cannot be deleted")
+                MsgBox("00-Unassigned Stage cannot be deleted")
             End If
         Else
             MsgBox("Field cannot be blank")
@@ -221,17 +221,17 @@ Public Class workflow
                         Dim new_file As String
                         Dim old_file As String
 
-                        ' There are four naming cases. Moving "a.xml" from 000-Unassigned to
+                        ' There are four naming cases. Moving "a.xml" from 00-Unassigned to
                         ' "Review" gives "Review_tg_a.xml". Moving it from "Review" back to
-                        ' 000-Unassigned turns "Review_tg_a.xml" into "a.xml". Moving between two
+                        ' 00-Unassigned turns "Review_tg_a.xml" into "a.xml". Moving between two
                         ' tagged stages swaps the prefix. Unassigned to Unassigned keeps the name.
-                        If files(x).Name.Substring(0, files(x).Name.IndexOf(".xml")) = "000-Unassigned" And ComboBox1.SelectedItem.ToString = "000-Unassigned" Then
+                        If files(x).Name.Substring(0, files(x).Name.IndexOf(".xml")) = "00-Unassigned" And ComboBox1.SelectedItem.ToString = "00-Unassigned" Then
                             new_file = CheckedListBox1.CheckedItems(y).ToString
                             old_file = CheckedListBox1.CheckedItems(y).ToString
-                        ElseIf files(x).Name.Substring(0, files(x).Name.IndexOf(".xml")) = "000-Unassigned" Then
+                        ElseIf files(x).Name.Substring(0, files(x).Name.IndexOf(".xml")) = "00-Unassigned" Then
                             new_file = ComboBox1.SelectedItem.ToString + "_tg_" + CheckedListBox1.CheckedItems(y).ToString
                             old_file = CheckedListBox1.CheckedItems(y).ToString
-                        ElseIf ComboBox1.SelectedItem.ToString = "000-Unassigned" Then
+                        ElseIf ComboBox1.SelectedItem.ToString = "00-Unassigned" Then
                             new_file = CheckedListBox1.CheckedItems(y).ToString
                             old_file = CheckedListBox1.Name + "_tg_" + CheckedListBox1.CheckedItems(y).ToString
                         Else
@@ -349,7 +349,7 @@ Public Class workflow
                     ' This rebuilds the file name on disk. Unassigned items already hold the full
                     ' name, while the other stages need their own name and "_tg_" put back in
                     ' front.
-                    If files(x).Name.Substring(0, files(x).Name.IndexOf(".xml")) = "000-Unassigned" Then
+                    If files(x).Name.Substring(0, files(x).Name.IndexOf(".xml")) = "00-Unassigned" Then
                         func_filename = CheckedListBox1.Items(jj).ToString
                     Else
                         func_filename = CheckedListBox1.Name + "_tg_" + CheckedListBox1.Items(jj).ToString

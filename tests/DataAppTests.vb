@@ -445,30 +445,35 @@ Public Class DataAppTests
                         w.ComboBox2.Text = "120-Referrals"
                         d.Answer("MsgBox")
                         w.Button1.PerformClick()
-                        Dim list = Dialogs.All(Of CheckedListBox)(w).First(Function(c) c.Name = "020-Rx")
-                        list.SetItemChecked(list.Items.IndexOf("Ann Jan Cough.xml"), True)
-                        w.ComboBox1.SelectedItem = "120-Referrals"
-                        w.Button3.PerformClick()
+                        Dim move = Sub(from As String, target As String)
+                                       Dim list = Dialogs.All(Of CheckedListBox)(w).First(Function(c) c.Name = from)
+                                       list.SetItemChecked(list.Items.IndexOf("Ann Jan Cough.xml"), True)
+                                       w.ComboBox1.SelectedItem = target
+                                       w.Button3.PerformClick()
+                                   End Sub
+                        move("020-Rx", "000-Unassigned")
+                        Assert.True(File.Exists(dts.subdir & "000-Unassigned_tg_Ann Jan Cough.xml"))
+                        move("000-Unassigned", "00-Unassigned")
+                        move("00-Unassigned", "120-Referrals")
                         Ui.Desktop(Sub() w.Button5.PerformClick())
                         Ui.Desktop(Sub() w.Button6.PerformClick())
                         w.ComboBox2.Text = "110-Misc"
                         d.Answer("MsgBox", Sub(m) Dialogs.Press(m, "OK"))
                         d.Answer("MsgBox")
                         w.Button2.PerformClick()
-                        w.ComboBox2.Text = "000-Unassigned"
+                        w.ComboBox2.Text = "00-Unassigned"
                         d.Answer("MsgBox")
                         w.Button2.PerformClick()
                         Ui.Click(w.LinkLabel1)
                     End Sub)
                 End Sub))
                 Assert.Empty(d.Failures)
-                Assert.Equal({"Stage Added", "Delete Stage? Ok to delete.", "Stage Deleted", "000-Unassigned Stage cannot be deleted"}, d.Seen.Skip(d.Seen.Count - 4))
+                Assert.Equal({"Stage Added", "Delete Stage? Ok to delete.", "Stage Deleted", "00-Unassigned Stage cannot be deleted"}, d.Seen.Skip(d.Seen.Count - 4))
                 Assert.True(File.Exists(dts.subdir & moved))
                 Assert.True(File.Exists(dts.subdir & "enc/" & moved))
                 Assert.False(File.Exists(dts.subdir & Rec))
                 Assert.Contains("120-Referrals", stages())
                 Assert.DoesNotContain("110-Misc", stages())
-                Assert.DoesNotContain("00-Unassigned", stages())
                 Assert.Contains("120-Referrals" & Environment.NewLine & "   Ann Jan Cough" & Environment.NewLine, Printed("Print_Workflow_Summary.txt"))
                 Assert.Contains("Patient Name: Ann", Printed("Print_Workflow_Details.txt"))
             End Using
@@ -502,7 +507,8 @@ Public Class DataAppTests
                 Dim open As Boolean = True
                 OpenApp(d, Sub(g)
                     InRecords(d, g, "020-Rx", Sub(r)
-                        Ui.Click(r.LinkLabel8)
+                        ' Enter on the focused link raises LinkClicked alone.
+                        Protected_(r.LinkLabel8, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(r.LinkLabel8.Links(0)))
                         open = r.Visible
                     End Sub)
                     Assert.True(g.Visible)

@@ -77,6 +77,10 @@ Public Class OtherAppsTests
                        Assert.Equal(5, names.Count)
                        Assert.Equal("Ann Lee", names(0))
                        Assert.True(Directory.Exists(Forms.Applist.dir & "Team2Manage/data/Ann Lee"))
+                       ' Reopened in the same session, it asks for members no more.
+                       Open(d, Forms.Applist.Button45, "T2M_main", Sub(f) names = Nothing)
+                       Assert.Empty(d.Failures)
+                       Assert.Null(names)
                    End Using
                End Sub)
     End Sub
@@ -281,9 +285,13 @@ Public Class OtherAppsTests
                                                                 Dim r = CType(x, ICR_enterResume)
                                                                 found = String.Join(",", r.ListBox1.Items.Cast(Of String)()).ToUpper()
                                                                 missing = String.Join(",", r.ListBox2.Items.Cast(Of String)())
+                                                                r.ComboBox1.Text = "Dev Java"
+                                                                r.Button1.PerformClick()
                                                                 r.Close()
                                                             End Sub)
+                                d.Answer("MsgBox")
                                 Ui.Click(m.Button2)
+                                Assert.Equal({"Dev", "Dev Java"}, m.ListBox1.Items.Cast(Of String)().OrderBy(Function(s) s))
                             End Sub)
                        Assert.Empty(d.Failures)
                        Assert.Equal("DEVELOPER,JAVA,TEAM", found)

@@ -214,20 +214,23 @@ Public Class PhotoTests
         Ui.Run(Sub()
             Using d As New Dialogs
                 Dim name As String = Nothing, labels As New List(Of String)
-                Dim data = Organizer(d, Sub(v) ViewYear(d, v, "Trips", y - 1, Sub(r)
-                    name = Path.GetFileNameWithoutExtension(r.PictureBox1.ImageLocation)
-                    r.TextBox1.Text = "Grandma"
-                    r.Button1.PerformClick()
-                    r.Button4.PerformClick()
-                    Assert.Equal("000-Recycle Bin", r.ComboBox3.SelectedItem)
-                    r.ComboBox3.SelectedItem = "Birthday Photos"
-                    r.Button9.PerformClick()
-                    labels.Add(r.Label7.Text)
-                    r.ComboBox3.SelectedItem = "000-Recycle Bin"
-                    r.Button8.PerformClick()
-                    labels.Add(r.Label7.Text)
-                    Assert.Equal(2, r.ComboBox1.SelectedItem)
-                End Sub)).photo_data_dir
+                Dim data = Organizer(d, Sub(v)
+                    ViewYear(d, v, "Trips", y - 1, Sub(r)
+                        name = Path.GetFileNameWithoutExtension(r.PictureBox1.ImageLocation)
+                        r.TextBox1.Text = "Grandma"
+                        r.Button1.PerformClick()
+                        r.Button4.PerformClick()
+                        Assert.Equal("000-Recycle Bin", r.ComboBox3.SelectedItem)
+                        r.ComboBox3.SelectedItem = "Birthday Photos"
+                        r.Button9.PerformClick()
+                        labels.Add(r.Label7.Text)
+                        r.ComboBox3.SelectedItem = "000-Recycle Bin"
+                        r.Button8.PerformClick()
+                        labels.Add(r.Label7.Text)
+                        Assert.Equal(2, r.ComboBox1.SelectedItem)
+                    End Sub)
+                    Assert.Equal("2 Photos", Cell(v, "Trips", y - 1).Text)
+                End Sub).photo_data_dir
                 Dim trips = data & "Trips/" & (y - 1) & "/"
                 Assert.Equal({"Copied", "Moved"}, labels)
                 Assert.Equal(2, Files(trips).Length)
@@ -260,6 +263,7 @@ Public Class PhotoTests
                 Dim page = File.ReadAllText(data & "photobook.html")
                 Dim cells = Text.RegularExpressions.Regex.Matches(page, "<img src=""file:///[^""]*/([^/""]+)""[^>]*><br>(.*?)</td>")
                 Assert.Equal(3, Text.RegularExpressions.Regex.Matches(page, "<img ").Count)
+                Assert.DoesNotContain(""" height=", page)
                 Dim captions = cells.Cast(Of Text.RegularExpressions.Match)().ToDictionary(Function(m) m.Groups(1).Value, Function(m) m.Groups(2).Value)
                 Assert.Equal("First<br>line two", captions(names(0)))
                 Assert.Equal("Second", captions(names(1)))

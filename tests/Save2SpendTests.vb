@@ -2,7 +2,7 @@
 Public Class Save2SpendTests
 
     ''' <summary>Opens Save2Spend on a first start: the new month asks for income 3000, then the budget screen runs inBudget and the main screen inMain.</summary>
-    Private Shared Sub Open(ByVal d As Dialogs, ByVal inMain As Action(Of S2S_main), Optional ByVal inBudget As Action(Of S2s_allocate) = Nothing)
+    Private Shared Function Open(ByVal d As Dialogs, ByVal inMain As Action(Of S2S_main), Optional ByVal inBudget As Action(Of S2s_allocate) = Nothing) As Applist
         Dim app = FirstStart(d, "abc12")
         d.Answer("maxlimit")
         d.Answer("new_month1", Sub(f) NewMonth(f, "3000"))
@@ -14,7 +14,8 @@ Public Class Save2SpendTests
                                              End Sub)
                     End Sub)
         Ui.Click(app.Button44)
-    End Sub
+        Return app
+    End Function
 
     Private Shared Sub NewMonth(ByVal f As Form, ByVal income As String)
         CType(f, S2S_new_month1).TextBox3.Text = income
@@ -235,13 +236,20 @@ Public Class Save2SpendTests
     Public Sub S7_switching_month_opens_that_month_and_asks_once_for_a_new_one()
         Ui.Run(Sub()
                    Using d As New Dialogs
-                       Open(d, Sub(m)
+                       Dim app = Open(d, Sub(m)
                                    Switch(d, m, "11", "2030", "1000")
                                    Assert.Equal({"203011", "1,000"}, {m.this_month, m.Labeli.Text})
-                                   m.ComboBox1.SelectedItem = Now.Month.ToString
                                    m.ComboBox2.SelectedItem = Now.Year.ToString
+                                   m.ComboBox1.SelectedItem = Now.Month.ToString
                                    Assert.Equal({Now.Year & Now.Month, "3,000"}, {m.this_month, m.Labeli.Text})
+                                   m.ComboBox1.SelectedItem = "11"
+                                   m.ComboBox2.SelectedItem = "2030"
                                End Sub)
+                       ' Reopened after leaving on 11/2030, it opens on this month without asking.
+                       d.Answer("maxlimit")
+                       d.Answer("S2S_main")
+                       Ui.Click(app.Button44)
+                       Assert.Equal(Now.Year & Now.Month, Forms.S2S_main.this_month)
                        Assert.Contains("new_month1: Start creating a BUDGET for this month | Note:- Please enter approximate numbers above, you can update them later. | Take-home Income this month: | Budget for month: 11/2030", d.Seen)
                        Assert.Empty(d.Failures)
                    End Using

@@ -121,11 +121,7 @@ Friend Module Program
 
     Public Function Start() As Applist
         Dim app = Forms.Applist
-        Try
-            app.Show()
-        Catch ex As ObjectDisposedException
-            ' The launcher closed itself while loading (a refused password).
-        End Try
+        app.Show()
         Application.DoEvents()
         Return app
     End Function
