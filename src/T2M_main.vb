@@ -550,4 +550,15 @@ Partial Public Class T2M_main
             Return str
         End If
     End Function
+
+    Public Function read_member_file(ByVal name As String) As String
+        'the decrypted text of a file in the member folder (subdir), or "" when it is not there
+        If Not File.Exists(data_dir & subdir & name) Then Return ""
+        Return dts.SymmetricDecryption(File.ReadAllText(data_dir & subdir & name))
+    End Function
+
+    Public Sub save_member_file(ByVal name As String, ByVal text As String)
+        'writes text encrypted to a file in the member folder, replacing it
+        File.WriteAllText(data_dir & subdir & name, SymmetricEncryption(text))
+    End Sub
 End Class

@@ -20,11 +20,7 @@ Public Class T2M_manage_members
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
         'show the chosen entry decrypted
         If ListBox1.SelectedIndex > -1 Then
-            Dim fs As New FileStream(T2M_main.data_dir & T2M_main.subdir & ListBox1.SelectedItem, FileMode.Open, FileAccess.Read)
-            Dim sr As New StreamReader(fs)
-            TextBox1.Text = dts.SymmetricDecryption(sr.ReadToEnd())
-            sr.Close()
-            fs.Close()
+            TextBox1.Text = T2M_main.read_member_file(ListBox1.SelectedItem)
         End If
     End Sub
 

@@ -1,26 +1,14 @@
-Imports System.IO
 Public Class T2M_see_comments
 
     Private Sub T2M_see_comments_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'show the saved performance comments of the member (T2M_main.subdir is the member folder followed by "/")
         Label1.Text = "Performance comments for " & Replace(T2M_main.subdir, "/", "")
-        TextBox1.Text = ""
-        If File.Exists(T2M_main.data_dir & T2M_main.subdir & "comments.txt") Then
-            Dim fs As New FileStream(T2M_main.data_dir & T2M_main.subdir & "comments.txt", FileMode.Open, FileAccess.Read)
-            Dim sr As New StreamReader(fs)
-            TextBox1.Text = dts.SymmetricDecryption(sr.ReadToEnd())
-            sr.Close()
-            fs.Close()
-        End If
+        TextBox1.Text = T2M_main.read_member_file("comments.txt")
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         'save the comments encrypted
-        Dim fs As New FileStream(T2M_main.data_dir & T2M_main.subdir & "comments.txt", FileMode.Create, FileAccess.Write)
-        Dim sw As New StreamWriter(fs)
-        sw.Write(T2M_main.SymmetricEncryption(TextBox1.Text))
-        sw.Close()
-        fs.Close()
+        T2M_main.save_member_file("comments.txt", TextBox1.Text)
 
         MsgBox("Comments saved")
     End Sub
