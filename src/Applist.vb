@@ -211,10 +211,9 @@ Partial Public Class Applist
         If Not IO.Directory.Exists(main_dir) Then IO.Directory.CreateDirectory(main_dir)
         If Not IO.Directory.Exists(photo_dir) Then IO.Directory.CreateDirectory(photo_dir)
         subs.cd(photo_dir & "key/")
-        ' photo_first_time is True only when the data folder is created on this click. That way
-        ' the folder picker appears once, on the first unlocked open.
+        ' photo_first_time is True while the data folder does not exist yet. It is created with
+        ' the folder picker, so the picker appears once, on the first unlocked open.
         If Not (IO.Directory.Exists(photo_data_dir)) Then
-            IO.Directory.CreateDirectory(photo_data_dir)
             photo_first_time = True
         Else
             photo_first_time = False
@@ -231,10 +230,10 @@ Partial Public Class Applist
         End If
 
         If valid_key = True Then
-            ' The folder picker is shown only after the key or trial check passes. On a first
-            ' click that fails, photo_first_time has already gone back to False by the next click,
-            ' because the folder now exists.
+            ' The folder picker is shown only after the key or trial check passes. A first click
+            ' that fails leaves the data folder uncreated, so the next unlocked click still asks.
             If photo_first_time = True Then
+                IO.Directory.CreateDirectory(photo_data_dir)
                 photo_folder.ShowDialog()
             End If
             photo_view.ShowDialog()

@@ -30,82 +30,82 @@ Partial Class Applist_buttons
                     ' For example, "090-Lab and Xray.xml" comes before "100-Physical Therapy.xml"
                     ' because "0" is less than "1" at the first character. Unpadded, "90-" would
                     ' come after "100-". New stages need a three-digit prefix to keep their place.
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Doctors Visits.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Rx.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Dentist Visits.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Eye Exams.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Hospital Visits.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Surgeries.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/070-Insurance Info.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/080-Out of Pocket.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/090-Lab and Xray.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/100-Physical Therapy.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Doctors Visits.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Rx.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Dentist Visits.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Eye Exams.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Hospital Visits.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Surgeries.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/070-Insurance Info.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/080-Out of Pocket.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/090-Lab and Xray.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/100-Physical Therapy.xml").Close()
                     ' "110-Misc.xml" closes every category's set. No other stage in any branch has
                     ' a prefix above 100, so Misc always comes after the numbered stages.
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Home Repair"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Plumbing.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Heating.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Air Conditioning.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Garage Doors.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Yard.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Deck.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/070-Building.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/080-Appliances.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/090-Insurance.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/100-Mortgage and Bills.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Plumbing.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Heating.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Air Conditioning.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Garage Doors.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Yard.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Deck.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/070-Building.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/080-Appliances.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/090-Insurance.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/100-Mortgage and Bills.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Car Servicing"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Oil Changes.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Servicing.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Tires.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Inspections.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Mileage.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Car Tax.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/070-Insurance Info.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Oil Changes.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Servicing.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Tires.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Inspections.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Mileage.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Car Tax.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/070-Insurance Info.xml").Close()
                     ' Prefixes need not be contiguous. This set stops at 070 and still places Misc
                     ' at 110, so stages can be added in the gap without renumbering Misc.
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Travel Records"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Domestic.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-International.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Air Travel.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Road Travel.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Cruises.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Man Made places.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/070-Natural Sceneries.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/080-Costs.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/090-Travel Documents.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/100-Important Photos.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Domestic.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-International.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Air Travel.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Road Travel.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Cruises.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Man Made places.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/070-Natural Sceneries.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/080-Costs.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/090-Travel Documents.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/100-Important Photos.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Book Reading"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Favorite Books.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Fiction.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Non Fiction.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Favorite Quotes.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-History.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-AutoBiographies.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/070-Education.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/080-Technical.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/090-Leisure.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/100-CookBooks.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Favorite Books.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Fiction.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Non Fiction.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Favorite Quotes.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-History.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-AutoBiographies.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/070-Education.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/080-Technical.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/090-Leisure.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/100-CookBooks.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Passwords Storage"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
@@ -113,154 +113,154 @@ Partial Class Applist_buttons
 
                     ' Only four named stages here; the prefixes from 050 to 100 are left unused
                     ' before Misc.
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Email Accounts.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Financial Accounts.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Business Accounts.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Shopping Accounts.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Email Accounts.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Financial Accounts.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Business Accounts.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Shopping Accounts.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Stocks"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Already Invested.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Great leads.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Potential to invest.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Invest this week.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Research Later.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Already Invested.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Great leads.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Potential to invest.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Invest this week.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Research Later.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Student Coursework"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Due this week.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Due this month.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Work needed.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Satisfactory results.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Due this week.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Due this month.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Work needed.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Satisfactory results.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Allergies"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Recurring.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Seasonal.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Suspected.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Analysis required.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Recurring.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Seasonal.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Suspected.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Analysis required.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Friends Addresses"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Close friends.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Acquaintances.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Business friends.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-School friends.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Family friends.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Close friends.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Acquaintances.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Business friends.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-School friends.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Family friends.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Shopping Lists"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Groceries.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Books.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Big Items.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Electronics.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Gifts.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Groceries.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Books.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Big Items.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Electronics.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Gifts.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Outstanding Debt"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Home.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Auto.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Credit Cards.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Healthcare.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Student Loans.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Business Debt.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/070-Short term debt.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/080-Long term debt.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Home.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Auto.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Credit Cards.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Healthcare.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Student Loans.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Business Debt.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/070-Short term debt.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/080-Long term debt.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Weight and Exercise"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Holiday Season.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Weekday Exercise.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Weekend Exercise.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Gym Exercise.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Outdoor Exercise.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Sports.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/070-Long term weight.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/080-Last year weight.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Holiday Season.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Weekday Exercise.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Weekend Exercise.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Gym Exercise.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Outdoor Exercise.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Sports.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/070-Long term weight.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/080-Last year weight.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Kids Activities"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-School Work.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Home Work.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-School sports.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Home sports.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Exercise time.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-TV time.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/070-Sports leagues.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/080-Car pools.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-School Work.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Home Work.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-School sports.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Home sports.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Exercise time.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-TV time.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/070-Sports leagues.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/080-Car pools.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Jobs"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Jobs near home.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Jobs with long commute.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Good salary jobs.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Jobs with large companies.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Startup jobs.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-To apply this week.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/070-Already applied.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/080-Positive feedback.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/090-Negative feedback.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/100-Job offers.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Jobs near home.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Jobs with long commute.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Good salary jobs.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Jobs with large companies.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Startup jobs.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-To apply this week.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/070-Already applied.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/080-Positive feedback.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/090-Negative feedback.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/100-Job offers.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Retirement Accounts"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-401Ks.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Pensions.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-IRAs.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-ROTH IRAs.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Mutual funds.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Bank accounts.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/070-Home Equity.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/080-Real Estate.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/090-Social Security.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/100-Other income.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-401Ks.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Pensions.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-IRAs.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-ROTH IRAs.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Mutual funds.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Bank accounts.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/070-Home Equity.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/080-Real Estate.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/090-Social Security.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/100-Other income.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Personal Address History"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Current Address.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Current City.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Last 10 years.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Over 10 years.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Important event addresses.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Spouse addresses.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/070-Kids addresses.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/080-Parents addresses.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/090-Friends addresses.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Current Address.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Current City.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Last 10 years.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Over 10 years.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Important event addresses.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Spouse addresses.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/070-Kids addresses.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/080-Parents addresses.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/090-Friends addresses.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
 
             ' Sales pipeline stages, numbered in the order a lead moves through them, from first
@@ -269,86 +269,86 @@ Partial Class Applist_buttons
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-New Leads.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Contact Established.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Close in 6 months.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Bid Due.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Proposal Submitted.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Bid Won.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/070-Followup Needed.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-New Leads.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Contact Established.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Close in 6 months.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Bid Due.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Proposal Submitted.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Bid Won.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/070-Followup Needed.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Marketing Events"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Events being planned.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Funding allocated.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-In Progress.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Event Completed.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Results Evaluation.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Lessons Learned.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/070-Followup.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Events being planned.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Funding allocated.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-In Progress.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Event Completed.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Results Evaluation.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Lessons Learned.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/070-Followup.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Weekly Tasks"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-High priority tasks.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Medium priority tasks.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Resume worthy tasks.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Yearly review reminders.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Team tasks.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-External tasks.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/070-Special Awards tasks.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/080-Training tasks.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/090-Special tasks.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/100-Personal tasks.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-High priority tasks.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Medium priority tasks.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Resume worthy tasks.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Yearly review reminders.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Team tasks.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-External tasks.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/070-Special Awards tasks.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/080-Training tasks.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/090-Special tasks.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/100-Personal tasks.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Executive Info Records"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-High priority Info.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Medium priority Info.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Current year records.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Historical records.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Team personal info.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Reliable direct reports.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/070-Tech experts.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/080-Financial experts.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/090-Special Goto people.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/100-Strategy Information.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-High priority Info.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Medium priority Info.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Current year records.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Historical records.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Team personal info.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Reliable direct reports.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/070-Tech experts.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/080-Financial experts.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/090-Special Goto people.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/100-Strategy Information.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Email Templates"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Thank You Notes.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Introduction.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Touch base.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Birthday wishes.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Other wishes.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Thank You Notes.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Introduction.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Touch base.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Birthday wishes.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Other wishes.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Journalist Info Mgmt"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Confirmed Great Story.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-To research more.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Read this great article.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Backpocket stories.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Ready for Publishing.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Share with Peers.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/070-Final Editing.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/080-Review this week.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/090-Review this month.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/100-Completed and Published.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Confirmed Great Story.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-To research more.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Read this great article.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Backpocket stories.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Ready for Publishing.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Share with Peers.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/070-Final Editing.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/080-Review this week.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/090-Review this month.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/100-Completed and Published.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             ' Each sports category from here to "Other sports" creates the same seven stage files.
             ' Every branch keeps its own copy of the list, so a change made to one sport does not
@@ -357,97 +357,97 @@ Partial Class Applist_buttons
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Current year.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Previous years.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-High priority.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Medium priority.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Personal favourites.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Small talk information.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Current year.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Previous years.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-High priority.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Medium priority.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Personal favourites.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Small talk information.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Basketball data"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Current year.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Previous years.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-High priority.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Medium priority.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Personal favourites.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Small talk information.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Current year.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Previous years.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-High priority.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Medium priority.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Personal favourites.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Small talk information.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Baseball data"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Current year.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Previous years.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-High priority.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Medium priority.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Personal favourites.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Small talk information.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Current year.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Previous years.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-High priority.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Medium priority.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Personal favourites.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Small talk information.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Hockey data"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Current year.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Previous years.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-High priority.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Medium priority.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Personal favourites.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Small talk information.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Current year.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Previous years.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-High priority.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Medium priority.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Personal favourites.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Small talk information.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Soccer data"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Current year.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Previous years.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-High priority.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Medium priority.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Personal favourites.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Small talk information.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Current year.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Previous years.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-High priority.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Medium priority.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Personal favourites.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Small talk information.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Cricket data"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Current year.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Previous years.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-High priority.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Medium priority.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Personal favourites.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Small talk information.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Current year.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Previous years.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-High priority.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Medium priority.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Personal favourites.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Small talk information.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Golf data"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Current year.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Previous years.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-High priority.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Medium priority.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Personal favourites.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Small talk information.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Current year.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Previous years.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-High priority.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Medium priority.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Personal favourites.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Small talk information.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
             Case "Other sports"
                 If (Not (System.IO.Directory.Exists(dts.subdirkey + "stages/"))) Then
                     System.IO.Directory.CreateDirectory(dts.subdirkey + "stages/")
 
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Current year.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Previous years.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-High priority.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Medium priority.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Personal favourites.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Small talk information.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Current year.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Previous years.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-High priority.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Medium priority.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Personal favourites.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Small talk information.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
 
             ' Used for any selection not named above. It has the same folder check as the named
@@ -458,17 +458,17 @@ Partial Class Applist_buttons
 
                     ' Placeholder names follow the same rule as the named sets: prefix 010 to 100
                     ' in steps of 10, with Misc at 110.
-                    System.IO.File.Create(dts.subdirkey + "stages/010-Stage 1.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/020-Stage 2.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/030-Stage 3.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/040-Stage 4.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/050-Stage 5.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/060-Stage 6.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/070-Stage 7.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/080-Stage 8.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/090-Stage 9.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/100-Stage 10.xml")
-                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml")
+                    System.IO.File.Create(dts.subdirkey + "stages/010-Stage 1.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/020-Stage 2.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/030-Stage 3.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/040-Stage 4.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/050-Stage 5.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/060-Stage 6.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/070-Stage 7.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/080-Stage 8.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/090-Stage 9.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/100-Stage 10.xml").Close()
+                    System.IO.File.Create(dts.subdirkey + "stages/110-Misc.xml").Close()
                 End If
 
 

@@ -208,8 +208,8 @@ Partial Public Class Applist_buttons
             sr = New System.IO.StreamReader(fs)
             sr.BaseStream.Seek(0, IO.SeekOrigin.Begin)
             Dim text As String = sr.ReadLine()
-
-
+            sr.Close()
+            fs.Close()
             Return (text)
         Else
             Return ("Custom " & number)
@@ -273,7 +273,7 @@ Partial Public Class Applist_buttons
             IO.Directory.CreateDirectory(main_dir)
         End If
         If IO.Directory.Exists(photo_dir) = False Then
-            IO.Directory.CreateDirectory(main_dir)
+            IO.Directory.CreateDirectory(photo_dir)
         End If
 
         If IO.Directory.Exists(photo_data_dir) = False Then
