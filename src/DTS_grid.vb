@@ -49,7 +49,7 @@ Public Class DTS_grid
 
             Dim diar4() As System.IO.FileInfo
             Dim i As Integer = 1
-            If di.GetFiles(read1.Text + "_tg_*.*").Count = 0 Then
+            If di.GetFiles(read1.Text + "_tg_*.xml").Count = 0 Then
                 create_link(read1.Text, "Add Record", 1, j + 1)
             Else
                 create_link(read1.Text, di.GetFiles(read1.Text + "_tg_*.xml").Count.ToString + " Record(s)", 1, j + 1)
@@ -74,18 +74,18 @@ Public Class DTS_grid
                 flp11.Font = New System.Drawing.Font("Arial", 12, FontStyle.Regular)
                 flp11.AutoSize = True
                 Dim name1 As String = fi.Name.Replace(read1.Text + "_tg_", "")
-                If CheckBox1.Checked = True Then
+                ' A name with no space after "_tg_" shows its long header in both modes.
+                If CheckBox1.Checked = True Or name1.IndexOf(" ") = -1 Then
                     flp11.Text = name1.Substring(0, name1.IndexOf(".xml"))
                 Else
-                    ' The short header is the text before the first space, and it needs a space
-                    ' after "_tg_". For "Trip_tg_abc def.xml" the short header is "abc" and the
-                    ' long one is "abc def".
+                    ' The short header is the text before the first space. For
+                    ' "Trip_tg_abc def.xml" the short header is "abc" and the long one is "abc def".
                     flp11.Text = name1.Substring(0, name1.IndexOf(" "))
                 End If
                 i = i + 1
                 flp1.Controls.Add(flp11)
             Next
-            Dim diar3() As System.IO.FileInfo = todo_di.GetFiles(read1.Text + "_tg_*.xml", IO.SearchOption.TopDirectoryOnly)
+            Dim diar3() As System.IO.FileInfo = todo_di.GetFiles(read1.Text + "_tg_*.xml", IO.SearchOption.TopDirectoryOnly).Where(Function(f) f.Extension = ".xml").ToArray()
             ' Only the first file after this sort is checked, so the sort order decides which
             ' reminder the row shows.
             Array.Sort(diar3, New ListSort(51))

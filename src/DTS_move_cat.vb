@@ -76,9 +76,9 @@ Public Class DTS_move_cat
         Dim doc_1 As New Xml.XmlDocument
         doc_1.Load(file1.FullName)
         Dim rootitem As Xml.XmlNode = doc_1.DocumentElement
-        ' ColumnCount is reset for every file, so the last file read decides how many columns the
-        ' grid keeps.
-        DataGridView1.ColumnCount = rootitem.ChildNodes.Count 'sets the column number
+        ' ColumnCount is set by the first file and only grows after it, so a shorter file does not
+        ' remove the columns of rows already shown.
+        If rownum = 1 Or DataGridView1.ColumnCount < rootitem.ChildNodes.Count Then DataGridView1.ColumnCount = rootitem.ChildNodes.Count 'sets the column number
         ' VB array bounds are upper indexes, so itemarray has one slot more than there are child
         ' nodes. That last slot stays Nothing.
         Dim itemarray(rootitem.ChildNodes.Count) As String
@@ -132,12 +132,14 @@ Public Class DTS_move_cat
             ' while files are renamed.
             For z = 0 To CheckedListBox1.CheckedItems.Count - 1 'go through each selected item
                 ' RenameFile takes only a new name, so each file stays in its own folder. The
-                ' plain file and the enc copy are each renamed only if they exist.
-                If System.IO.File.Exists(dts1.subdir & ComboBox1.SelectedItem & "_tg_" & CheckedListBox1.CheckedItems(z).ToString) Then
+                ' plain file and the enc copy are each renamed only if they exist and the target
+                ' name is free, so a move to the same category or onto a taken name leaves both;
+                ' the enc copy follows only a plain file that has moved.
+                If System.IO.File.Exists(dts1.subdir & ComboBox1.SelectedItem & "_tg_" & CheckedListBox1.CheckedItems(z).ToString) And Not System.IO.File.Exists(dts1.subdir & target_stage & "_tg_" & CheckedListBox1.CheckedItems(z).ToString) Then
                     'renames the file
                     My.Computer.FileSystem.RenameFile(dts1.subdir & ComboBox1.SelectedItem & "_tg_" & CheckedListBox1.CheckedItems(z).ToString, target_stage & "_tg_" & CheckedListBox1.CheckedItems(z).ToString)
                 End If
-                If System.IO.File.Exists(dts1.subdir & "enc\" & ComboBox1.SelectedItem & "_tg_" & CheckedListBox1.CheckedItems(z).ToString) Then
+                If System.IO.File.Exists(dts1.subdir & "enc\" & ComboBox1.SelectedItem & "_tg_" & CheckedListBox1.CheckedItems(z).ToString) And Not System.IO.File.Exists(dts1.subdir & ComboBox1.SelectedItem & "_tg_" & CheckedListBox1.CheckedItems(z).ToString) And Not System.IO.File.Exists(dts1.subdir & "enc\" & target_stage & "_tg_" & CheckedListBox1.CheckedItems(z).ToString) Then
                     'renames the file
                     My.Computer.FileSystem.RenameFile(dts1.subdir & "enc\" & ComboBox1.SelectedItem & "_tg_" & CheckedListBox1.CheckedItems(z).ToString, target_stage & "_tg_" & CheckedListBox1.CheckedItems(z).ToString)
                 End If

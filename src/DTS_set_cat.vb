@@ -145,8 +145,11 @@ Public Class DTS_set_cat
     Private Sub rename_stage(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim new_name As String = ""
         new_name = InputBox("Please enter new Category name", sender.name, sender.Name)
-        ' A rename to an empty name or to the same name is skipped.
-        If new_name > "" And Not new_name = sender.name Then
+        ' A rename to an empty name or to the same name is skipped, and one to a name another
+        ' category already has is refused as add_stage refuses it.
+        If File.Exists(dts1.subdirkey & "stages/" & new_name & ".xml") And Not new_name = sender.name Then
+            MsgBox("This Workflow Category already exists.")
+        ElseIf new_name > "" And Not new_name = sender.name Then
             ' The stage file is renamed first, then each folder's files are renamed in turn.
             My.Computer.FileSystem.RenameFile(dts1.subdirkey & "stages\" & sender.name & ".xml", new_name & ".xml")
             Dim mdi As New IO.DirectoryInfo(dts1.subdir)

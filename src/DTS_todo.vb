@@ -98,11 +98,12 @@ Public Class DTS_todo
         Dim prevsubcat As String = ""
 
         ' A heading is written only when the status or the category changes from the previous row,
-        ' so the grouping depends on the sorted list order.
+        ' or a new status begins, so the grouping depends on the sorted list order.
         For i As Integer = 0 To ListView1.Items.Count - 1
             If prevcat <> ListView1.Items(i).Text Then
                 sw.WriteLine(vbCrLf + ListView1.Items(i).Text)
                 prevcat = ListView1.Items(i).Text
+                prevsubcat = ""
             End If
             If prevsubcat <> ListView1.Items(i).SubItems(1).Text Then
                 sw.WriteLine(vbTab + ListView1.Items(i).SubItems(1).Text)

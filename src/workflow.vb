@@ -83,7 +83,7 @@ Public Class workflow
                 ' without "_tg_" below. Tagged files belong to other stages.
                 files2 = dir2.GetFiles("**.*")
             Else
-                files2 = dir2.GetFiles("*" & files(x).Name.Substring(0, files(x).Name.IndexOf(".xml")) & "_tg_*.*")
+                files2 = dir2.GetFiles(files(x).Name.Substring(0, files(x).Name.IndexOf(".xml")) & "_tg_*.*")
             End If
 
             Array.Sort(files2, New ListSort(dts.sort_num))

@@ -81,8 +81,8 @@ Public Class workflow_stages
             b4.ForeColor = Color.DarkMagenta
             AddHandler b4.Click, AddressOf add_data
             ' The count is the number of top-level files in subdir whose names start with the
-            ' stage name.
-            b4.Text = fi.Name.Substring(0, fi.Name.IndexOf(".xml")) & " (" & My.Computer.FileSystem.GetFiles(dts1.subdir, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, fi.Name.Substring(0, fi.Name.IndexOf(".xml")) & "*.*").Count & ")"
+            ' stage name and "_tg_".
+            b4.Text = fi.Name.Substring(0, fi.Name.IndexOf(".xml")) & " (" & My.Computer.FileSystem.GetFiles(dts1.subdir, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, fi.Name.Substring(0, fi.Name.IndexOf(".xml")) & "_tg_*.*").Count & ")"
             b4.Font = New Font("Arial", 10, FontStyle.Regular)
             b4.Width = 300
             TableLayoutPanel1.Controls.Add(b4, 2, start_cnt)
@@ -216,7 +216,9 @@ Public Class workflow_stages
 
         stage_name = InputBox("Please enter new Stage name", sender.name, sender.name)
 
-        If stage_name > "" And Not stage_name = sender.name Then
+        If System.IO.File.Exists(dts1.subdirkey & "stages/" & stage_name & ".xml") And Not stage_name = sender.name Then
+            MsgBox("This Workflow stage already exists.")
+        ElseIf stage_name > "" And Not stage_name = sender.name Then
             My.Computer.FileSystem.RenameFile(dts1.subdirkey & "stages\" & sender.name & ".xml", stage_name & ".xml")
             Dim objDirInfo As New System.IO.DirectoryInfo(dts1.subdir)
             Dim cnt_files As System.IO.FileInfo() = objDirInfo.GetFiles(sender.name & "_tg_" & "*.*")
@@ -475,7 +477,7 @@ Public Class workflow_stages
 
     ''' <summary>
     ''' Writes the reminder list in ListView order and opens it. A status or stage heading is
-    ''' written only when it differs from the previous row's.
+    ''' written only when it differs from the previous row's, or a new status begins.
     ''' </summary>
     Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
         Dim fp As New System.IO.StreamWriter(dts1.maindirprint & "Print_Reminder.txt")
@@ -488,6 +490,7 @@ Public Class workflow_stages
             If Not sortbystagefirst = ListView1.Items(i).Text Then
                 fp.WriteLine(vbCrLf & ListView1.Items(i).Text)
                 sortbystagefirst = ListView1.Items(i).Text
+                sortbytagsecond = ""
             End If
             If Not sortbytagsecond = ListView1.Items(i).SubItems(1).Text Then
                 fp.WriteLine(vbTab & ListView1.Items(i).SubItems(1).Text)

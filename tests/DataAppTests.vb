@@ -96,6 +96,9 @@ Public Class DataAppTests
                     Assert.Equal("Ann", GridLink(g, Rec, -1).Text)
                     g.CheckBox1.Checked = True
                     Assert.Equal("Ann Jan Cough", GridLink(g, Rec, -1).Text)
+                    File.WriteAllText(dts.subdir & "020-Rx_tg_Bob.xml", "<r/>")
+                    g.CheckBox1.Checked = False
+                    Assert.Equal("Bob", GridLink(g, "020-Rx_tg_Bob.xml", -1).Text)
                 End Sub)
                 Assert.Empty(d.Failures)
                 Assert.Equal(0, d.Pending)
@@ -388,6 +391,10 @@ Public Class DataAppTests
                         Ui.Click(CatLink(f, "120-Allergy", "Rename"))
                         Assert.Contains("125-Allergies.xml", stages())
                         Assert.DoesNotContain("120-Allergy.xml", stages())
+                        d.Answer("InputBox", Sub(i) Dialogs.Type(i, "020-Rx"))
+                        d.Answer("MsgBox")
+                        Ui.Click(CatLink(f, "125-Allergies", "Rename"))
+                        Assert.Contains("125-Allergies.xml", stages())
                         d.Answer("MsgBox", Sub(m) Dialogs.Press(m, "OK"))
                         Ui.Click(CatLink(f, "125-Allergies", "Delete"))
                         Assert.DoesNotContain("125-Allergies.xml", stages())
@@ -395,6 +402,7 @@ Public Class DataAppTests
                 End Sub)
                 Assert.Empty(d.Failures)
                 Assert.Contains("Delete Category? Ok to delete.", d.Seen)
+                Assert.Contains("This Workflow Category already exists.", d.Seen)
                 Assert.Equal(12, stages().Length)
             End Using
         End Sub)
@@ -440,8 +448,10 @@ Public Class DataAppTests
                 Dim moved = "120-Referrals_tg_Ann Jan Cough.xml"
                 OpenApp(d, Sub(g) InRecords(d, g, "020-Rx", Sub(r)
                     Save(r, True, "Ann", "Jan", "Cough")
+                    File.WriteAllText(dts.subdirkey & "stages/20-Rx.xml", "")
                     InDialog(Of workflow)(d, r.LinkLabel1, Sub(w)
                         Assert.Equal(stages().OrderBy(Function(s) s), w.ComboBox1.Items.Cast(Of String)())
+                        Assert.Empty(Dialogs.All(Of CheckedListBox)(w).First(Function(c) c.Name = "20-Rx").Items)
                         w.ComboBox2.Text = "120-Referrals"
                         d.Answer("MsgBox")
                         w.Button1.PerformClick()
