@@ -143,7 +143,12 @@ Public Class ECCM_Main
         df = New DirectoryInfo(subdir)
         ' The search text is placed inside a wildcard pattern. An empty search gives "**.xml",
         ' which lists every template. A "*" or "?" typed by the user acts as a wildcard.
-        fi = df.GetFiles("*" + TextBoxSearch.Text + "*.xml")
+        Try
+            fi = df.GetFiles("*" + TextBoxSearch.Text + "*.xml")
+        Catch ex As ArgumentException
+            ' A search holding characters no file name can hold, such as "|" or "<", matches none.
+            fi = New FileInfo() {}
+        End Try
         For Each filewin In fi
             linkLabelItem = New LinkLabel
             ' The label shows the file name cut at ".xml". For example, "Thanks.xml" becomes
@@ -178,6 +183,7 @@ Public Class ECCM_Main
         Dim filename As XmlDocument
         filename = New XmlDocument
         Dim node As XmlNode
+        filename.PreserveWhitespace = True
         filename.Load(subdir + e.Link.LinkData.ToString)
         node = filename.DocumentElement
         TextBox1.Text = e.Link.LinkData.ToString.Substring(0, e.Link.LinkData.ToString.IndexOf(".xml"))
@@ -194,9 +200,9 @@ Public Class ECCM_Main
     End Sub
 
     ''' <summary>
-    ''' Opens the default mail client through a mailto URI. Line breaks become "%0A" before double
-    ''' quotes are replaced by spaces. For example, Hi CRLF "x" becomes Hi%0A x . The subject is
-    ''' inserted as typed.
+    ''' Opens the default mail client through a mailto URI. Double quotes become spaces, then the
+    ''' subject and body are percent-encoded, line breaks as "%0A". For example, Hi CRLF "x" becomes
+    ''' Hi%0A%20x%20, and Q&amp;A #1 becomes Q%26A%20%231.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim rgx As Regex
@@ -205,7 +211,7 @@ Public Class ECCM_Main
                 Dim Pattern As String
                 Pattern = "[""]"
                 rgx = New Regex(Pattern)
-                Process.Start("mailto:?subject=" + TextBox1.Text + "&body=" + rgx.Replace(Replace(TextBox2.Text, Environment.NewLine, "%0A"), " ") + "%0A%0A%0A>>>> Quick Emails using Email Templates Software from GardeDex by EvraNo LLC (http://www.templates.example?src=email_ref )")
+                Process.Start("mailto:?subject=" + Uri.EscapeDataString(TextBox1.Text) + "&body=" + Uri.EscapeDataString(rgx.Replace(Replace(TextBox2.Text, Environment.NewLine, vbLf), " ")) + "%0A%0A%0A>>>> Quick Emails using Email Templates Software from GardeDex by EvraNo LLC (http://www.templates.example?src=email_ref )")
             Catch ex As Exception
                 MsgBox("Error - " + ex.Message)
             End Try
@@ -280,7 +286,12 @@ Public Class ECCM_Main
         FlowLayoutPanel1.Controls.Clear()
 
         df = New DirectoryInfo(subdir)
-        fi = df.GetFiles("*" + TextBoxSearch.Text + "*.xml")
+        Try
+            fi = df.GetFiles("*" + TextBoxSearch.Text + "*.xml")
+        Catch ex As ArgumentException
+            ' A search holding characters no file name can hold, such as "|" or "<", matches none.
+            fi = New FileInfo() {}
+        End Try
         For Each filewin In fi
             linkLabelItem = New LinkLabel
             linkLabelItem.Name = filewin.Name.Substring(0, filewin.Name.IndexOf(".xml"))
