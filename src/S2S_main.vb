@@ -362,11 +362,11 @@ Public Class S2S_main
         Dim income_write As Boolean
         income = InputBox("Enter New Total Take-home Income:", "", "")
         If income > "" Then
-            If Not IsNumeric(income) Then
+            If Not Integer.TryParse(income, Globalization.NumberStyles.Number, Nothing, 0) Then
                 MsgBox("Income dollar amount should be numeric with no decimals")
                 Return
             End If
-            ' CInt rounds decimals, so "2500.6" is stored as 2501.
+            ' Only whole amounts within the Integer range get here, so CInt keeps the amount typed.
             income2 = data1_dir_income & "Income___" & CInt(income) & ".xml"
             total_income = CInt(income)
 

@@ -10,22 +10,20 @@ Public Class S2S_new_month1
         Dim bolSave As Boolean
         If TextBox3.Text > "" Then
 
-            If Not IsNumeric(TextBox3.Text) Then
+            If Not Integer.TryParse(TextBox3.Text, Globalization.NumberStyles.Number, Nothing, 0) Then
                 MsgBox("Income dollar amount should be numeric with no decimals")
                 Exit Sub
             End If
 
             ' The amount lives in the file name, "Income___<amount>.xml", not in its contents.
-            ' CInt rounds any decimal that IsNumeric accepts, so "1500.7" becomes 1501. Values
-            ' outside the Integer range throw OverflowException.
+            ' Only whole amounts within the Integer range get here, so CInt keeps the amount typed.
             Dim dataName As String = S2S_main.data1_dir_income & "Income___" & CInt(TextBox3.Text.ToString) & ".xml"
             ' This is set before the overwrite prompt, so it stays changed even if the user
             ' cancels.
             S2S_main.total_income = CInt(TextBox3.Text.ToString)
 
-            ' This only finds a file holding the same amount, because the amount is part of the
-            ' name.
-            If System.IO.File.Exists(dataName) = True Then
+            ' Any income file already saved for the month is found, whatever its amount.
+            If IO.Directory.GetFiles(S2S_main.data1_dir_income).Length > 0 Then
                 If MsgBox("Income already exists, Overwrite?", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
                     bolSave = True
                 Else
@@ -39,6 +37,10 @@ Public Class S2S_new_month1
                 If IsNumeric(TextBox3.Text) Then
                     'Create file
                     Dim objAlphaNumericPattern As New Regex("[^A-Za-z0-9]")
+                    ' The income saved before is replaced, so the month holds one income.
+                    For Each old_income As String In IO.Directory.GetFiles(S2S_main.data1_dir_income)
+                        File.Delete(old_income)
+                    Next
                     ' StreamWriter creates or empties the file, and closing it at once leaves a
                     ' zero-length file whose name carries the data.
                     Dim sFile As New StreamWriter(dataName)

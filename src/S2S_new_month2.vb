@@ -18,7 +18,7 @@ Public Class S2S_new_month2
                 If MsgBox("Categories already exist, Overwrite with last months descriptions and budget numbers?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     overwrite_choice = True
                     ' Only spending files are cleared. Saving files from last month replace
-                    ' same-named ones when copied below, and other saving files stay.
+                    ' this month's ones of the same description below, and other saving files stay.
                     For Each foundfile As String In Directory.GetFiles(S2S_main.data1_dir_spending)
                         File.Delete(foundfile)
                     Next
@@ -46,6 +46,13 @@ Public Class S2S_new_month2
                     Dim file2 As FileInfo
                     For Each file2 In file_list2
                         Dim x As StreamWriter
+                        ' This month's own saving for the category is taken out before last month's
+                        ' replaces it, so the balance below counts the category once for this month.
+                        Dim old_amt As Int32 = 0
+                        For Each old_file As FileInfo In New DirectoryInfo(S2S_main.data1_dir_saving).GetFiles(desc(file2.Name) & "___" & "*.xml")
+                            old_amt = old_amt + amt(old_file.Name)
+                            old_file.Delete()
+                        Next
                         ' Each file is empty. The category and amount live in the name as
                         ' description___amount.xml.
                         System.IO.File.Copy(S2S_main.data1_dir_base & cur_month & "\" & "saving" & "\" & file2.Name, S2S_main.data1_dir_saving & file2.Name, True)
@@ -60,10 +67,10 @@ Public Class S2S_new_month2
                             ' The old balance file is deleted before the new total is written, so
                             ' at most one balance file exists per description.
                             System.IO.File.Delete(S2S_main.data1_dir_saving_acc & file_list3(0).Name)
-                            ' In VB "+" binds tighter than "&", so the amounts are summed before
+                            ' In VB "+" and "-" bind tighter than "&", so the amounts are summed before
                             ' joining. For example, a budget of 100 and a balance of 400 give
-                            ' "Travel Savings___500.xml".
-                            x = New StreamWriter(S2S_main.data1_dir_saving_acc & desc(file2.Name) & "___" & tmp_amt + acc_amt & ".xml")
+                            ' "Travel Savings___500.xml"; run again, 100 replaces this month's 100.
+                            x = New StreamWriter(S2S_main.data1_dir_saving_acc & desc(file2.Name) & "___" & tmp_amt + acc_amt - old_amt & ".xml")
                             x.Close()
                         Else
                             x = New StreamWriter(S2S_main.data1_dir_saving_acc & desc(file2.Name) & "___" & tmp_amt & ".xml")

@@ -357,6 +357,12 @@ Public Class S2s_allocate
                     File.Copy(S2S_main.data1_dir_base + last_month + "\spending\" + fileod.Name, S2S_main.data1_dir_spending + fileod.Name, True)
                 Next
                 For Each files2 In Directory.GetFiles(S2S_main.data1_dir_saving)
+                    ' This month's saving leaves the accumulated total along with its file.
+                    For Each filed In New DirectoryInfo(S2S_main.data1_dir_saving_acc).GetFiles(desc(Path.GetFileName(files2)) + "___*.xml")
+                        File.Delete(filed.FullName)
+                        writer = New StreamWriter(S2S_main.data1_dir_saving_acc + desc(filed.Name) + "___" + CStr(CInt(amt(filed.Name)) - CInt(amt(Path.GetFileName(files2)))) + ".xml")
+                        writer.Close()
+                    Next
                     File.Delete(files2)
                 Next
 
@@ -364,7 +370,7 @@ Public Class S2s_allocate
                 filesd = file2.GetFiles("*.xml")
                 For Each filed In filesd
                     ' Saving categories keep only their descriptions and restart at 0. Accumulated
-                    ' saving files are not touched.
+                    ' saving files lost this month's amounts above.
                     writer = New StreamWriter(S2S_main.data1_dir_saving + desc(filed.Name) + "___0.xml")
                     writer.Close()
                 Next

@@ -155,6 +155,8 @@ Public Class Save2SpendTests
                                                                       End Sub)
                                    ' January 2030 is passed on the way, left without categories.
                                    Switch(d, m, "1", "2031", "2000", Sub(b)
+                                                                         ' This month's 50, reset by the copy, leaves the accumulated saving too.
+                                                                         Enter(d, b.ListView2, "Travel Savings", "50")
                                                                          d.Answer("MsgBox", Sub(x) Dialogs.Press(x, "Yes"))
                                                                          d.Answer("MsgBox")
                                                                          Ui.Click(b.LinkLabel7)
