@@ -7,7 +7,7 @@ Public Class photo_book
 
     Private Sub photo_book_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         dinfo1 = New DirectoryInfo(Applist.book_for_folder)
-        files1 = dinfo1.GetFiles("*.*")
+        files1 = subs.photos(dinfo1.GetFiles("*.*"))
         Dim img As Image
         Dim b1 As Button
         Dim caption_name As String
@@ -19,8 +19,8 @@ Public Class photo_book
         Dim temp_portrait(Files1.Count - 1) As Integer
 
         For fcount = 0 To Files1.Count - 1
-            ' Every file in the folder is opened as an image, and Image.FromFile throws on any
-            ' file that is not one.
+            ' Only the folder's photos are listed (subs.photos), so a settings or thumbnail cache
+            ' file is never opened as an image.
             img = Image.FromFile(Files1(fcount).FullName)
             If (img.Width < img.Height) Then
                 temp_portrait(fcount) = 1
@@ -141,7 +141,7 @@ Public Class photo_book
         Dim caption_name As String
 
         Dim dinf As New DirectoryInfo(Applist.book_for_folder)
-        Dim files() As FileInfo = dinf.GetFiles("*.*")
+        Dim files() As FileInfo = subs.photos(dinf.GetFiles("*.*"))
 
         Dim temp_portrait(Files.Count - 1) As Integer
         For fcount = 0 To Files.Count - 1

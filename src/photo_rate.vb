@@ -18,8 +18,8 @@ Public Class photo_rate
     End Sub
 
     ''' <summary>
-    ''' Needs at least one file in Applist.book_for_folder, and every file there must open as an
-    ''' image, since files21(0) and Image.FromFile are used unchecked.
+    ''' Needs at least one photo in Applist.book_for_folder, since files21(0) is used unchecked.
+    ''' Other files there (subs.photos leaves them out) are never opened as images.
     ''' </summary>
     Private Sub Form3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim str As String
@@ -30,7 +30,7 @@ Public Class photo_rate
         get_tag_list()
 
         dInfo = New DirectoryInfo(Applist.book_for_folder)
-        files21 = dInfo.GetFiles("*.*", SearchOption.TopDirectoryOnly)
+        files21 = subs.photos(dInfo.GetFiles("*.*", SearchOption.TopDirectoryOnly))
 
         ' Portrait photos get 450 px width, others 800, with the height keeping the ratio:
         ' 3000x4000 gives 450x600, and 4000x3000 gives 800x600.
@@ -103,15 +103,15 @@ Public Class photo_rate
         Dim realwrite As StreamWriter
 
         ' A caption is written if there is text or a caption file already exists, so clearing the
-        ' text empties an old caption. The name drops the last 4 characters: "beach.jpg" becomes
-        ' "beach.txt".
-        If TextBox1.Text > "" Or File.Exists(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt") Then
+        ' text empties an old caption. The name drops the extension as read_file's callers do:
+        ' "beach.jpeg" becomes "beach.txt".
+        If TextBox1.Text > "" Or File.Exists(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt") Then
             If Not Directory.Exists(Applist.book_for_folder & "\captions\") Then
                 Directory.CreateDirectory(Applist.book_for_folder & "\captions\")
             End If
 
             ' FileMode.Create replaces any earlier caption.
-            realfile21 = New FileStream(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt", FileMode.Create, FileAccess.Write)
+            realfile21 = New FileStream(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt", FileMode.Create, FileAccess.Write)
             realwrite = New StreamWriter(realfile21)
             realwrite.WriteLine(TextBox1.Text)
             realwrite.Close()
@@ -279,11 +279,16 @@ Public Class photo_rate
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         'move function. 
+        Save_caption()
         subs.cd(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr)
         If Not File.Exists(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\" & files21(int).Name) Then
             File.Move(files21(int).FullName, dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\" & files21(int).Name)
 
 
+        Else
+            ' A photo of that name is already there, so this one and its caption stay put.
+            MsgBox("A photo named " & files21(int).Name & " is already in " & ComboBox3.SelectedItem.ToString & ", so this photo was not moved")
+            Exit Sub
         End If
 
         If Not Directory.Exists(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\") Then
@@ -291,9 +296,9 @@ Public Class photo_rate
 
         End If
         ' The caption moves with the photo into the target's captions folder.
-        If File.Exists(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt") Then
+        If File.Exists(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt") Then
 
-            File.Move(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt", dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt")
+            File.Move(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt", dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt")
         End If
 
         ' The moved photo is gone from this folder, so the next one is shown.
@@ -313,10 +318,10 @@ Public Class photo_rate
         If Not Directory.Exists(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\") Then
             Directory.CreateDirectory(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\")
         End If
-        If File.Exists(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt") Then
-            If Not File.Exists(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt") Then
+        If File.Exists(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt") Then
+            If Not File.Exists(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt") Then
 
-                File.Copy(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt", dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.Length - 4) & ".txt")
+                File.Copy(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt", dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt")
             End If
         End If
         Label7.Text = "Copied"
@@ -334,7 +339,7 @@ Public Class photo_rate
             Dim dinfotest As DirectoryInfo
             dinfotest = New DirectoryInfo(Applist.book_for_folder)
             Dim filestest() As FileInfo
-            filestest = dinfotest.GetFiles("*.*")
+            filestest = subs.photos(dinfotest.GetFiles("*.*"))
             If filestest.Count > 0 Then
                 Dim realwrite As StreamWriter = New StreamWriter(Applist.photo_data_dir & "photobook.html")
                 Dim capt As String
@@ -359,6 +364,7 @@ Public Class photo_rate
                         height = (450 * img.Height) / img.Width
                         width = 450
                     End If
+                    img.Dispose()
 
                     realwrite.WriteLine("<td valign=top width=450> <img src=""file:///" & filestest(i).FullName & """ width=" & width & " height=" & height & " ><br>" & capt & "</td>")
                     If i < filestest.Count - 1 Then
@@ -372,6 +378,7 @@ Public Class photo_rate
                             height = (450 * img1.Height) / img1.Width
                             width = 450
                         End If
+                        img1.Dispose()
                         realwrite.WriteLine("<td valign=top width=450><img src=""file:///" & filestest(i + 1).FullName & """ width=" & width & " height=" & height & " ><br>" & capt & "</td>")
                     End If
                     realwrite.Write("</tr>")

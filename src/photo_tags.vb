@@ -29,7 +29,9 @@ Public Class photo_tags
             new_name = InputBox("Rename PhotoBook - " & ListBox1.SelectedItems(0).ToString(), "Rename PhotoBook", ListBox1.SelectedItems(0))
             ' InputBox returns an empty string on Cancel, so both Cancel and a blank name do
             ' nothing.
-            If new_name > "" Then
+            If new_name.IndexOfAny(IO.Path.GetInvalidFileNameChars()) >= 0 Then
+                MsgBox("A PhotoBook name cannot contain any of \ / : * ? "" < > |, select a different name")
+            ElseIf new_name > "" Then
                 ' Refuse an existing target so MoveDirectory never merges into another album.
                 If IO.Directory.Exists(dir1 & new_name) = False Then
                     FileIO.FileSystem.MoveDirectory(dir1 & ListBox1.SelectedItems(0).ToString, dir1 & new_name)

@@ -89,10 +89,10 @@ Public Class photo_view
         ' tag and year.
         flink.Links(0).LinkData = dir1 & tag_name & "\" & yr
         Dim dirinfo As New DirectoryInfo(dir1 & tag_name & "\" & yr)
-        Dim fileinfo() As FileInfo = dirinfo.GetFiles("*.*")
+        Dim fileinfo() As FileInfo = subs.photos(dirinfo.GetFiles("*.*"))
         flink.Font = New Font("Arial", 12, FontStyle.Regular)
-        ' Every top-level file is counted, not only images. A year folder with no files gets no
-        ' link.
+        ' Only the top-level photos are counted, as photo_rate lists them. A year folder with no
+        ' photos gets no link.
         If fileinfo.Count > 0 Then
             If fileinfo.Count > 1 Then
                 flink.Text = fileinfo.Count.ToString & " Photos"
@@ -145,7 +145,7 @@ Public Class photo_view
 
         If Directory.Exists(Applist.book_for_folder) Then
             Dim dirinfo As New DirectoryInfo(Applist.book_for_folder)
-            Dim fileinfo() As FileInfo = dirinfo.GetFiles("*.*")
+            Dim fileinfo() As FileInfo = subs.photos(dirinfo.GetFiles("*.*"))
 
             If fileinfo.Count > 0 Then
 
@@ -177,6 +177,7 @@ Public Class photo_view
                         height = CInt((450 * (image11.Height) / (image11.Width)))
                         width = 450
                     End If
+                    image11.Dispose()
                     photobook.WriteLine("<td valign=top width=450> <img src=" & """" & "file:///" & fileinfo(x).FullName & """" & " width=" & width & """" & " height=" & height & " ><br>" & tdata_str & "</td>")
                     If x < fileinfo.Count - 1 Then
                         tdata_str = ""
@@ -189,6 +190,7 @@ Public Class photo_view
                             height = CInt((450 * (image1.Height) / (image1.Width)))
                             width = 450
                         End If
+                        image1.Dispose()
                         photobook.WriteLine("<td valign=top width=450><img src=" & """" & "file:///" & fileinfo(x + 1).FullName & """" & " width=" & width & """" & " height=" & height & " ><br>" & tdata_str & "</td>")
                     End If
                     photobook.Write("</tr>")
@@ -264,7 +266,9 @@ Public Class photo_view
         Dim folder_name As String = ""
         folder_name = InputBox("Enter new PhotoBook Name", "Create New PhotoBook")
         ' InputBox returns "" on cancel, so only non-empty text creates an album.
-        If folder_name > "" Then
+        If folder_name.IndexOfAny(Path.GetInvalidFileNameChars()) >= 0 Then
+            MsgBox("A PhotoBook name cannot contain any of \ / : * ? "" < > |, select a different name")
+        ElseIf folder_name > "" Then
 
             Call photo_folder.create_time_dir("000-" & folder_name)
 

@@ -13,6 +13,11 @@ Public Class subs
         End If
     End Sub
 
+    Public Function photos(ByVal files() As System.IO.FileInfo) As System.IO.FileInfo() ' only the files whose extension an image decoder takes, so Thumbs.db or desktop.ini is no photo
+        Dim exts As String = ";" & String.Join(";", Drawing.Imaging.ImageCodecInfo.GetImageDecoders().Select(Function(c) c.FilenameExtension)).ToUpper & ";"
+        Return files.Where(Function(f) exts.Contains(";*" & f.Extension.ToUpper & ";")).ToArray()
+    End Function
+
     Public Function check_key_photo(ByVal subdir, ByVal key_num, ByVal key_den)
 
         dts.subdir = subdir

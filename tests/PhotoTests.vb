@@ -153,6 +153,7 @@ Public Class PhotoTests
                     Dim albums = t.Controls.Cast(Of Control)().Where(Function(c) t.GetColumn(c) = 0).Select(Function(c) c.Text).ToList()
                     Assert.Equal(1, albums.Where(Function(a) a.Contains("Recycle Bin")).Count)
                     File.Copy("Pics/top.jpg", Forms.Applist.photo_data_dir & "Trips/" & (y - 19) & "/top.jpg")
+                    File.WriteAllText(Forms.Applist.photo_data_dir & "Trips/" & (y - 19) & "/desktop.ini", "")
                     Ui.Click(v.LinkLabel2)
                     Assert.Equal("2 Photos", Cell(v, "Trips", y - 19).Text)
                 End Sub).photo_data_dir
@@ -167,7 +168,9 @@ Public Class PhotoTests
         Ui.Run(Sub()
             Using d As New Dialogs
                 Dim names As String() = Nothing
-                Dim data = Organizer(d, Sub(v) ViewYear(d, v, "Trips", y - 1, Sub(r)
+                Dim shown As String = Nothing
+                Dim data = Organizer(d, Sub(v)
+                    ViewYear(d, v, "Trips", y - 1, Sub(r)
                     names = Files(Forms.Applist.photo_data_dir & "Trips/" & (y - 1))
                     Assert.EndsWith(names(0), r.PictureBox1.ImageLocation)
                     r.TextBox1.Text = "Sunset" & vbCrLf & "on the beach"
@@ -183,7 +186,20 @@ Public Class PhotoTests
                     d.Answer("MsgBox")
                     r.Button1.PerformClick()
                     Assert.False(r.Visible)
-                End Sub)).photo_data_dir
+                    End Sub)
+                    ' A four-letter extension keeps its caption too.
+                    Photo("Pics/f.jpeg", y)
+                    Directory.CreateDirectory(Forms.Applist.photo_data_dir & "Special Photos/" & y)
+                    File.Copy("Pics/f.jpeg", Forms.Applist.photo_data_dir & "Special Photos/" & y & "/f.jpeg")
+                    Ui.Click(v.LinkLabel2)
+                    ViewYear(d, v, "Special Photos", y, Sub(r)
+                        r.TextBox1.Text = "Jay"
+                        d.Answer("MsgBox")
+                        r.Button1.PerformClick()
+                    End Sub)
+                    ViewYear(d, v, "Special Photos", y, Sub(r) shown = r.TextBox1.Text)
+                End Sub).photo_data_dir
+                Assert.Equal("Jay", shown)
                 Assert.Equal({"Sunset", "on the beach"}, File.ReadAllLines(data & "Trips/" & (y - 1) & "/captions/" & Path.GetFileNameWithoutExtension(names(0)) & ".txt"))
                 Assert.Contains("No more photos in this folder. Press Ok to continue.", d.Seen)
                 Assert.Empty(d.Failures)
@@ -224,6 +240,10 @@ Public Class PhotoTests
                         r.ComboBox3.SelectedItem = "Birthday Photos"
                         r.Button9.PerformClick()
                         labels.Add(r.Label7.Text)
+                        d.Answer("MsgBox")
+                        r.Button8.PerformClick()
+                        Assert.Equal(1, r.ComboBox1.SelectedItem)
+                        r.TextBox1.Text = "Granny"
                         r.ComboBox3.SelectedItem = "000-Recycle Bin"
                         r.Button8.PerformClick()
                         labels.Add(r.Label7.Text)
@@ -239,8 +259,9 @@ Public Class PhotoTests
                     Dim folder = data & album & "/" & (y - 1) & "/"
                     Assert.Single(Files(folder))
                     Assert.Equal(name, Path.GetFileNameWithoutExtension(Files(folder)(0)))
-                    Assert.Equal("Grandma", File.ReadAllLines(folder & "captions/" & name & ".txt")(0))
+                    Assert.Equal(If(album = "Birthday Photos", "Grandma", "Granny"), File.ReadAllLines(folder & "captions/" & name & ".txt")(0))
                 Next
+                Assert.Contains(d.Seen, Function(s) s.EndsWith("is already in Birthday Photos, so this photo was not moved"))
                 Assert.Empty(d.Failures)
             End Using
         End Sub)
@@ -251,15 +272,19 @@ Public Class PhotoTests
         Ui.Run(Sub()
             Using d As New Dialogs
                 Dim names As String() = Nothing
-                Dim data = Organizer(d, Sub(v) ViewYear(d, v, "Trips", y - 1, Sub(r)
-                    names = Files(Forms.Applist.photo_data_dir & "Trips/" & (y - 1))
+                Dim data = Organizer(d, Sub(v)
+                    File.WriteAllText(Forms.Applist.photo_data_dir & "Trips/" & (y - 1) & "/Thumbs.db", "")
+                    ViewYear(d, v, "Trips", y - 1, Sub(r)
+                    names = Files(Forms.Applist.photo_data_dir & "Trips/" & (y - 1)).Where(Function(n) n <> "Thumbs.db").ToArray()
+                    Assert.Equal(" of 3", r.Label4.Text)
                     r.TextBox1.Text = "First" & vbCrLf & "line two"
                     r.Button1.PerformClick()
                     r.TextBox1.Text = "Second"
                     r.Button1.PerformClick()
                     d.Answer("msg_show")
                     Ui.Desktop(Sub() r.Button2.PerformClick())
-                End Sub)).photo_data_dir
+                    End Sub)
+                End Sub).photo_data_dir
                 Dim page = File.ReadAllText(data & "photobook.html")
                 Dim cells = Text.RegularExpressions.Regex.Matches(page, "<img src=""file:///[^""]*/([^/""]+)""[^>]*><br>(.*?)</td>")
                 Assert.Equal(3, Text.RegularExpressions.Regex.Matches(page, "<img ").Count)
@@ -280,6 +305,9 @@ Public Class PhotoTests
             Using d As New Dialogs
                 Dim shown As Boolean
                 Dim data = Organizer(d, Sub(v)
+                    d.Answer("InputBox", Sub(f) Dialogs.Type(f, "a/b"))
+                    d.Answer("MsgBox")
+                    v.Button2.PerformClick()
                     d.Answer("InputBox", Sub(f) Dialogs.Type(f, "Wedding"))
                     d.Answer("msg_show")
                     v.Button2.PerformClick()
@@ -287,6 +315,8 @@ Public Class PhotoTests
                 End Sub).photo_data_dir
                 Assert.True(shown)
                 Assert.True(Directory.Exists(data & "000-Wedding"))
+                Assert.False(Directory.Exists(data & "000-a"))
+                Assert.Contains(d.Seen, Function(s) s.StartsWith("A PhotoBook name cannot contain"))
                 Assert.Contains(d.Seen, Function(s) s.StartsWith("msg_show: PhotoBook created."))
                 Assert.Empty(d.Failures)
             End Using
@@ -309,6 +339,9 @@ Public Class PhotoTests
                         d.Answer("InputBox", Sub(g) Dialogs.Type(g, "Travel"))
                         Ui.Click(tags.LinkLabel2)
                         pick("Travel")
+                        d.Answer("InputBox", Sub(g) Dialogs.Type(g, "a/b"))
+                        d.Answer("MsgBox")
+                        Ui.Click(tags.LinkLabel2)
                         d.Answer("InputBox", Sub(g) Dialogs.Type(g, "Special Photos"))
                         d.Answer("MsgBox")
                         Ui.Click(tags.LinkLabel2)
@@ -324,6 +357,7 @@ Public Class PhotoTests
                 End Sub).photo_data_dir
                 Assert.Equal("3 Photos", count)
                 Assert.Contains("Directory already exists, select a different name", d.Seen)
+                Assert.Contains(d.Seen, Function(s) s.StartsWith("A PhotoBook name cannot contain"))
                 Assert.False(Directory.Exists(data & "Trips"))
                 Assert.False(Directory.Exists(data & "Beach"))
                 Assert.Empty(Directory.GetFiles(data & "Special Photos", "*", SearchOption.AllDirectories))
