@@ -11,6 +11,7 @@ Public Class Dialogs
     Private WithEvents timer As New Timer With {.Interval = 40}
     Private ReadOnly answers As New Queue(Of KeyValuePair(Of String, Action(Of Form)))
     Private ReadOnly handled As New Dictionary(Of Form, Date)
+    Private candidate As Form
     Public ReadOnly Seen As New List(Of String)
     Public ReadOnly Failures As New List(Of String)
 
@@ -43,6 +44,12 @@ Public Class Dialogs
         If Environment.GetEnvironmentVariable("DLG_DEBUG") <> "" Then Console.Error.WriteLine("tick: " & String.Join(", ", Application.OpenForms.Cast(Of Form)().Select(Function(f) f.GetType().Name & "/" & f.Name & " v=" & f.Visible & " m=" & f.Modal)))
         Dim dialog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso Not handled.ContainsKey(f))
         If dialog Is Nothing Then Exit Sub
+        ' A dialog is answered on the second tick that finds it on top: a tick inside a closing
+        ' nested dialog's loop comes before the code after that ShowDialog has run.
+        If dialog IsNot candidate Then
+            candidate = dialog
+            Exit Sub
+        End If
         handled(dialog) = Now
         AddHandler dialog.VisibleChanged, AddressOf Forget
         Dim text = TextOf(dialog)
