@@ -26,8 +26,8 @@ Public Class Custom
 
         ' OrElse stops at the first true test, so the empty checks must stay ahead of the
         ' Substring(0, 1) calls, which would throw on empty text.
-        If TextBox1.Text = "" OrElse TextBox2.Text = "" OrElse TextBox3.Text = "" OrElse TextBox14.Text = "" OrElse IsNumeric(TextBox1.Text.Substring(0, 1)) = True OrElse IsNumeric(TextBox2.Text.Substring(0, 1)) = True OrElse IsNumeric(TextBox3.Text.Substring(0, 1)) = True OrElse IsNumeric(TextBox14.Text.Substring(0, 1)) = True Then
-            MsgBox("First 3 data fields and Name of App are required and cannot begin with a number.", MsgBoxStyle.OkOnly, Nothing)
+        If TextBox1.Text = "" OrElse TextBox2.Text = "" OrElse TextBox3.Text = "" OrElse TextBox14.Text = "" OrElse IsNumeric(TextBox1.Text.Substring(0, 1)) = True OrElse IsNumeric(TextBox2.Text.Substring(0, 1)) = True OrElse IsNumeric(TextBox3.Text.Substring(0, 1)) = True OrElse IsNumeric(TextBox14.Text.Substring(0, 1)) = True OrElse {TextBox4, TextBox5, TextBox6, TextBox7, TextBox8, TextBox9, TextBox10, TextBox11, TextBox12, TextBox13}.Any(Function(t) IsNumeric(Mid(t.Text, 1, 1))) Then
+            MsgBox("First 3 data fields and Name of App are required, and no field can begin with a number.", MsgBoxStyle.OkOnly, Nothing)
             Exit Sub
         End If
 

@@ -92,7 +92,7 @@ Public Class DTS_to_online
                 Else
                     lvi = ListView1.Items.Add(fi.Name)
                 End If
-                If fi.Name.Substring(fi.Name.IndexOf(".") + 1) <> "xml" Then
+                If fi.Name.Substring(fi.Name.LastIndexOf(".") + 1) <> "xml" Then
                     lvi.SubItems.Add("attachment")
                     lvi.BackColor = Color.AntiqueWhite
                 Else
@@ -173,7 +173,7 @@ Public Class DTS_to_online
             Else
                 filenamedirtemp = ListView1.SelectedItems(0).SubItems(2).Text & "_tg_" & ListView1.SelectedItems(0).Text
             End If
-            If filenamedirtemp.Substring(filenamedirtemp.IndexOf(".") + 1) <> "xml" Then
+            If filenamedirtemp.Substring(filenamedirtemp.LastIndexOf(".") + 1) <> "xml" Then
                 If MessageBox.Show("Open file in associated application for the type of file", "Open file", MessageBoxButtons.OKCancel, MessageBoxIcon.None, MessageBoxDefaultButton.Button1) = DialogResult.OK Then
                     Process.Start(subdir & filenamedirtemp)
                 End If
@@ -482,7 +482,7 @@ Public Class DTS_to_online
             Case Is = 66
                 query_url = query_url.Replace("v7", "v13").Replace("v8", "v14")
             Case Is = 67
-                query_url = query_url.Replace("v12", "v13").Replace("v13", "v14")
+                query_url = query_url.Replace("v13", "v14").Replace("v12", "v13")
             Case Is = 68
                 query_url = query_url.Replace("v13", "v15").Replace("v12", "v14").Replace("v11", "v13")
         End Select

@@ -42,7 +42,7 @@ Public Class ListSort
 
     ' The Type column's value as fill_list computes it.
     Private Function record_type(ByVal f As System.IO.FileInfo) As String
-        If f.Name.Substring(f.Name.IndexOf(".") + 1) <> "xml" Then Return "attachment"
+        If f.Name.Substring(f.Name.LastIndexOf(".") + 1) <> "xml" Then Return "attachment"
         If System.IO.File.Exists(f.DirectoryName & "/enc/" & f.Name) Then Return "data_encrypted"
         Return "data"
     End Function

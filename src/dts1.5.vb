@@ -456,7 +456,7 @@ Partial Public Class dts1
         ButtonPrint_Click(sender, e)
     End Sub
     Private Sub PrintAllRecordsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        ButtonDelete_Click(sender, e)
+        buttonall_click()
     End Sub
     Private Sub EmailCurrentRecordToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         ButtonEmail_Click(sender, e)

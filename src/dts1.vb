@@ -109,7 +109,7 @@ Partial Public Class dts1
                     lvitem = ListView1.Items.Add(resultdir.Name)
                 End If
 
-                If (resultdir.Name.Substring(resultdir.Name.IndexOf(".") + 1) <> "xml") Then
+                If (resultdir.Name.Substring(resultdir.Name.LastIndexOf(".") + 1) <> "xml") Then
                     lvitem.SubItems.Add("attachment")
                     lvitem.BackColor = Color.AntiqueWhite
                 Else
@@ -229,7 +229,7 @@ Partial Public Class dts1
                 myfile = ListView1.SelectedItems(0).SubItems(2).Text + "_tg_" + ListView1.SelectedItems(0).Text
 
             End If
-            If myfile.Substring(myfile.IndexOf(".") + 1) <> "xml" Then
+            If myfile.Substring(myfile.LastIndexOf(".") + 1) <> "xml" Then
                 If MessageBox.Show("Open file in associated application for the type of file", "Open file", MessageBoxButtons.OKCancel) = _
  DialogResult.OK Then
 

@@ -99,7 +99,7 @@ Public Class DTS_print
                 Else
                     itm = ListView1.Items.Add(fileinfo.Name)
                 End If
-                If fileinfo.Name.Substring(fileinfo.Name.IndexOf(".") + 1) <> "xml" Then
+                If fileinfo.Name.Substring(fileinfo.Name.LastIndexOf(".") + 1) <> "xml" Then
                     itm.SubItems.Add("attachment")
                     itm.BackColor = Color.AntiqueWhite
                 Else
@@ -442,7 +442,7 @@ Public Class DTS_print
     End Sub
     Private Sub PrintAllRecordsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        ButtonDelete_Click(sender, e)
+        buttonall_click()
 
     End Sub
     Private Sub EmailCurrentRecordToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

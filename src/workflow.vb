@@ -355,9 +355,9 @@ Public Class workflow
                         func_filename = CheckedListBox1.Name + "_tg_" + CheckedListBox1.Items(jj).ToString
                     End If
 
-                    ' Only the text after the first dot is compared. "report.xml" is parsed as a
-                    ' record, but "a.b.xml" yields "b.xml" and is printed as an attachment.
-                    If func_filename.Substring(func_filename.IndexOf(".") + 1) = "xml" Then
+                    ' Only the text after the last dot is compared, so "report.xml" and "a.b.xml"
+                    ' are both parsed as records.
+                    If func_filename.Substring(func_filename.LastIndexOf(".") + 1) = "xml" Then
 
                         objWriter.WriteLine("         " + CheckedListBox1.Items(jj).ToString.Substring(0, CheckedListBox1.Items(jj).ToString.IndexOf(".xml")))
 

@@ -151,15 +151,22 @@ Public Class DataAppTests
                 Dim shown As New List(Of String)
                 OpenApp(d, Sub(g)
                     SaveRecord(d, g, True)
+                    ' The same record in a category whose name holds a dot.
+                    For Each f In {"", "enc/"}
+                        File.Copy(dts.subdir & f & Rec, dts.subdir & f & "02.5-Rx_tg_Ann Jan Cough.xml")
+                    Next
+                    File.WriteAllText(dts.subdirkey & "stages/02.5-Rx.xml", "")
                     InDialog(Of dts1)(d, GridLink(g, Rec, -1), Sub(r) shown.AddRange(Fields(r).Take(3).Select(Function(t) t.Text)))
-                    InRecords(d, g, "020-Rx", Sub(r)
-                        r.ListView1.Items(0).Selected = True
-                        Protected_(r.ListView1, "OnItemActivate", EventArgs.Empty)
-                        shown.AddRange(Fields(r).Take(3).Select(Function(t) t.Text))
-                    End Sub)
+                    For Each cat In {"020-Rx", "02.5-Rx"}
+                        InRecords(d, g, cat, Sub(r)
+                            r.ListView1.Items(0).Selected = True
+                            Protected_(r.ListView1, "OnItemActivate", EventArgs.Empty)
+                            shown.AddRange(Fields(r).Take(3).Select(Function(t) t.Text))
+                        End Sub)
+                    Next
                 End Sub)
                 Assert.Empty(d.Failures)
-                Assert.Equal({"Ann", "Jan", "Cough", "Ann", "Jan", "Cough"}, shown)
+                Assert.Equal({"Ann", "Jan", "Cough", "Ann", "Jan", "Cough", "Ann", "Jan", "Cough"}, shown)
             End Using
         End Sub)
     End Sub

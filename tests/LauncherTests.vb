@@ -110,8 +110,14 @@ Public Class LauncherTests
                                         c.TextBox1.Text = "Title" : c.TextBox2.Text = "Author" : c.TextBox3.Text = "Year"
                                         c.Button1.PerformClick()
                                     End Sub
-                       d.Answer("prompt_enc") : d.Answer("maxlimit") : d.Answer("Custom", define) : d.Answer("MsgBox") : d.Answer("DTS_grid")
+                       ' An optional field that begins with a digit is refused first.
+                       Dim digitFirst = Sub(f As Form)
+                                            CType(f, Custom).TextBox4.Text = "2nd Author" : define(f)
+                                            CType(f, Custom).TextBox4.Text = "" : define(f)
+                                        End Sub
+                       d.Answer("prompt_enc") : d.Answer("maxlimit") : d.Answer("Custom", digitFirst) : d.Answer("MsgBox") : d.Answer("MsgBox") : d.Answer("DTS_grid")
                        app.Button31.PerformClick()
+                       Assert.Contains("First 3 data fields and Name of App are required, and no field can begin with a number.", d.Seen)
                        Assert.Contains("Template successfully created. Click Ok, then start adding data.", d.Seen)
                        Assert.Equal("My Books", app.Button31.Text)
                        Assert.Equal("My Books", File.ReadAllText(app.dirv3 & "customnames/name1.txt"))
