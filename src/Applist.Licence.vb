@@ -357,7 +357,7 @@ Partial Public Class Applist
 
     Private Sub set_pass()
 
-        Dim pass1 As String
+        Dim confirm_password As String
 
         If Not File.Exists(dirv3 & "key/pwd.txt") Then
 
@@ -371,9 +371,9 @@ Partial Public Class Applist
                     MsgBox("Password has to be less than 8 characters")
 
                 Else
-                    pass1 = InputBox("Enter password Again:", "Confirm Password", "")
+                    confirm_password = InputBox("Enter password Again:", "Confirm Password", "")
 
-                    If Not pass1 = password Then
+                    If Not confirm_password = password Then
                         password = "123"
                         MsgBox("Confirm password didn't match. Password defaulted to 123 . Please make a note for subsequent access")
                     Else
