@@ -197,11 +197,11 @@ Partial Public Class Applist_buttons
     Private Sub save_password()
         subs.cd(dirv3 & "key/")
         Dim streamSave As New System.IO.FileStream(dirv3 & "key/pwd.txt", IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
-        Dim myweb As New System.IO.StreamWriter(streamSave)
+        Dim writer As New System.IO.StreamWriter(streamSave)
 
         CreateKey(password)
-        myweb.WriteLine(System.Convert.ToBase64String(Me.Key))
-        myweb.Close()
+        writer.WriteLine(System.Convert.ToBase64String(Me.Key))
+        writer.Close()
         streamSave.Close()
         MsgBox("Your password has been set to: " & password & ". Please write it in a safe place. Application will prompt for password upon startup." & Chr(13) & " This password barrier upon startup of application provides security from a casual user but can be bypassed by an expert. For enhanced security of data, use the encryption of data records feature.")
         dts.password = password
