@@ -145,7 +145,7 @@ Public Class ICR_enterResume
             Dim jobd As Array = Split(jobdescedit.Trim(sepchars.ToCharArray), " ")
 
             ' The duplicate check below relies on the sort placing equal words next to each other.
-            Array.Sort(jobd, New clsCompareFileInfo1)
+            Array.Sort(jobd, New clsCompareWords)
 
             For jd = 0 To jobd.Length - 1
 

@@ -1,4 +1,4 @@
-Public Class clsCompareFileInfo1
+Public Class clsCompareWords
     Implements IComparer
 
     ' Words are compared without case, so the same word in any case ends up next to itself.
