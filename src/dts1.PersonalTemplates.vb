@@ -26,7 +26,7 @@ Partial Public Class dts1
     Private Sub Set_temp_file()
         ' One variable serves every block. The block that runs creates its own writer, fills it
         ' and closes it, so after a normal run no writer stays open.
-        Dim xmltextwrite_final89 As XmlTextWriter
+        Dim tempwriter As XmlTextWriter
         ' These are separate Ifs, not ElseIf, but every tested name is different, so at most one
         ' block runs per call. The comparison is on exact text, so a name that differs only in
         ' case or spacing runs no block.
@@ -35,8 +35,8 @@ Partial Public Class dts1
             ' folder separator. Otherwise the file is created beside the folder, with the folder
             ' name as a prefix. Passing Nothing as the encoding makes the writer use UTF-8 and
             ' leave the encoding attribute out of the XML declaration.
-            xmltextwrite_final89 = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
-            With xmltextwrite_final89
+            tempwriter = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
+            With tempwriter
                 .Formatting = Formatting.Indented 'Use automatic indentation for readability
                 ' The root written next takes its name from LabelApp.Text, not from app_name, so
                 ' the label must hold the area name when this runs. After spaces become
@@ -116,8 +116,8 @@ Partial Public Class dts1
         ' Home repair template with 11 fields, ending in Comments. The root name again comes from
         ' LabelApp.Text.
         If app_name = "Home Repair" Then
-            xmltextwrite_final89 = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
-            With xmltextwrite_final89
+            tempwriter = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
+            With tempwriter
                 .Formatting = Formatting.Indented 'Use automatic indentation for readability
                 .WriteStartDocument()
                 'Write an element (this one is the root)
@@ -173,8 +173,8 @@ Partial Public Class dts1
 
         ' Car servicing template with 11 fields, ending in Comments.
         If app_name = "Car Servicing" Then
-            xmltextwrite_final89 = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
-            With xmltextwrite_final89
+            tempwriter = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
+            With tempwriter
                 .Formatting = Formatting.Indented 'Use automatic indentation for readability
                 .WriteStartDocument()
                 'Write an element (this one is the root)
@@ -228,8 +228,8 @@ Partial Public Class dts1
 
         ' Travel template with 11 fields. The last one is Other_Comments, not Comments.
         If app_name = "Travel Records" Then
-            xmltextwrite_final89 = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
-            With xmltextwrite_final89
+            tempwriter = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
+            With tempwriter
                 .Formatting = Formatting.Indented 'Use automatic indentation for readability
                 .WriteStartDocument()
                 'Write an element (this one is the root)
@@ -287,8 +287,8 @@ Partial Public Class dts1
 
         ' Book reading template with 10 fields, ending in Comments.
         If app_name = "Book Reading" Then
-            xmltextwrite_final89 = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
-            With xmltextwrite_final89
+            tempwriter = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
+            With tempwriter
                 .Formatting = Formatting.Indented 'Use automatic indentation for readability
                 .WriteStartDocument()
                 'Write an element (this one is the root)
@@ -340,8 +340,8 @@ Partial Public Class dts1
         ' Password template with 10 fields, ending in Comments. Only empty elements are written
         ' here; no account values go into this file.
         If app_name = "Passwords Storage" Then
-            xmltextwrite_final89 = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
-            With xmltextwrite_final89
+            tempwriter = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
+            With tempwriter
                 .Formatting = Formatting.Indented 'Use automatic indentation for readability
                 .WriteStartDocument()
                 'Write an element (this one is the root)
@@ -390,8 +390,8 @@ Partial Public Class dts1
 
         ' Stock template with 11 fields, ending in Comments.
         If app_name = "Stocks" Then
-            xmltextwrite_final89 = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
-            With xmltextwrite_final89
+            tempwriter = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
+            With tempwriter
                 .Formatting = Formatting.Indented 'Use automatic indentation for readability
                 .WriteStartDocument()
                 'Write an element (this one is the root)
@@ -444,8 +444,8 @@ Partial Public Class dts1
 
         ' Coursework template with 12 fields, ending in Comments.
         If app_name = "Student Coursework" Then
-            xmltextwrite_final89 = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
-            With xmltextwrite_final89
+            tempwriter = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
+            With tempwriter
                 .Formatting = Formatting.Indented 'Use automatic indentation for readability
                 .WriteStartDocument()
                 'Write an element (this one is the root)
@@ -502,8 +502,8 @@ Partial Public Class dts1
 
         ' Allergy template with 12 fields, ending in Comments.
         If app_name = "Allergies" Then
-            xmltextwrite_final89 = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
-            With xmltextwrite_final89
+            tempwriter = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
+            With tempwriter
                 .Formatting = Formatting.Indented 'Use automatic indentation for readability
                 .WriteStartDocument()
                 'Write an element (this one is the root)
@@ -561,8 +561,8 @@ Partial Public Class dts1
         ' Friends address template with 12 fields. Several literals below carry trailing spaces,
         ' which become trailing underscores in the element names.
         If app_name = "Friends Addresses" Then
-            xmltextwrite_final89 = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
-            With xmltextwrite_final89
+            tempwriter = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
+            With tempwriter
                 .Formatting = Formatting.Indented 'Use automatic indentation for readability
                 .WriteStartDocument()
                 'Write an element (this one is the root)
@@ -624,8 +624,8 @@ Partial Public Class dts1
 
         ' Shopping list template with 11 fields, ending in Comments.
         If app_name = "Shopping Lists" Then
-            xmltextwrite_final89 = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
-            With xmltextwrite_final89
+            tempwriter = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
+            With tempwriter
                 .Formatting = Formatting.Indented 'Use automatic indentation for readability
                 .WriteStartDocument()
                 'Write an element (this one is the root)
@@ -677,8 +677,8 @@ Partial Public Class dts1
 
         ' Debt template with 12 fields, ending in Comments.
         If app_name = "Outstanding Debt" Then
-            xmltextwrite_final89 = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
-            With xmltextwrite_final89
+            tempwriter = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
+            With tempwriter
                 .Formatting = Formatting.Indented 'Use automatic indentation for readability
                 .WriteStartDocument()
                 'Write an element (this one is the root)
@@ -734,8 +734,8 @@ Partial Public Class dts1
 
         ' Weight and exercise template with 9 fields, ending in Comments.
         If app_name = "Weight and Exercise" Then
-            xmltextwrite_final89 = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
-            With xmltextwrite_final89
+            tempwriter = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
+            With tempwriter
                 .Formatting = Formatting.Indented 'Use automatic indentation for readability
                 .WriteStartDocument()
                 'Write an element (this one is the root)
@@ -781,8 +781,8 @@ Partial Public Class dts1
         ' Kids activities template with 12 fields, ending in Comments. Two literals below end in a
         ' space.
         If app_name = "Kids Activities" Then
-            xmltextwrite_final89 = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
-            With xmltextwrite_final89
+            tempwriter = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
+            With tempwriter
                 .Formatting = Formatting.Indented 'Use automatic indentation for readability
                 .WriteStartDocument()
                 'Write an element (this one is the root)
@@ -843,8 +843,8 @@ Partial Public Class dts1
 
         ' Jobs template with 14 fields, ending in Comments.
         If app_name = "Jobs" Then
-            xmltextwrite_final89 = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
-            With xmltextwrite_final89
+            tempwriter = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
+            With tempwriter
                 .Formatting = Formatting.Indented 'Use automatic indentation for readability
                 .WriteStartDocument()
                 'Write an element (this one is the root)
@@ -904,8 +904,8 @@ Partial Public Class dts1
 
         ' Retirement account template with 11 fields, ending in Comments.
         If app_name = "Retirement Accounts" Then
-            xmltextwrite_final89 = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
-            With xmltextwrite_final89
+            tempwriter = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
+            With tempwriter
                 .Formatting = Formatting.Indented 'Use automatic indentation for readability
                 .WriteStartDocument()
                 'Write an element (this one is the root)
@@ -955,8 +955,8 @@ Partial Public Class dts1
 
         ' Address history template with 9 fields, ending in Comments.
         If app_name = "Personal Address History" Then
-            xmltextwrite_final89 = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
-            With xmltextwrite_final89
+            tempwriter = New XmlTextWriter(subdirkey & "temp.xml", Nothing)
+            With tempwriter
                 .Formatting = Formatting.Indented 'Use automatic indentation for readability
                 .WriteStartDocument()
                 'Write an element (this one is the root)
