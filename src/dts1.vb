@@ -66,17 +66,17 @@ Partial Public Class dts1
     End Sub
     Private Sub fill_categories_list()
         Dim folder As DirectoryInfo = New DirectoryInfo(dts.subdirkey + "stages/")
-        Dim log As FileInfo()
+        Dim stagefiles As FileInfo()
         ' Put each FileInfo object into an array.
-        log = folder.GetFiles("*.*")
+        stagefiles = folder.GetFiles("*.*")
 
-        Array.Sort(log, New clsCompareFileInfo())
+        Array.Sort(stagefiles, New clsCompareFileInfo())
         ' Loop through array
         Me.ComboBox1.Items.Clear()
-        Dim subirfile As FileInfo
-        For Each subirfile In log
-            ComboBox1.Items.Add(subirfile.Name.Substring(0, subirfile.Name.IndexOf(".xml")))
-        Next subirfile
+        Dim stagefile As FileInfo
+        For Each stagefile In stagefiles
+            ComboBox1.Items.Add(stagefile.Name.Substring(0, stagefile.Name.IndexOf(".xml")))
+        Next stagefile
 
         ComboBox1.SelectedItem = ComboBox1.Items.Item(0)
     End Sub
@@ -92,40 +92,39 @@ Partial Public Class dts1
             Me.ListView1.Columns.Add("Folder", 200, HorizontalAlignment.Left)
             Me.ListView1.Columns.Add("Date Modified", 100, HorizontalAlignment.Left)
             Dim recorddir As New System.IO.DirectoryInfo(subdir)
-            Dim samedir As DirectoryInfo = recorddir
-            Dim resultdir As FileInfo
-            Dim logdir As FileInfo()
+            Dim recordfile As FileInfo
+            Dim recordfiles As FileInfo()
             Dim lvitem As ListViewItem
-            logdir = samedir.GetFiles("*" + stage_name + "_tg_" + TextBoxSearch.Text + "*.*")
+            recordfiles = recorddir.GetFiles("*" + stage_name + "_tg_" + TextBoxSearch.Text + "*.*")
 
-            Array.Sort(logdir, New ListSort(sort_num))
+            Array.Sort(recordfiles, New ListSort(sort_num))
             prev_sort_num = sort_num
-            For Each resultdir In logdir
+            For Each recordfile In recordfiles
                 'Determine if .xml and if encrypted
 
-                If resultdir.Name.IndexOf("_tg_") <> -1 Then
-                    lvitem = ListView1.Items.Add(resultdir.Name.Substring(resultdir.Name.IndexOf("_tg_") + 4))
+                If recordfile.Name.IndexOf("_tg_") <> -1 Then
+                    lvitem = ListView1.Items.Add(recordfile.Name.Substring(recordfile.Name.IndexOf("_tg_") + 4))
                 Else
-                    lvitem = ListView1.Items.Add(resultdir.Name)
+                    lvitem = ListView1.Items.Add(recordfile.Name)
                 End If
 
-                If (resultdir.Name.Substring(resultdir.Name.LastIndexOf(".") + 1) <> "xml") Then
+                If (recordfile.Name.Substring(recordfile.Name.LastIndexOf(".") + 1) <> "xml") Then
                     lvitem.SubItems.Add("attachment")
                     lvitem.BackColor = Color.AntiqueWhite
                 Else
-                    If File.Exists(subdir + "enc/" + resultdir.Name) Then
+                    If File.Exists(subdir + "enc/" + recordfile.Name) Then
                         lvitem.SubItems.Add("data_encrypted")
                     Else
                         lvitem.SubItems.Add("data")
                     End If
 
                 End If
-                If resultdir.Name.IndexOf("_tg_") <> -1 Then
-                    lvitem.SubItems.Add(resultdir.Name.Substring(0, resultdir.Name.IndexOf("_tg_")))
+                If recordfile.Name.IndexOf("_tg_") <> -1 Then
+                    lvitem.SubItems.Add(recordfile.Name.Substring(0, recordfile.Name.IndexOf("_tg_")))
                 Else
                     lvitem.SubItems.Add("")
                 End If
-                lvitem.SubItems.Add(CStr(resultdir.LastWriteTime))
+                lvitem.SubItems.Add(CStr(recordfile.LastWriteTime))
             Next
         End If
     End Sub
@@ -135,8 +134,8 @@ Partial Public Class dts1
             IO.Directory.CreateDirectory(Applist.dir + "EvraNo Custom 1/todoall/")
         End If
         Dim recorddir As New System.IO.DirectoryInfo(Applist.dir + "EvraNo Custom 1/todoall/")
-        Dim samedir As FileInfo() = recorddir.GetFiles("*.*")
-        If samedir.Count = 0 Then
+        Dim todofiles As FileInfo() = recorddir.GetFiles("*.*")
+        If todofiles.Count = 0 Then
             MsgBox("No items added yet. Please use the Button To Do Lists / Planning on any App to enter To Do items")
             Exit Sub
         End If
@@ -144,9 +143,9 @@ Partial Public Class dts1
         Dim j As Integer = 1
         todoout.WriteLine("Past Due Items for all Apps as of " + Today.ToString("yyyy-MM-dd"))
         todoout.WriteLine("")
-        For i As Integer = 0 To samedir.Count - 1
-            If (samedir(i).Name.Substring(0, 10) < Today.ToString("yyyy-MM-dd") And samedir(i).Name.Substring(10, 1) = "_") Then
-                todoout.WriteLine("   " & j & ") " + samedir(i).Name.Substring(11, samedir(i).Name.IndexOf(".xml") - 11) & " - Due By " & samedir(i).Name.Substring(0, 10))
+        For i As Integer = 0 To todofiles.Count - 1
+            If (todofiles(i).Name.Substring(0, 10) < Today.ToString("yyyy-MM-dd") And todofiles(i).Name.Substring(10, 1) = "_") Then
+                todoout.WriteLine("   " & j & ") " + todofiles(i).Name.Substring(11, todofiles(i).Name.IndexOf(".xml") - 11) & " - Due By " & todofiles(i).Name.Substring(0, 10))
                 j += 1
             End If
         Next
@@ -161,8 +160,8 @@ Partial Public Class dts1
             IO.Directory.CreateDirectory(Applist.dir + "EvraNo Custom 1/todoall/")
         End If
         Dim recorddir As New System.IO.DirectoryInfo(Applist.dir + "EvraNo Custom 1/todoall/")
-        Dim samedir As FileInfo() = recorddir.GetFiles("*.*")
-        If samedir.Count = 0 Then
+        Dim todofiles As FileInfo() = recorddir.GetFiles("*.*")
+        If todofiles.Count = 0 Then
             MsgBox("No items added yet. Please use the Button To Do Lists / Planning on any App to enter To Do items")
             Exit Sub
         End If
@@ -170,9 +169,9 @@ Partial Public Class dts1
         Dim j As Integer = 1
         todoout.WriteLine("Items due within 30 days for all Apps as of " + Today.ToString("yyyy-MM-dd"))
         todoout.WriteLine("")
-        For i As Integer = 0 To samedir.Count - 1
-            If (samedir(i).Name.Substring(0, 10) <= Today.AddDays(30).ToString("yyyy-MM-dd") And samedir(i).Name.Substring(0, 10) >= Today.ToString("yyyy-MM-dd") And samedir(i).Name.Substring(10, 1) = "_") Then
-                todoout.WriteLine("   " & j & ") " + samedir(i).Name.Substring(11, samedir(i).Name.IndexOf(".xml") - 11) & " - Due By " & samedir(i).Name.Substring(0, 10))
+        For i As Integer = 0 To todofiles.Count - 1
+            If (todofiles(i).Name.Substring(0, 10) <= Today.AddDays(30).ToString("yyyy-MM-dd") And todofiles(i).Name.Substring(0, 10) >= Today.ToString("yyyy-MM-dd") And todofiles(i).Name.Substring(10, 1) = "_") Then
+                todoout.WriteLine("   " & j & ") " + todofiles(i).Name.Substring(11, todofiles(i).Name.IndexOf(".xml") - 11) & " - Due By " & todofiles(i).Name.Substring(0, 10))
                 j += 1
             End If
         Next
@@ -207,14 +206,14 @@ Partial Public Class dts1
     Public Sub CreateKey(ByVal strKey As String)
         Dim arrbKey(7) As Byte                                '  Create key array 
         Dim arrbHashedKey() As Byte                          ' Hash key
-        Dim encUTF8 As New System.Text.ASCIIEncoding()        ' Convert String to byte array
+        Dim encASCII As New System.Text.ASCIIEncoding()        ' Convert String to byte array
         Dim nCount As Integer = 0
-        encUTF8.GetBytes(strKey, nCount, strKey.Length, arrbKey, nCount)
+        encASCII.GetBytes(strKey, nCount, strKey.Length, arrbKey, nCount)
 
         ' Using a hash function, convert Strt Hash 
-        Dim shaSingleton As New SHA1CryptoServiceProvider()
+        Dim sha1Provider As New SHA1CryptoServiceProvider()
 
-        arrbHashedKey = shaSingleton.ComputeHash(arrbKey)
+        arrbHashedKey = sha1Provider.ComputeHash(arrbKey)
         For nCount = 0 To 7
             Key(nCount) = arrbHashedKey(nCount)
         Next nCount
@@ -256,13 +255,13 @@ Partial Public Class dts1
     Private Sub show_empty_form()
         tlp_detail.Controls.Clear()
         Me.ButtonCopy.Visible = False
-        Dim empty_form_key As String = subdirkey + "temp.xml"
+        Dim template_file As String = subdirkey + "temp.xml"
 
-        If IO.File.Exists(empty_form_key) Then
+        If IO.File.Exists(template_file) Then
             Dim doc1 As XmlDocument = New XmlDocument()
 
             Dim count As Integer
-            doc1.Load(empty_form_key)
+            doc1.Load(template_file)
 
             Dim node1 As XmlNode
             node1 = doc1.DocumentElement
