@@ -36,7 +36,7 @@ Partial Public Class dts1
             label_detail = New Label
 
             label_detail.Size = New System.Drawing.Size(180, 40)
-            label_detail.Font = New System.Drawing.Font("Arial", Decimal.ToSingle(New Decimal(10)), System.Drawing.FontStyle.Regular)
+            label_detail.Font = New System.Drawing.Font("Arial", 10, System.Drawing.FontStyle.Regular)
             label_detail.Name = "label_" & i.ToString
             ' Start 1 with no count replaces every underscore, e.g. "Due_Date" becomes "Due Date".
             label_detail.Text = Replace(root.ChildNodes.Item(i).Name.ToString(), "_", " ", 1)
@@ -49,7 +49,7 @@ Partial Public Class dts1
             tb_detail.ScrollBars = ScrollBars.Vertical
             tb_detail.WordWrap = True
             tb_detail.Multiline = True
-            tb_detail.Font = New System.Drawing.Font("Arial", Decimal.ToSingle(New Decimal(10)), System.Drawing.FontStyle.Regular)
+            tb_detail.Font = New System.Drawing.Font("Arial", 10, System.Drawing.FontStyle.Regular)
             tb_detail.Name = "TB__" & i.ToString
             ' A file of the same name under the "enc/" subfolder marks this record as encrypted.
             ' Without a password, encrypted values are shown and copied as stored.
