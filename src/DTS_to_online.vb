@@ -327,7 +327,6 @@ Public Class DTS_to_online
                 Dim crystream As New CryptoStream(memorystream, des.CreateDecryptor(Key, iv), CryptoStreamMode.Read)
                 Dim streamReader As New StreamReader(crystream)
                 Dim retstr As String = streamReader.ReadToEnd()
-                retstr.ToString()
                 streamReader.Close()
                 Return retstr
             Catch ex As Exception

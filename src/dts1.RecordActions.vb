@@ -512,7 +512,6 @@ Partial Public Class dts1
                 Dim cs As New CryptoStream(ms, des.CreateDecryptor(Key, iv), CryptoStreamMode.Read)
                 Dim sr As New StreamReader(cs)
                 Dim val As String = sr.ReadToEnd()
-                val.ToString()
                 sr.Close()
                 Value = val
             Catch ex As Exception

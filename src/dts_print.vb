@@ -501,7 +501,6 @@ Public Class DTS_print
                 Dim cs As New CryptoStream(ms, des.CreateDecryptor(Me.Key, iv), CryptoStreamMode.Read)
                 Dim sr As New StreamReader(cs)
                 Dim retstr As String = sr.ReadToEnd()
-                retstr.ToString()
                 sr.Close()
                 Return retstr
             Catch ex As Exception
