@@ -174,8 +174,7 @@ Public Class DTS_print
 
             If MessageBox.Show("Delete Checked Data records? Please Confirm.", "Delete data records", MessageBoxButtons.YesNo, MessageBoxIcon.None, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
                 Dim filepath As String
-                Dim indexi As Integer = 0
-                For i As Integer = indexi To ListView1.CheckedItems.Count - 1
+                For i As Integer = 0 To ListView1.CheckedItems.Count - 1
                     If ListView1.CheckedItems(i).SubItems(2).Text = "" Then
                         filepath = ListView1.CheckedItems(i).Text
                     Else
@@ -199,8 +198,7 @@ Public Class DTS_print
             Dim fn As String
             Dim writer As New StreamWriter(maindirprint & "Print_Selections.txt")
             writer.Write(LabelApp.Text)
-            Dim indexi As Integer = 0
-            For i As Integer = indexi To ListView1.CheckedItems.Count - 1
+            For i As Integer = 0 To ListView1.CheckedItems.Count - 1
                 If ListView1.CheckedItems(i).Text.Substring(ListView1.CheckedItems(i).Text.IndexOf(".") + 1) = "xml" Then
                     writer.WriteLine()
                     writer.WriteLine()
@@ -214,8 +212,7 @@ Public Class DTS_print
                     doc.Load(subdir & fn)
                     only_filename_data = fn
                     Dim xNod As Xml.XmlNode = doc.DocumentElement
-                    Dim indexj As Integer = 0
-                    For j As Integer = indexj To xNod.ChildNodes.Count - 1
+                    For j As Integer = 0 To xNod.ChildNodes.Count - 1
                         writer.Write(vbTab & Replace(xNod.ChildNodes.Item(j).Name.ToString, "_", " ") & ": ")
                         If System.IO.File.Exists(subdir & "enc/" & only_filename_data) Then
                             If password > "" Then
@@ -245,8 +242,7 @@ Public Class DTS_print
             Dim fn As String
             Dim writer As New StreamWriter(subdirkey & LabelApp.Text & ".txt")
             writer.Write(LabelApp.Text)
-            Dim indexi As Integer = 0
-            For i As Integer = indexi To ListView1.CheckedItems.Count - 1
+            For i As Integer = 0 To ListView1.CheckedItems.Count - 1
                 If ListView1.CheckedItems(i).Text.Substring(ListView1.CheckedItems(i).Text.IndexOf(".") + 1) = "xml" Then
                     writer.WriteLine()
                     writer.WriteLine()
@@ -260,8 +256,7 @@ Public Class DTS_print
                     doc.Load(subdir & fn)
                     only_filename_data = fn
                     Dim xNod As Xml.XmlNode = doc.DocumentElement
-                    Dim indexj As Integer = 0
-                    For j As Integer = indexj To xNod.ChildNodes.Count - 1
+                    For j As Integer = 0 To xNod.ChildNodes.Count - 1
                         writer.Write(vbTab & Replace(xNod.ChildNodes.Item(j).Name.ToString, "_", " ") & ": ")
                         If System.IO.File.Exists(subdir & "enc/" & only_filename_data) Then
                             If password > "" Then
@@ -291,10 +286,9 @@ Public Class DTS_print
         If ListView1.Items.Count > 0 Then
             Dim writer As New StreamWriter(maindirprint & "showall.html")
             Dim fn As String
-            Dim indexi As Integer = 0
             Dim indexrow As Integer
 
-            For indexrow = indexi To ListView1.Items.Count - 1
+            For indexrow = 0 To ListView1.Items.Count - 1
                 If ListView1.Items(indexrow).Text.Substring(ListView1.Items(indexrow).Text.IndexOf(".") + 1) = "xml" Then
                     If ListView1.Items(indexrow).SubItems(2).Text = "" Then
                         fn = ListView1.Items(indexrow).Text
@@ -311,16 +305,14 @@ Public Class DTS_print
                         writer.Write(LabelApp.Text)
                         writer.WriteLine()
                         writer.Write("<tr>")
-                        Dim indexh As Integer = 0
-                        For j = indexh To xNod.ChildNodes.Count - 1
+                        For j = 0 To xNod.ChildNodes.Count - 1
                             writer.Write("<th>" & Replace(xNod.ChildNodes.Item(j).Name.ToString, "_", " ") & "</th>")
                         Next
                         writer.Write("</tr>")
                         i = i + 1
                     End If
                     writer.Write("<tr>")
-                    Dim indexj As Integer = 0
-                    For j = indexj To xNod.ChildNodes.Count - 1
+                    For j = 0 To xNod.ChildNodes.Count - 1
                         If System.IO.File.Exists(subdir & "enc/" & only_filename_data) Then
                             If password > "" Then
                                 writer.WriteLine("<td valign=top>" & SymmetricDecryption(xNod.ChildNodes.Item(j).InnerText.ToString) & "</td>")
@@ -349,10 +341,9 @@ Public Class DTS_print
         If ListView1.CheckedItems.Count > 0 Then
             Dim writer As New StreamWriter(maindirprint & "exportall.html")
             Dim fn As String
-            Dim indexi As Integer = 0
             Dim indexrow As Integer
 
-            For indexrow = indexi To ListView1.CheckedItems.Count - 1
+            For indexrow = 0 To ListView1.CheckedItems.Count - 1
                 If ListView1.CheckedItems(indexrow).Text.Substring(ListView1.CheckedItems(indexrow).Text.IndexOf(".") + 1) = "xml" Then
                     If ListView1.CheckedItems(indexrow).SubItems(2).Text = "" Then
                         fn = ListView1.CheckedItems(indexrow).Text
@@ -370,8 +361,7 @@ Public Class DTS_print
                         writer.WriteLine()
                         writer.Write("<tr>")
                         writer.Write("<th>Category</th>")
-                        Dim indexh As Integer = 0
-                        For j = indexh To xNod.ChildNodes.Count - 1
+                        For j = 0 To xNod.ChildNodes.Count - 1
                             writer.Write("<th>" & Replace(xNod.ChildNodes.Item(j).Name.ToString, "_", " ") & "</th>")
                         Next
                         writer.Write("</tr>")
@@ -380,8 +370,7 @@ Public Class DTS_print
                     writer.Write("<tr>")
                     writer.WriteLine("<td valign=top>" & ListView1.CheckedItems(indexrow).SubItems(2).Text & "</td>")
 
-                    Dim indexj As Integer = 0
-                    For j = indexj To xNod.ChildNodes.Count - 1
+                    For j = 0 To xNod.ChildNodes.Count - 1
                         If System.IO.File.Exists(subdir & "enc/" & only_filename_data) Then
                             If password > "" Then
                                 writer.WriteLine("<td valign=top>" & SymmetricDecryption(xNod.ChildNodes.Item(j).InnerText.ToString) & "</td>")
