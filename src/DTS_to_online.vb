@@ -118,7 +118,6 @@ Public Class DTS_to_online
         tlp_detail.GrowStyle = TableLayoutPanelGrowStyle.AddRows
         tlp_detail.ColumnCount = 2
         SplitContainer3.Panel1.AutoScroll = True
-        Return
     End Sub
     Private Sub ListView1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.Click
     End Sub
@@ -153,29 +152,29 @@ Public Class DTS_to_online
         fill_list()
     End Sub
     Sub CreateKey(ByVal strKey As String)
-        Dim temp(7) As Byte
-        Dim temp2 As Byte()
+        Dim arrayKey(7) As Byte
+        Dim hashBytes As Byte()
         Dim encoding As New ASCIIEncoding
-        Dim md5 As SHA1CryptoServiceProvider
-        Dim leng As Integer = 0
-        encoding.GetBytes(strKey, leng, strKey.Length, temp, leng)
-        md5 = New SHA1CryptoServiceProvider
-        temp2 = md5.ComputeHash(temp)
-        For leng = 0 To 7
-            Key(leng) = temp2(leng)
+        Dim sha1Provider As SHA1CryptoServiceProvider
+        Dim index As Integer = 0
+        encoding.GetBytes(strKey, index, strKey.Length, arrayKey, index)
+        sha1Provider = New SHA1CryptoServiceProvider
+        hashBytes = sha1Provider.ComputeHash(arrayKey)
+        For index = 0 To 7
+            Key(index) = hashBytes(index)
         Next
     End Sub
     Private Sub ListView1_ItemActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.ItemActivate
         If ListView1.Items.Count > 0 Then
-            Dim filenamedirtemp As String
+            Dim filename As String
             If ListView1.SelectedItems(0).SubItems(2).Text = "" Then
-                filenamedirtemp = ListView1.SelectedItems(0).Text
+                filename = ListView1.SelectedItems(0).Text
             Else
-                filenamedirtemp = ListView1.SelectedItems(0).SubItems(2).Text & "_tg_" & ListView1.SelectedItems(0).Text
+                filename = ListView1.SelectedItems(0).SubItems(2).Text & "_tg_" & ListView1.SelectedItems(0).Text
             End If
-            If filenamedirtemp.Substring(filenamedirtemp.LastIndexOf(".") + 1) <> "xml" Then
+            If filename.Substring(filename.LastIndexOf(".") + 1) <> "xml" Then
                 If MessageBox.Show("Open file in associated application for the type of file", "Open file", MessageBoxButtons.OKCancel, MessageBoxIcon.None, MessageBoxDefaultButton.Button1) = DialogResult.OK Then
-                    Process.Start(subdir & filenamedirtemp)
+                    Process.Start(subdir & filename)
                 End If
             Else
                 tlp_detail.Controls.Clear()
@@ -183,10 +182,9 @@ Public Class DTS_to_online
                 ButtonCopy.Visible = True
                 tlp_detail.Controls.Clear()
                 Dim xdoc As XmlDocument
-                Dim load_filename As String = subdir & filenamedirtemp
-                only_filename_data = filenamedirtemp
+                only_filename_data = filename
                 xdoc = New XmlDocument
-                xdoc.Load(load_filename)
+                xdoc.Load(subdir & filename)
                 Dim root As XmlNode
                 root = xdoc.DocumentElement
                 For i As Integer = 0 To root.ChildNodes.Count - 1
@@ -230,11 +228,11 @@ Public Class DTS_to_online
     Private Sub show_empty_form()
         tlp_detail.Controls.Clear()
         ButtonCopy.Visible = False
-        Dim rtemp As String = subdirkey & "temp.xml"
-        If System.IO.File.Exists(rtemp) Then
+        Dim template_file As String = subdirkey & "temp.xml"
+        If System.IO.File.Exists(template_file) Then
             Dim xdoc2 As XmlDocument
             xdoc2 = New XmlDocument
-            xdoc2.Load(rtemp)
+            xdoc2.Load(template_file)
             Dim root2 As XmlNode
             root2 = xdoc2.DocumentElement
             For i As Integer = 0 To root2.ChildNodes.Count - 1
@@ -308,8 +306,7 @@ Public Class DTS_to_online
                 streamwriter.Write(str)
                 streamwriter.Close()
                 crystream.Close()
-                Dim buffer() As Byte = memorystream.ToArray
-                Return Convert.ToBase64String(buffer)
+                Return Convert.ToBase64String(memorystream.ToArray)
             Catch ex As Exception
                 Console.WriteLine(ex.ToString)
                 Return String.Empty
