@@ -5,17 +5,17 @@ Public Class Custom
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
-        Dim last2 As String
+        Dim slot As String
 
         Dim maskChars As Regex = New Regex("[^A-Za-z0-9]")
 
         ' Takes the last character of dts.app_name as the slot number, so "Custom App 3" gives
         ' name3.txt. An empty app_name makes Substring throw.
-        last2 = dts.app_name.Substring(Len(dts.app_name) - 1)
+        slot = dts.app_name.Substring(Len(dts.app_name) - 1)
 
         ' A trailing "0" stands for slot 10, so slots run 1 to 10.
-        If last2 = "0" Then
-            last2 = "10"
+        If slot = "0" Then
+            slot = "10"
         End If
 
         ' Checked before anything is written, so an existing template leaves both files untouched.
@@ -32,8 +32,8 @@ Public Class Custom
         End If
 
         ' An existing name file is kept, not replaced.
-        If Not File.Exists(Applist.dirv3 & "customnames/name" & last2 & ".txt") Then
-            Dim sw1 As New StreamWriter(Applist.dirv3 & "customnames/name" & last2 & ".txt")
+        If Not File.Exists(Applist.dirv3 & "customnames/name" & slot & ".txt") Then
+            Dim sw1 As New StreamWriter(Applist.dirv3 & "customnames/name" & slot & ".txt")
             sw1.Write(TextBox14.Text)
             sw1.Close()
         End If
