@@ -273,23 +273,23 @@ Partial Public Class dts1
                 fieldLabel.Name = "label_" + (count).ToString
                 fieldLabel.Text = Replace(node1.ChildNodes.Item(count).Name.ToString, "_", " ")
                 tlp_detail.Controls.Add(fieldLabel, 0, count)
-                Dim textbox1 As New TextBox()
-                textbox1.Size = New Size(300, 40)
-                textbox1.ScrollBars = ScrollBars.Vertical
-                textbox1.WordWrap = True
-                textbox1.Multiline = True
-                textbox1.AutoSize = True
-                textbox1.Font = New Font("Arial", 10, FontStyle.Regular)
-                textbox1.Name = "TB_" + count.ToString
-                textbox1.Text = ""
+                Dim fieldBox As New TextBox()
+                fieldBox.Size = New Size(300, 40)
+                fieldBox.ScrollBars = ScrollBars.Vertical
+                fieldBox.WordWrap = True
+                fieldBox.Multiline = True
+                fieldBox.AutoSize = True
+                fieldBox.Font = New Font("Arial", 10, FontStyle.Regular)
+                fieldBox.Name = "TB_" + count.ToString
+                fieldBox.Text = ""
                 If count = 0 Then
-                    textbox1.Focus()
-                    textbox1.SelectAll()
-                    textbox1.TabIndex = 0
+                    fieldBox.Focus()
+                    fieldBox.SelectAll()
+                    fieldBox.TabIndex = 0
                 End If
 
 
-                tlp_detail.Controls.Add(textbox1, 1, count)
+                tlp_detail.Controls.Add(fieldBox, 1, count)
             Next
         Else
             MsgBox("No template exists for this selection.")
