@@ -1,6 +1,6 @@
 Public Class DTS_move_cat
     Public sel_stage As String
-    Private Sub Workflow2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub DTS_move_cat_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = dts1.app_folder & " - Move data between Categories"
         list_stages()
         ' Setting the first item raises SelectedIndexChanged, which fills the centre list and both
