@@ -34,104 +34,103 @@ Public Class workflow_stages
 
         Dim objDirInfo As New System.IO.DirectoryInfo(dts1.subdirkey & "stages/")
         Dim ObjFilAry() As System.IO.FileInfo = objDirInfo.GetFiles("*.*")
-        Dim input_6 As New clsCompareFileInfo
-        Array.Sort(ObjFilAry, input_6)
+        Array.Sort(ObjFilAry, New clsCompareFileInfo)
         Dim start_cnt As Integer = 0
 
         ' The table is hidden while its controls are rebuilt and shown again at the end.
         TableLayoutPanel1.Visible = False
         TableLayoutPanel1.Controls.Clear()
         Dim fi As System.IO.FileInfo
-        Dim l3 As LinkLabel
-        Dim b4 As Button
-        Dim l4, l5, l6, l7, l8 As LinkLabel
+        Dim LinkLabelDel As LinkLabel
+        Dim ButtonStage As Button
+        Dim LinkLabelPrint, LinkLabelMove, LinkLabelRen, LinkLabelAttach, LinkLabelTodo As LinkLabel
 
         For Each fi In ObjFilAry
-            l3 = New LinkLabel
-            l3.AutoSize = True
+            LinkLabelDel = New LinkLabel
+            LinkLabelDel.AutoSize = True
             ' Each control's Name holds the stage name, which is the file name without ".xml". The
             ' handlers read it back through sender.name.
-            l3.Name = fi.Name.Substring(0, fi.Name.IndexOf(".xml"))
-            l3.ForeColor = Color.DarkMagenta
-            AddHandler l3.LinkClicked, AddressOf delete_stage
-            l3.Text = "Delete"
-            l3.LinkBehavior = LinkBehavior.NeverUnderline
-            l3.Font = New Font("Arial", 10, FontStyle.Regular)
+            LinkLabelDel.Name = fi.Name.Substring(0, fi.Name.IndexOf(".xml"))
+            LinkLabelDel.ForeColor = Color.DarkMagenta
+            AddHandler LinkLabelDel.LinkClicked, AddressOf delete_stage
+            LinkLabelDel.Text = "Delete"
+            LinkLabelDel.LinkBehavior = LinkBehavior.NeverUnderline
+            LinkLabelDel.Font = New Font("Arial", 10, FontStyle.Regular)
             ' The first file in sorted order gets no Delete or Rename link, so that stage cannot
             ' be removed or renamed from this screen.
             If start_cnt > 0 Then
-                TableLayoutPanel1.Controls.Add(l3, 0, start_cnt)
+                TableLayoutPanel1.Controls.Add(LinkLabelDel, 0, start_cnt)
             End If
 
-            l6 = New LinkLabel
-            l6.AutoSize = True
-            l6.Name = fi.Name.Substring(0, fi.Name.IndexOf(".xml"))
-            l6.ForeColor = Color.DarkMagenta
-            AddHandler l6.LinkClicked, AddressOf rename_stage
-            l6.Text = "Rename"
-            l6.LinkBehavior = LinkBehavior.NeverUnderline
-            l6.Font = New Font("Arial", 10, FontStyle.Regular)
+            LinkLabelRen = New LinkLabel
+            LinkLabelRen.AutoSize = True
+            LinkLabelRen.Name = fi.Name.Substring(0, fi.Name.IndexOf(".xml"))
+            LinkLabelRen.ForeColor = Color.DarkMagenta
+            AddHandler LinkLabelRen.LinkClicked, AddressOf rename_stage
+            LinkLabelRen.Text = "Rename"
+            LinkLabelRen.LinkBehavior = LinkBehavior.NeverUnderline
+            LinkLabelRen.Font = New Font("Arial", 10, FontStyle.Regular)
             If start_cnt > 0 Then
-                TableLayoutPanel1.Controls.Add(l6, 1, start_cnt)
+                TableLayoutPanel1.Controls.Add(LinkLabelRen, 1, start_cnt)
             End If
 
-            b4 = New Button
-            b4.TextAlign = ContentAlignment.MiddleLeft
-            b4.Name = fi.Name.Substring(0, fi.Name.IndexOf(".xml"))
-            b4.ForeColor = Color.DarkMagenta
-            AddHandler b4.Click, AddressOf add_data
+            ButtonStage = New Button
+            ButtonStage.TextAlign = ContentAlignment.MiddleLeft
+            ButtonStage.Name = fi.Name.Substring(0, fi.Name.IndexOf(".xml"))
+            ButtonStage.ForeColor = Color.DarkMagenta
+            AddHandler ButtonStage.Click, AddressOf add_data
             ' The count is the number of top-level files in subdir whose names start with the
             ' stage name and "_tg_".
-            b4.Text = fi.Name.Substring(0, fi.Name.IndexOf(".xml")) & " (" & My.Computer.FileSystem.GetFiles(dts1.subdir, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, fi.Name.Substring(0, fi.Name.IndexOf(".xml")) & "_tg_*.*").Count & ")"
-            b4.Font = New Font("Arial", 10, FontStyle.Regular)
-            b4.Width = 300
-            TableLayoutPanel1.Controls.Add(b4, 2, start_cnt)
+            ButtonStage.Text = fi.Name.Substring(0, fi.Name.IndexOf(".xml")) & " (" & My.Computer.FileSystem.GetFiles(dts1.subdir, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, fi.Name.Substring(0, fi.Name.IndexOf(".xml")) & "_tg_*.*").Count & ")"
+            ButtonStage.Font = New Font("Arial", 10, FontStyle.Regular)
+            ButtonStage.Width = 300
+            TableLayoutPanel1.Controls.Add(ButtonStage, 2, start_cnt)
 
-            l5 = New LinkLabel
-            l5.AutoSize = True
-            l5.Name = fi.Name.Substring(0, fi.Name.IndexOf(".xml"))
-            l5.ForeColor = Color.DarkMagenta
-            AddHandler l5.LinkClicked, AddressOf view_workflow
-            l5.Text = "<--->"
-            l5.Anchor = AnchorStyles.None
-            l5.Font = New Font("Arial", 10, FontStyle.Regular)
-            l5.LinkBehavior = LinkBehavior.NeverUnderline
-            TableLayoutPanel1.Controls.Add(l5, 3, start_cnt)
+            LinkLabelMove = New LinkLabel
+            LinkLabelMove.AutoSize = True
+            LinkLabelMove.Name = fi.Name.Substring(0, fi.Name.IndexOf(".xml"))
+            LinkLabelMove.ForeColor = Color.DarkMagenta
+            AddHandler LinkLabelMove.LinkClicked, AddressOf view_workflow
+            LinkLabelMove.Text = "<--->"
+            LinkLabelMove.Anchor = AnchorStyles.None
+            LinkLabelMove.Font = New Font("Arial", 10, FontStyle.Regular)
+            LinkLabelMove.LinkBehavior = LinkBehavior.NeverUnderline
+            TableLayoutPanel1.Controls.Add(LinkLabelMove, 3, start_cnt)
 
-            l4 = New LinkLabel
-            l4.AutoSize = True
+            LinkLabelPrint = New LinkLabel
+            LinkLabelPrint.AutoSize = True
             ' "_tg_" is appended here because print_details uses this name directly as the file
             ' pattern and cuts the header text at the tag.
-            l4.Name = fi.Name.Substring(0, fi.Name.IndexOf(".xml")) & "_tg_"
-            l4.ForeColor = Color.DarkMagenta
-            AddHandler l4.LinkClicked, AddressOf print_details
-            l4.Text = "Print"
-            l4.Anchor = AnchorStyles.None
-            l4.LinkBehavior = LinkBehavior.NeverUnderline
-            l4.Font = New Font("Arial", 10, FontStyle.Regular)
-            TableLayoutPanel1.Controls.Add(l4, 4, start_cnt)
+            LinkLabelPrint.Name = fi.Name.Substring(0, fi.Name.IndexOf(".xml")) & "_tg_"
+            LinkLabelPrint.ForeColor = Color.DarkMagenta
+            AddHandler LinkLabelPrint.LinkClicked, AddressOf print_details
+            LinkLabelPrint.Text = "Print"
+            LinkLabelPrint.Anchor = AnchorStyles.None
+            LinkLabelPrint.LinkBehavior = LinkBehavior.NeverUnderline
+            LinkLabelPrint.Font = New Font("Arial", 10, FontStyle.Regular)
+            TableLayoutPanel1.Controls.Add(LinkLabelPrint, 4, start_cnt)
 
-            l7 = New LinkLabel
-            l7.AutoSize = True
-            l7.Name = fi.Name.Substring(0, fi.Name.IndexOf(".xml"))
-            l7.ForeColor = Color.DarkMagenta
-            AddHandler l7.LinkClicked, AddressOf attach_files
-            l7.Text = "Attach"
-            l7.Anchor = AnchorStyles.None
-            l7.LinkBehavior = LinkBehavior.NeverUnderline
-            l7.Font = New Font("Arial", 10, FontStyle.Regular)
-            TableLayoutPanel1.Controls.Add(l7, 5, start_cnt)
+            LinkLabelAttach = New LinkLabel
+            LinkLabelAttach.AutoSize = True
+            LinkLabelAttach.Name = fi.Name.Substring(0, fi.Name.IndexOf(".xml"))
+            LinkLabelAttach.ForeColor = Color.DarkMagenta
+            AddHandler LinkLabelAttach.LinkClicked, AddressOf attach_files
+            LinkLabelAttach.Text = "Attach"
+            LinkLabelAttach.Anchor = AnchorStyles.None
+            LinkLabelAttach.LinkBehavior = LinkBehavior.NeverUnderline
+            LinkLabelAttach.Font = New Font("Arial", 10, FontStyle.Regular)
+            TableLayoutPanel1.Controls.Add(LinkLabelAttach, 5, start_cnt)
 
-            l8 = New LinkLabel
-            l8.AutoSize = True
-            l8.Name = fi.Name.Substring(0, fi.Name.IndexOf(".xml"))
-            l8.ForeColor = Color.DarkMagenta
-            AddHandler l8.LinkClicked, AddressOf add_todo
-            l8.Text = "Add ToDo"
-            l8.Anchor = AnchorStyles.None
-            l8.LinkBehavior = LinkBehavior.NeverUnderline
-            l8.Font = New Font("Arial", 10, FontStyle.Regular)
-            TableLayoutPanel1.Controls.Add(l8, 6, start_cnt)
+            LinkLabelTodo = New LinkLabel
+            LinkLabelTodo.AutoSize = True
+            LinkLabelTodo.Name = fi.Name.Substring(0, fi.Name.IndexOf(".xml"))
+            LinkLabelTodo.ForeColor = Color.DarkMagenta
+            AddHandler LinkLabelTodo.LinkClicked, AddressOf add_todo
+            LinkLabelTodo.Text = "Add ToDo"
+            LinkLabelTodo.Anchor = AnchorStyles.None
+            LinkLabelTodo.LinkBehavior = LinkBehavior.NeverUnderline
+            LinkLabelTodo.Font = New Font("Arial", 10, FontStyle.Regular)
+            TableLayoutPanel1.Controls.Add(LinkLabelTodo, 6, start_cnt)
 
 
             start_cnt = start_cnt + 1
@@ -272,8 +271,7 @@ Public Class workflow_stages
 
         Dim objDirInfo As New System.IO.DirectoryInfo(dts.subdir)
         Dim ObjFilAry() As System.IO.FileInfo = objDirInfo.GetFiles(sender.name & "*.*")
-        Dim input_6 As New clsCompareFileInfo
-        Array.Sort(ObjFilAry, input_6)
+        Array.Sort(ObjFilAry, New clsCompareFileInfo)
 
         Dim fi As System.IO.FileInfo
         For Each fi In ObjFilAry
@@ -366,8 +364,7 @@ Public Class workflow_stages
 
         Dim objDirInfo As New System.IO.DirectoryInfo(dts.subdir)
         Dim ObjFilAry() As System.IO.FileInfo = objDirInfo.GetFiles("*.*")
-        Dim input_6 As New clsCompareFileInfo
-        Array.Sort(ObjFilAry, input_6)
+        Array.Sort(ObjFilAry, New clsCompareFileInfo)
 
         Dim fi As System.IO.FileInfo
         Dim sortbystagefirst As String = ""
@@ -435,8 +432,7 @@ Public Class workflow_stages
 
         Dim objDirInfo As New System.IO.DirectoryInfo(dts1.subdirkey & "todo/")
         Dim ObjFilAry() As System.IO.FileInfo = objDirInfo.GetFiles("*.*")
-        Dim input_6 As New ListSort(CInt(51))
-        Array.Sort(ObjFilAry, input_6)
+        Array.Sort(ObjFilAry, New ListSort(51))
         ListView1.Items.Clear()
         ListView1.Columns.Clear()
         ListView1.View = View.Details
@@ -547,8 +543,7 @@ Public Class workflow_stages
         subs.cd(dts1.subdirkey & "done/")
         Dim directory As New System.IO.DirectoryInfo(dts1.subdirkey & "done/")
         Dim filelist As System.IO.FileInfo() = directory.GetFiles("*.*")
-        Dim input_5 As New ListSort(CInt(51))
-        Array.Sort(filelist, input_5)
+        Array.Sort(filelist, New ListSort(51))
 
         Dim fp As New System.IO.StreamWriter(dts1.maindirprint & "Print_completed.txt")
         fp.WriteLine(dts1.LabelApp.Text & " - Completed Items List as of " & Today)
