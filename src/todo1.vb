@@ -68,7 +68,7 @@ Public Class todo1
             System.IO.Directory.CreateDirectory(dts.subdirkey & "todo" & "/")
         End If
         Dim todo_dir As New DirectoryInfo(dts.subdirkey & "todo" & "/")
-        Dim fils As FileInfo() = todo_dir.GetFiles("*.*")
+        Dim todo_files As FileInfo() = todo_dir.GetFiles("*.*")
         Dim listitem2 As ListViewItem
         ListView1.Items.Clear()
         ListView1.Columns.Clear()
@@ -79,10 +79,10 @@ Public Class todo1
 
         ' Only pending files, with "_" at position 10, go into the list view. Completed ones
         ' appear only in the summary.
-        For i = 0 To fils.Count - 1 Step 1
-            If fils(i).Name.Substring(10, 1) = "_" Then
-                listitem2 = ListView1.Items.Add(fils(i).Name.Substring(0, 10))
-                listitem2.SubItems.Add(fils(i).Name.Substring(11, fils(i).Name.IndexOf(".xml") - 11))
+        For i = 0 To todo_files.Count - 1 Step 1
+            If todo_files(i).Name.Substring(10, 1) = "_" Then
+                listitem2 = ListView1.Items.Add(todo_files(i).Name.Substring(0, 10))
+                listitem2.SubItems.Add(todo_files(i).Name.Substring(11, todo_files(i).Name.IndexOf(".xml") - 11))
             End If
         Next
 
@@ -90,11 +90,11 @@ Public Class todo1
         count1 = 1
         If CheckBox1.Checked = True Then
             txt_todo = txt_todo & vbCrLf & vbCrLf & "Past Due" & vbCrLf
-            For i = 0 To fils.Count - 1 Step 1
+            For i = 0 To todo_files.Count - 1 Step 1
                 ' Dates are compared as yyyy-MM-dd strings, whose ordinal order matches calendar
                 ' order, so < and > work as date comparisons here and in the sections below.
-                If (fils(i).Name.Substring(0, 10) < Today.ToString("yyyy-MM-dd") And fils(i).Name.Substring(10, 1) = "_") Then
-                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & fils(i).Name.Substring(11, fils(i).Name.IndexOf(".xml") - 11) & " - Due By " & fils(i).Name.Substring(0, 10)
+                If (todo_files(i).Name.Substring(0, 10) < Today.ToString("yyyy-MM-dd") And todo_files(i).Name.Substring(10, 1) = "_") Then
+                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & todo_files(i).Name.Substring(11, todo_files(i).Name.IndexOf(".xml") - 11) & " - Due By " & todo_files(i).Name.Substring(0, 10)
                     count1 = count1 + 1
                 End If
             Next
@@ -103,9 +103,9 @@ Public Class todo1
         If CheckBox2.Checked = True Then
             txt_todo = txt_todo & vbCrLf & vbCrLf & "Due Today - " & Today.ToString("yyyy-MM-dd") & vbCrLf
             count1 = 1
-            For j = 0 To fils.Count - 1 Step 1
-                If (fils(j).Name.Substring(0, 10) = Today.ToString("yyyy-MM-dd") And fils(j).Name.Substring(10, 1) = "_") Then
-                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & fils(j).Name.Substring(11, fils(j).Name.IndexOf(".xml") - 11) & " - Due By " & fils(j).Name.Substring(0, 10)
+            For j = 0 To todo_files.Count - 1 Step 1
+                If (todo_files(j).Name.Substring(0, 10) = Today.ToString("yyyy-MM-dd") And todo_files(j).Name.Substring(10, 1) = "_") Then
+                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & todo_files(j).Name.Substring(11, todo_files(j).Name.IndexOf(".xml") - 11) & " - Due By " & todo_files(j).Name.Substring(0, 10)
                     count1 = count1 + 1
                 End If
             Next
@@ -114,9 +114,9 @@ Public Class todo1
         If CheckBox3.Checked = True Then
             txt_todo = txt_todo & vbCrLf & vbCrLf & "Due Tomorrow - " & Today.AddDays(1).ToString("yyyy-MM-dd") & vbCrLf
             count1 = 1
-            For k = 0 To fils.Count - 1 Step 1
-                If (fils(k).Name.Substring(0, 10) = Today.AddDays(1).ToString("yyyy-MM-dd") And fils(k).Name.Substring(10, 1) = "_") Then
-                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & fils(k).Name.Substring(11, fils(k).Name.IndexOf(".xml") - 11) & " - Due By " & fils(k).Name.Substring(0, 10)
+            For k = 0 To todo_files.Count - 1 Step 1
+                If (todo_files(k).Name.Substring(0, 10) = Today.AddDays(1).ToString("yyyy-MM-dd") And todo_files(k).Name.Substring(10, 1) = "_") Then
+                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & todo_files(k).Name.Substring(11, todo_files(k).Name.IndexOf(".xml") - 11) & " - Due By " & todo_files(k).Name.Substring(0, 10)
                     count1 = count1 + 1
                 End If
             Next
@@ -125,9 +125,9 @@ Public Class todo1
         If CheckBox4.Checked = True Then
             txt_todo = txt_todo & vbCrLf & vbCrLf & "Due in 2 days - " & Today.AddDays(2).ToString("yyyy-MM-dd") & vbCrLf
             count1 = 1
-            For l = 0 To fils.Count - 1 Step 1
-                If (fils(l).Name.Substring(0, 10) = Today.AddDays(2).ToString("yyyy-MM-dd") And fils(l).Name.Substring(10, 1) = "_") Then
-                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & fils(l).Name.Substring(11, fils(l).Name.IndexOf(".xml") - 11) & " - Due By " & fils(l).Name.Substring(0, 10)
+            For l = 0 To todo_files.Count - 1 Step 1
+                If (todo_files(l).Name.Substring(0, 10) = Today.AddDays(2).ToString("yyyy-MM-dd") And todo_files(l).Name.Substring(10, 1) = "_") Then
+                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & todo_files(l).Name.Substring(11, todo_files(l).Name.IndexOf(".xml") - 11) & " - Due By " & todo_files(l).Name.Substring(0, 10)
                     count1 = count1 + 1
                 End If
             Next
@@ -136,9 +136,9 @@ Public Class todo1
         If CheckBox5.Checked = True Then
             txt_todo = txt_todo & vbCrLf & vbCrLf & "Due in 3 days- " & Today.AddDays(3).ToString("yyyy-MM-dd") & vbCrLf
             count1 = 1
-            For m = 0 To fils.Count - 1 Step 1
-                If (fils(m).Name.Substring(0, 10) = Today.AddDays(3).ToString("yyyy-MM-dd") And fils(m).Name.Substring(10, 1) = "_") Then
-                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & fils(m).Name.Substring(11, fils(m).Name.IndexOf(".xml") - 11) & " - Due By " & fils(m).Name.Substring(0, 10)
+            For m = 0 To todo_files.Count - 1 Step 1
+                If (todo_files(m).Name.Substring(0, 10) = Today.AddDays(3).ToString("yyyy-MM-dd") And todo_files(m).Name.Substring(10, 1) = "_") Then
+                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & todo_files(m).Name.Substring(11, todo_files(m).Name.IndexOf(".xml") - 11) & " - Due By " & todo_files(m).Name.Substring(0, 10)
                     count1 = count1 + 1
                 End If
             Next
@@ -149,10 +149,10 @@ Public Class todo1
             ' which have their own sections, so with today as day 0 it covers days 4 through 7.
             txt_todo = txt_todo & vbCrLf & vbCrLf & "Due in 4-7 days - " & Today.AddDays(7).ToString("yyyy-MM-dd") & vbCrLf
             count1 = 1
-            For n = 0 To fils.Count - 1 Step 1
-                If (fils(n).Name.Substring(0, 10) > Today.AddDays(3).ToString("yyyy-MM-dd") And _
-                fils(n).Name.Substring(0, 10) <= Today.AddDays(7).ToString("yyyy-MM-dd") And fils(n).Name.Substring(10, 1) = "_") Then
-                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & fils(n).Name.Substring(11, fils(n).Name.IndexOf(".xml") - 11) & " - Due By " & fils(n).Name.Substring(0, 10)
+            For n = 0 To todo_files.Count - 1 Step 1
+                If (todo_files(n).Name.Substring(0, 10) > Today.AddDays(3).ToString("yyyy-MM-dd") And _
+                todo_files(n).Name.Substring(0, 10) <= Today.AddDays(7).ToString("yyyy-MM-dd") And todo_files(n).Name.Substring(10, 1) = "_") Then
+                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & todo_files(n).Name.Substring(11, todo_files(n).Name.IndexOf(".xml") - 11) & " - Due By " & todo_files(n).Name.Substring(0, 10)
                     count1 = count1 + 1
                 End If
             Next
@@ -161,10 +161,10 @@ Public Class todo1
         If CheckBox7.Checked = True Then
             txt_todo = txt_todo & vbCrLf & vbCrLf & "Due in 8-30 days - " & Today.AddDays(30).ToString("yyyy-MM-dd") & vbCrLf
             count1 = 1
-            For o = 0 To fils.Count - 1 Step 1
-                If (fils(o).Name.Substring(0, 10) > Today.AddDays(7).ToString("yyyy-MM-dd") And _
-                fils(o).Name.Substring(0, 10) <= Today.AddDays(30).ToString("yyyy-MM-dd") And fils(o).Name.Substring(10, 1) = "_") Then
-                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & fils(o).Name.Substring(11, fils(o).Name.IndexOf(".xml") - 11) & " - Due By " & fils(o).Name.Substring(0, 10)
+            For o = 0 To todo_files.Count - 1 Step 1
+                If (todo_files(o).Name.Substring(0, 10) > Today.AddDays(7).ToString("yyyy-MM-dd") And _
+                todo_files(o).Name.Substring(0, 10) <= Today.AddDays(30).ToString("yyyy-MM-dd") And todo_files(o).Name.Substring(10, 1) = "_") Then
+                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & todo_files(o).Name.Substring(11, todo_files(o).Name.IndexOf(".xml") - 11) & " - Due By " & todo_files(o).Name.Substring(0, 10)
                     count1 = count1 + 1
                 End If
             Next
@@ -175,10 +175,10 @@ Public Class todo1
         If CheckBox8.Checked = True Then
             txt_todo = txt_todo & vbCrLf & vbCrLf & "Completed in last 30 days - " & Today.AddDays(-30).ToString("yyyy-MM-dd") & vbCrLf
             count1 = 1
-            For p = 0 To fils.Count - 1 Step 1
-                If (fils(p).Name.Substring(0, 10) <= Today.ToString("yyyy-MM-dd") And _
-                fils(p).Name.Substring(0, 10) >= Today.AddDays(-30).ToString("yyyy-MM-dd") And fils(p).Name.Substring(10, 1) = "-") Then
-                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & fils(p).Name.Substring(11, fils(p).Name.IndexOf(".xml") - 11) & " - Completed on " & fils(p).Name.Substring(0, 10)
+            For p = 0 To todo_files.Count - 1 Step 1
+                If (todo_files(p).Name.Substring(0, 10) <= Today.ToString("yyyy-MM-dd") And _
+                todo_files(p).Name.Substring(0, 10) >= Today.AddDays(-30).ToString("yyyy-MM-dd") And todo_files(p).Name.Substring(10, 1) = "-") Then
+                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & todo_files(p).Name.Substring(11, todo_files(p).Name.IndexOf(".xml") - 11) & " - Completed on " & todo_files(p).Name.Substring(0, 10)
                     count1 = count1 + 1
                 End If
             Next
@@ -187,9 +187,9 @@ Public Class todo1
         If CheckBox9.Checked = True Then
             txt_todo = txt_todo & vbCrLf & vbCrLf & "All Completed - " & vbCrLf
             count1 = 1
-            For q = 0 To fils.Count - 1 Step 1
-                If (fils(q).Name.Substring(10, 1) = "-") Then
-                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & fils(q).Name.Substring(11, fils(q).Name.IndexOf(".xml") - 11) & " - Completed on " & fils(q).Name.Substring(0, 10)
+            For q = 0 To todo_files.Count - 1 Step 1
+                If (todo_files(q).Name.Substring(10, 1) = "-") Then
+                    txt_todo = txt_todo & vbCrLf & "          " & count1 & ") " & todo_files(q).Name.Substring(11, todo_files(q).Name.IndexOf(".xml") - 11) & " - Completed on " & todo_files(q).Name.Substring(0, 10)
                     count1 = count1 + 1
                 End If
             Next
