@@ -94,20 +94,20 @@ Public Class DTS_todo
         'Print To do list 
         Dim sw As New StreamWriter(dts1.maindirprint + "Print_Reminder.txt")
         sw.WriteLine(dts1.LabelApp.Text + " - " + "To Do List as of " + Today)
-        Dim prevcat As String = ""
-        Dim prevsubcat As String = ""
+        Dim prevstatus As String = ""
+        Dim prevcategory As String = ""
 
         ' A heading is written only when the status or the category changes from the previous row,
         ' or a new status begins, so the grouping depends on the sorted list order.
         For i As Integer = 0 To ListView1.Items.Count - 1
-            If prevcat <> ListView1.Items(i).Text Then
+            If prevstatus <> ListView1.Items(i).Text Then
                 sw.WriteLine(vbCrLf + ListView1.Items(i).Text)
-                prevcat = ListView1.Items(i).Text
-                prevsubcat = ""
+                prevstatus = ListView1.Items(i).Text
+                prevcategory = ""
             End If
-            If prevsubcat <> ListView1.Items(i).SubItems(1).Text Then
+            If prevcategory <> ListView1.Items(i).SubItems(1).Text Then
                 sw.WriteLine(vbTab + ListView1.Items(i).SubItems(1).Text)
-                prevsubcat = ListView1.Items(i).SubItems(1).Text
+                prevcategory = ListView1.Items(i).SubItems(1).Text
             End If
 
             sw.WriteLine(vbTab & vbTab & ListView1.Items(i).SubItems(2).Text & " - Due By: " & ListView1.Items(i).SubItems(3).Text)
@@ -121,12 +121,12 @@ Public Class DTS_todo
         If ListView1.CheckedItems.Count > 0 Then
             subs.cd(dts1.subdirkey & "done/")
             For Each itemcheckedx As ListViewItem In ListView1.CheckedItems
-                Dim XDS As String = dts1.subdirkey & "todo/" & itemcheckedx.SubItems(1).Text & "_tg_" & itemcheckedx.SubItems(3).Text & "_" & itemcheckedx.SubItems(2).Text & ".xml"
+                Dim sourcefile As String = dts1.subdirkey & "todo/" & itemcheckedx.SubItems(1).Text & "_tg_" & itemcheckedx.SubItems(3).Text & "_" & itemcheckedx.SubItems(2).Text & ".xml"
                 ' The date part becomes today's date, which records when the item was marked
                 ' completed.
-                Dim XDT As String = dts1.subdirkey & "done/" & itemcheckedx.SubItems(1).Text & "_tg_" & Today.ToString("yyyy-MM-dd") & "_" & itemcheckedx.SubItems(2).Text & ".xml"
-                If Not IO.File.Exists(XDT) Then
-                    My.Computer.FileSystem.MoveFile(XDS, XDT)
+                Dim targetfile As String = dts1.subdirkey & "done/" & itemcheckedx.SubItems(1).Text & "_tg_" & Today.ToString("yyyy-MM-dd") & "_" & itemcheckedx.SubItems(2).Text & ".xml"
+                If Not IO.File.Exists(targetfile) Then
+                    My.Computer.FileSystem.MoveFile(sourcefile, targetfile)
                 End If
             Next
             fill_todo_list()
