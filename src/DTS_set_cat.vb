@@ -126,10 +126,10 @@ Public Class DTS_set_cat
     End Sub
 
     Private Sub delete_stage(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim mdi As New IO.DirectoryInfo(dts1.subdir)
-        Dim afi As IO.FileInfo() = mdi.GetFiles(sender.name & "_tg_" & "*.*")
+        Dim records_dir As New IO.DirectoryInfo(dts1.subdir)
+        Dim record_files As IO.FileInfo() = records_dir.GetFiles(sender.name & "_tg_" & "*.*")
 
-        If afi.Count = 0 Then
+        If record_files.Count = 0 Then
             If System.IO.Directory.GetFiles(dts1.subdirkey & "todo\", sender.name & "_tg_" & "*.*").Length = 0 Then
                 If MsgBox("Delete Category? Ok to delete.", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
                     File.Delete(dts1.subdirkey & "stages/" & sender.name & ".xml")
@@ -152,36 +152,36 @@ Public Class DTS_set_cat
         ElseIf new_name > "" And Not new_name = sender.name Then
             ' The stage file is renamed first, then each folder's files are renamed in turn.
             My.Computer.FileSystem.RenameFile(dts1.subdirkey & "stages\" & sender.name & ".xml", new_name & ".xml")
-            Dim mdi As New IO.DirectoryInfo(dts1.subdir)
-            Dim afi As IO.FileInfo() = mdi.GetFiles(sender.name & "_tg_" & "*.*")
-            If afi.Count > 0 Then
-                For Each fi As IO.FileInfo In afi
+            Dim records_dir As New IO.DirectoryInfo(dts1.subdir)
+            Dim record_files As IO.FileInfo() = records_dir.GetFiles(sender.name & "_tg_" & "*.*")
+            If record_files.Count > 0 Then
+                For Each fi As IO.FileInfo In record_files
                     ' Only the part before "_tg_" changes; for example, "Old_tg_a.xml" becomes
                     ' "New_tg_a.xml".
                     My.Computer.FileSystem.RenameFile(fi.FullName, new_name & fi.Name.Substring(fi.Name.IndexOf("_tg_")))
                 Next
             End If
-            Dim aedi As New IO.DirectoryInfo(dts1.subdir & "enc\")
-            Dim aefi As IO.FileInfo() = aedi.GetFiles(sender.name & "_tg_" & "*.*")
-            If aefi.Count > 0 Then
-                For Each fi As IO.FileInfo In aefi
+            Dim enc_dir As New IO.DirectoryInfo(dts1.subdir & "enc\")
+            Dim enc_files As IO.FileInfo() = enc_dir.GetFiles(sender.name & "_tg_" & "*.*")
+            If enc_files.Count > 0 Then
+                For Each fi As IO.FileInfo In enc_files
                     My.Computer.FileSystem.RenameFile(fi.FullName, new_name & fi.Name.Substring(fi.Name.IndexOf("_tg_")))
                 Next
             End If
 
-            Dim adi As New IO.DirectoryInfo(dts1.subdirkey & "todo\")
-            Dim afti As IO.FileInfo() = adi.GetFiles(sender.name & "_tg_" & "*.*")
-            If afti.Count > 0 Then
-                For Each fi As IO.FileInfo In afti
+            Dim todo_dir As New IO.DirectoryInfo(dts1.subdirkey & "todo\")
+            Dim todo_files As IO.FileInfo() = todo_dir.GetFiles(sender.name & "_tg_" & "*.*")
+            If todo_files.Count > 0 Then
+                For Each fi As IO.FileInfo In todo_files
                     My.Computer.FileSystem.RenameFile(fi.FullName, new_name & fi.Name.Substring(fi.Name.IndexOf("_tg_")))
                 Next
             End If
 
             subs.cd(dts1.subdirkey & "done\")
-            Dim bdi As New IO.DirectoryInfo(dts1.subdirkey & "done\")
-            Dim abfi As IO.FileInfo() = bdi.GetFiles(sender.name & "_tg_" & "*.*")
-            If abfi.Count > 0 Then
-                For Each fi As IO.FileInfo In abfi
+            Dim done_dir As New IO.DirectoryInfo(dts1.subdirkey & "done\")
+            Dim done_files As IO.FileInfo() = done_dir.GetFiles(sender.name & "_tg_" & "*.*")
+            If done_files.Count > 0 Then
+                For Each fi As IO.FileInfo In done_files
                     My.Computer.FileSystem.RenameFile(fi.FullName, new_name & fi.Name.Substring(fi.Name.IndexOf("_tg_")))
                 Next
             End If
