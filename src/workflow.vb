@@ -43,10 +43,7 @@ Public Class workflow
         Dim files() As IO.FileInfo
         files = dir.GetFiles("*.*")
 
-        Dim comparer As IComparer
-        comparer = New clsCompareFileInfo
-
-        Array.Sort(files, comparer)
+        Array.Sort(files, New clsCompareFileInfo)
 
         For x As Integer = 0 To files.Count - 1
             Dim flp_display As New System.Windows.Forms.FlowLayoutPanel
@@ -122,10 +119,7 @@ Public Class workflow
         Dim files() As IO.FileInfo
         files = dir.GetFiles("*.*")
 
-        Dim comparer As IComparer
-        comparer = New clsCompareFileInfo
-
-        Array.Sort(files, comparer)
+        Array.Sort(files, New clsCompareFileInfo)
 
         ComboBox1.Items.Clear()
         ComboBox2.Items.Clear()
@@ -201,16 +195,13 @@ Public Class workflow
             Dim files() As IO.FileInfo
             files = dir.GetFiles("*.*")
 
-            Dim comparer As IComparer
-            comparer = New clsCompareFileInfo
-
-            Array.Sort(files, comparer)
+            Array.Sort(files, New clsCompareFileInfo)
 
             For x As Integer = 0 To files.Count - 1
 
                 Dim find_me() As Control
                 find_me = flp_main.Controls.Find(files(x).Name.Substring(0, files(x).Name.IndexOf(".xml")), True)
-                Dim CheckedListBox1 As New CheckedListBox
+                Dim CheckedListBox1 As CheckedListBox
                 ' Every stage file needs a list named after it, built by fill_checklistboxes. A
                 ' stage file that appeared since the last refill leaves find_me empty, and index 0
                 ' then throws.
@@ -277,16 +268,13 @@ Public Class workflow
         Dim files() As IO.FileInfo
         files = dir.GetFiles("*.*")
 
-        Dim comparer As IComparer
-        comparer = New clsCompareFileInfo
-
-        Array.Sort(files, comparer)
+        Array.Sort(files, New clsCompareFileInfo)
 
         For x As Integer = 0 To files.Count - 1
 
             Dim find_me() As Control
             find_me = flp_main.Controls.Find(files(x).Name.Substring(0, files(x).Name.IndexOf(".xml")), True)
-            Dim CheckedListBox1 As New CheckedListBox
+            Dim CheckedListBox1 As CheckedListBox
             CheckedListBox1 = find_me(0)
             If CheckedListBox1.Items.Count > 0 Then
                 If files(x).Name.ToString.IndexOf(".xml") = -1 Then
@@ -324,16 +312,13 @@ Public Class workflow
         Dim files() As IO.FileInfo
         files = dir.GetFiles("*.*")
 
-        Dim comparer As IComparer
-        comparer = New clsCompareFileInfo
-
-        Array.Sort(files, comparer)
+        Array.Sort(files, New clsCompareFileInfo)
 
         For x As Integer = 0 To files.Count - 1
 
             Dim find_me() As Control
             find_me = flp_main.Controls.Find(files(x).Name.Substring(0, files(x).Name.IndexOf(".xml")), True)
-            Dim CheckedListBox1 As New CheckedListBox
+            Dim CheckedListBox1 As CheckedListBox
             CheckedListBox1 = find_me(0)
             If CheckedListBox1.Items.Count > 0 Then
                 If files(x).Name.ToString.IndexOf(".xml") = -1 Then
