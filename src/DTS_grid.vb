@@ -21,9 +21,9 @@ Public Class DTS_grid
         Dim di As New IO.DirectoryInfo(dts.subdir)
         readdir = New IO.DirectoryInfo(dts.subdirkey + "stages/")
         Dim todo_di As New IO.DirectoryInfo(dts1.subdirkey + "todo/")
-        Dim diar1() As System.IO.FileInfo = readdir.GetFiles("*", IO.SearchOption.TopDirectoryOnly)
+        Dim stage_files() As System.IO.FileInfo = readdir.GetFiles("*", IO.SearchOption.TopDirectoryOnly)
         ' Rows follow the categories' name order, as in dts1, DTS_set_cat and workflow.
-        Array.Sort(diar1, New clsCompareFileInfo())
+        Array.Sort(stage_files, New clsCompareFileInfo())
         ' The table stays hidden while it is rebuilt, so it is not redrawn after every control is
         ' added.
         TableLayoutPanel1.Visible = False
@@ -35,94 +35,94 @@ Public Class DTS_grid
         create_header("Quick Links", 2)
         create_header("ToDo Reminders", 3)
         ' Row 0 holds the headers, so folder j goes in row j + 1.
-        For j = 0 To diar1.Count - 1
-            Dim flp1 As New FlowLayoutPanel
-            flp1.Name = "flp" + j.ToString
-            Dim read1 As New Label
-            read1.AutoSize = True
+        For j = 0 To stage_files.Count - 1
+            Dim links_panel As New FlowLayoutPanel
+            links_panel.Name = "flp" + j.ToString
+            Dim category_label As New Label
+            category_label.AutoSize = True
             ' Every file in the stages folder needs ".xml" in its name, or IndexOf returns -1 and
             ' Substring throws.
-            read1.Text = diar1(j).Name.Substring(0, diar1(j).Name.IndexOf(".xml"))
-            read1.Font = New System.Drawing.Font("Arial", 12, FontStyle.Regular)
-            read1.ForeColor = Color.DarkMagenta
-            TableLayoutPanel1.Controls.Add(read1, 0, j + 1)
+            category_label.Text = stage_files(j).Name.Substring(0, stage_files(j).Name.IndexOf(".xml"))
+            category_label.Font = New System.Drawing.Font("Arial", 12, FontStyle.Regular)
+            category_label.ForeColor = Color.DarkMagenta
+            TableLayoutPanel1.Controls.Add(category_label, 0, j + 1)
 
-            Dim diar4() As System.IO.FileInfo
+            Dim record_files() As System.IO.FileInfo
             Dim i As Integer = 1
-            If di.GetFiles(read1.Text + "_tg_*.xml").Count = 0 Then
-                create_link(read1.Text, "Add Record", 1, j + 1)
+            If di.GetFiles(category_label.Text + "_tg_*.xml").Count = 0 Then
+                create_link(category_label.Text, "Add Record", 1, j + 1)
             Else
-                create_link(read1.Text, di.GetFiles(read1.Text + "_tg_*.xml").Count.ToString + " Record(s)", 1, j + 1)
+                create_link(category_label.Text, di.GetFiles(category_label.Text + "_tg_*.xml").Count.ToString + " Record(s)", 1, j + 1)
             End If
             If CheckBox1.Checked = True Then
-                flp1.FlowDirection = FlowDirection.TopDown
+                links_panel.FlowDirection = FlowDirection.TopDown
             Else
-                flp1.FlowDirection = FlowDirection.LeftToRight
+                links_panel.FlowDirection = FlowDirection.LeftToRight
             End If
-            flp1.AutoSize = True
-            TableLayoutPanel1.Controls.Add(flp1, 2, j + 1)
+            links_panel.AutoSize = True
+            TableLayoutPanel1.Controls.Add(links_panel, 2, j + 1)
 
-            diar4 = di.GetFiles(read1.Text + "_tg_*.xml", IO.SearchOption.TopDirectoryOnly)
-            For Each fi As System.IO.FileInfo In diar4
-                Dim flp11 As New LinkLabel
-                AddHandler flp11.LinkClicked, AddressOf flp_link1_LinkClicked
-                flp11.Name = "flp_link" + i.ToString
-                flp11.ForeColor = Color.DarkMagenta
+            record_files = di.GetFiles(category_label.Text + "_tg_*.xml", IO.SearchOption.TopDirectoryOnly)
+            For Each fi As System.IO.FileInfo In record_files
+                Dim record_link As New LinkLabel
+                AddHandler record_link.LinkClicked, AddressOf flp_link1_LinkClicked
+                record_link.Name = "flp_link" + i.ToString
+                record_link.ForeColor = Color.DarkMagenta
                 ' The full file name is stored so the click handler can take the folder back out
                 ' as the text before "_tg_".
-                flp11.Links(0).LinkData = fi.Name
-                flp11.Font = New System.Drawing.Font("Arial", 12, FontStyle.Regular)
-                flp11.AutoSize = True
-                Dim name1 As String = fi.Name.Replace(read1.Text + "_tg_", "")
+                record_link.Links(0).LinkData = fi.Name
+                record_link.Font = New System.Drawing.Font("Arial", 12, FontStyle.Regular)
+                record_link.AutoSize = True
+                Dim record_name As String = fi.Name.Replace(category_label.Text + "_tg_", "")
                 ' A name with no space after "_tg_" shows its long header in both modes.
-                If CheckBox1.Checked = True Or name1.IndexOf(" ") = -1 Then
-                    flp11.Text = name1.Substring(0, name1.IndexOf(".xml"))
+                If CheckBox1.Checked = True Or record_name.IndexOf(" ") = -1 Then
+                    record_link.Text = record_name.Substring(0, record_name.IndexOf(".xml"))
                 Else
                     ' The short header is the text before the first space. For
                     ' "Trip_tg_abc def.xml" the short header is "abc" and the long one is "abc def".
-                    flp11.Text = name1.Substring(0, name1.IndexOf(" "))
+                    record_link.Text = record_name.Substring(0, record_name.IndexOf(" "))
                 End If
                 i = i + 1
-                flp1.Controls.Add(flp11)
+                links_panel.Controls.Add(record_link)
             Next
-            Dim diar3() As System.IO.FileInfo = todo_di.GetFiles(read1.Text + "_tg_*.xml", IO.SearchOption.TopDirectoryOnly).Where(Function(f) f.Extension = ".xml").ToArray()
+            Dim todo_files() As System.IO.FileInfo = todo_di.GetFiles(category_label.Text + "_tg_*.xml", IO.SearchOption.TopDirectoryOnly).Where(Function(f) f.Extension = ".xml").ToArray()
             ' Only the first file after this sort is checked, so the sort order decides which
             ' reminder the row shows.
-            Array.Sort(diar3, New ListSort(51))
-            If diar3.Count > 0 Then
+            Array.Sort(todo_files, New ListSort(51))
+            If todo_files.Count > 0 Then
                 ' A "*.xml" search pattern also matches longer extensions such as ".xmlx", so the
                 ' first file's extension is checked again here.
-                If diar3(0).Extension = ".xml" Then
+                If todo_files(0).Extension = ".xml" Then
                     ' Fixed-width year-month-day text sorts in date order, so comparing strings
                     ' gives the same result as comparing dates. The 10 characters right after
                     ' "_tg_" must hold that date.
-                    If diar3(0).Name.Substring(diar3(0).Name.IndexOf("_tg_") + 4, 10) < Today.ToString("yyyy-MM-dd") Then
-                        create_link_todo(read1.Text, "Past Due", 3, j + 1, Color.Red)
-                    ElseIf diar3(0).Name.Substring(diar3(0).Name.IndexOf("_tg_") + 4, 10) = Today.ToString("yyyy-MM-dd") Then
-                        create_link_todo(read1.Text, "Due Today", 3, j + 1, Color.Orange)
-                    ElseIf diar3(0).Name.Substring(diar3(0).Name.IndexOf("_tg_") + 4, 10) = Today.AddDays(1).ToString("yyyy-MM-dd") Then
-                        create_link_todo(read1.Text, "Due Tomorrow", 3, j + 1, Color.Blue)
-                    ElseIf diar3(0).Name.Substring(diar3(0).Name.IndexOf("_tg_") + 4, 10) < Today.AddDays(7).ToString("yyyy-MM-dd") Then
-                        create_link_todo(read1.Text, "Due in 7 days", 3, j + 1, Color.Gray)
-                    ElseIf diar3(0).Name.Substring(diar3(0).Name.IndexOf("_tg_") + 4, 10) < Today.AddDays(30).ToString("yyyy-MM-dd") Then
-                        create_link_todo(read1.Text, "Due in 30 days", 3, j + 1, Color.White)
+                    If todo_files(0).Name.Substring(todo_files(0).Name.IndexOf("_tg_") + 4, 10) < Today.ToString("yyyy-MM-dd") Then
+                        create_link_todo(category_label.Text, "Past Due", 3, j + 1, Color.Red)
+                    ElseIf todo_files(0).Name.Substring(todo_files(0).Name.IndexOf("_tg_") + 4, 10) = Today.ToString("yyyy-MM-dd") Then
+                        create_link_todo(category_label.Text, "Due Today", 3, j + 1, Color.Orange)
+                    ElseIf todo_files(0).Name.Substring(todo_files(0).Name.IndexOf("_tg_") + 4, 10) = Today.AddDays(1).ToString("yyyy-MM-dd") Then
+                        create_link_todo(category_label.Text, "Due Tomorrow", 3, j + 1, Color.Blue)
+                    ElseIf todo_files(0).Name.Substring(todo_files(0).Name.IndexOf("_tg_") + 4, 10) < Today.AddDays(7).ToString("yyyy-MM-dd") Then
+                        create_link_todo(category_label.Text, "Due in 7 days", 3, j + 1, Color.Gray)
+                    ElseIf todo_files(0).Name.Substring(todo_files(0).Name.IndexOf("_tg_") + 4, 10) < Today.AddDays(30).ToString("yyyy-MM-dd") Then
+                        create_link_todo(category_label.Text, "Due in 30 days", 3, j + 1, Color.White)
                     Else
-                        create_link_todo(read1.Text, "More than 30 days", 3, j + 1, Color.White)
+                        create_link_todo(category_label.Text, "More than 30 days", 3, j + 1, Color.White)
                     End If
                 End If
             Else
-                create_link_todo(read1.Text, "Add ToDo", 3, j + 1, Color.Empty)
+                create_link_todo(category_label.Text, "Add ToDo", 3, j + 1, Color.Empty)
             End If
 
         Next j
         TableLayoutPanel1.Visible = True
     End Sub
     Private Sub create_header(ByVal tagname, ByVal col1)
-        Dim read1 As New Label
-        read1.Font = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
-        read1.Text = tagname
-        read1.AutoSize = True
-        TableLayoutPanel1.Controls.Add(read1, col1, 0)
+        Dim header_label As New Label
+        header_label.Font = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
+        header_label.Text = tagname
+        header_label.AutoSize = True
+        TableLayoutPanel1.Controls.Add(header_label, col1, 0)
     End Sub
     Private Sub create_link(ByVal tag_name, ByVal display_text, ByVal col_num, ByVal i)
         Dim link3 As New LinkLabel
