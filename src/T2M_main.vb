@@ -352,7 +352,7 @@ Partial Public Class T2M_main
         md(main_dir + "events/")
         Dim edir As New System.IO.DirectoryInfo(main_dir + "events/")
         Dim efiles() As System.IO.FileInfo
-        Dim decre As String
+        Dim decrypted As String
         Dim mem_name As String
         efiles = edir.GetFiles("*.txt")
         'sort the events in the order of the dates
@@ -368,7 +368,7 @@ Partial Public Class T2M_main
                 inStreamReader.BaseStream.Seek(0, SeekOrigin.Begin)
                 ' Only the first line of each file is decrypted, and that text is what appears in
                 ' the list.
-                decre = dts.SymmetricDecryption(inStreamReader.ReadLine())
+                decrypted = dts.SymmetricDecryption(inStreamReader.ReadLine())
 
                 'see if we are looking at a person or a routine events file. The former has the same file name start and end
 
@@ -386,7 +386,7 @@ Partial Public Class T2M_main
                     ' The leading ten characters are compared as text with today's yyyy-MM-dd, so
                     ' an event dated today is included. Underscores in the decrypted text become
                     ' spaces, and each entry is followed by a blank line.
-                    mem_events = mem_events + mem_name + "       " + Replace(decre, "_", " ") + Chr(13) + Chr(10) + Chr(13) + Chr(10)
+                    mem_events = mem_events + mem_name + "       " + Replace(decrypted, "_", " ") + Chr(13) + Chr(10) + Chr(13) + Chr(10)
 
                 End If
                 ' Closing the reader also closes inStream; closing inStream again has no further
@@ -409,11 +409,11 @@ Partial Public Class T2M_main
         'create a tasks directory if not present
 
         md(main_dir + "tasks/")
-        Dim edir As New System.IO.DirectoryInfo(main_dir + "tasks/")
+        Dim tdir As New System.IO.DirectoryInfo(main_dir + "tasks/")
         Dim tfiles() As System.IO.FileInfo
-        Dim decre As String
+        Dim decrypted As String
         Dim mem_name As String
-        tfiles = edir.GetFiles("*.txt")
+        tfiles = tdir.GetFiles("*.txt")
         'sort the tasks in the order of the dates
         If tfiles.Count > 0 Then
             Array.Sort(tfiles, New clsCompareFileInfo())
@@ -424,7 +424,7 @@ Partial Public Class T2M_main
                 Dim inStreamReader As New StreamReader(inStream)
                 'read the name of the corresponding file
                 inStreamReader.BaseStream.Seek(0, SeekOrigin.Begin)
-                decre = dts.SymmetricDecryption(inStreamReader.ReadLine())
+                decrypted = dts.SymmetricDecryption(inStreamReader.ReadLine())
 
                 ' Every name in tasks/ must be at least 21 characters long, or Substring throws.
                 ' When the names differ, it must also contain "___", otherwise InStr returns 0 and
@@ -444,7 +444,7 @@ Partial Public Class T2M_main
                     ' today plus ComboBox2, both ends included. With -1 and 10, a task dated
                     ' yesterday or ten days ahead is shown, but one eleven days ahead is not.
                     ' Comparing as text works because yyyy-MM-dd is fixed width and zero padded.
-                    mem_tasks = mem_tasks + mem_name + "       " + Replace(decre, "_", " ") + Chr(13) + Chr(10) + Chr(13) + Chr(10)
+                    mem_tasks = mem_tasks + mem_name + "       " + Replace(decrypted, "_", " ") + Chr(13) + Chr(10) + Chr(13) + Chr(10)
 
                 End If
 
@@ -461,19 +461,19 @@ Partial Public Class T2M_main
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         'Print the textbox contens to a file
-        Dim fulfilnam = System.IO.Path.GetTempFileName
+        Dim print_file = System.IO.Path.GetTempFileName
         ' GetTempFileName creates an empty .tmp file and returns its path. Cutting at the last "."
         ' and adding ".txt" turns "...\tmpA1B2.tmp" into "...\tmpA1B2.txt", so Process.Start opens
         ' it with the program linked to .txt.
-        fulfilnam = fulfilnam.Substring(0, InStrRev(fulfilnam, ".", , CompareMethod.Binary) - 1) + ".txt"
+        print_file = print_file.Substring(0, InStrRev(print_file, ".", , CompareMethod.Binary) - 1) + ".txt"
 
         'create a file in a temp directory and open it
-        Dim fil As New System.IO.StreamWriter(fulfilnam)
-        fil.Write(TextBox1.Text)
-        fil.Close()
+        Dim writer As New System.IO.StreamWriter(print_file)
+        writer.Write(TextBox1.Text)
+        writer.Close()
         ' Passing a file path opens it with the program associated with its extension, not as an
         ' executable.
-        System.Diagnostics.Process.Start(fulfilnam)
+        System.Diagnostics.Process.Start(print_file)
 
 
     End Sub
@@ -490,16 +490,16 @@ Partial Public Class T2M_main
 
     Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
         'Print the textbox contens to a file
-        Dim fulfilnam = System.IO.Path.GetTempFileName
+        Dim print_file = System.IO.Path.GetTempFileName
         ' Same renaming as for the events list: the .tmp extension becomes .txt before the file is
         ' written and opened.
-        fulfilnam = fulfilnam.Substring(0, InStrRev(fulfilnam, ".", , CompareMethod.Binary) - 1) + ".txt"
+        print_file = print_file.Substring(0, InStrRev(print_file, ".", , CompareMethod.Binary) - 1) + ".txt"
 
         'create a file in a temp directory and open it
-        Dim fil As New System.IO.StreamWriter(fulfilnam)
-        fil.Write(TextBox2.Text)
-        fil.Close()
-        System.Diagnostics.Process.Start(fulfilnam)
+        Dim writer As New System.IO.StreamWriter(print_file)
+        writer.Write(TextBox2.Text)
+        writer.Close()
+        System.Diagnostics.Process.Start(print_file)
 
     End Sub
 
