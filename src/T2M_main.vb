@@ -36,7 +36,7 @@ Partial Public Class T2M_main
     ''' The folders are created before the first-run dialog, and the buttons are loaded before the
     ''' two lists are filled.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub T2M_main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'This is where it all begin
         'try to create a directory to store records
 
