@@ -161,7 +161,7 @@ Public Class ECCM_Main
             ' LinkData keeps the full file name with its extension. The click handler rebuilds the
             ' path from it.
             linkLabelItem.Links(0).LinkData = filewin.Name
-            AddHandler linkLabelItem.LinkClicked, AddressOf lljd_LinkClicked
+            AddHandler linkLabelItem.LinkClicked, AddressOf template_LinkClicked
         Next
         ' The default template is filled in only when both boxes are empty, so typed text survives
         ' a reload.
@@ -179,7 +179,7 @@ Public Class ECCM_Main
     ''' Loads the clicked template. The name shown is the file name, so it is the filtered form of
     ''' the name the user typed.
     ''' </summary>
-    Private Sub lljd_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub template_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
         Dim filename As XmlDocument
         filename = New XmlDocument
         Dim node As XmlNode
@@ -300,7 +300,7 @@ Public Class ECCM_Main
             Me.FlowLayoutPanel1.Controls.Add(linkLabelItem)
             linkLabelItem.Font = New System.Drawing.Font("Sans Serif", 10, FontStyle.Regular)
             linkLabelItem.Links(0).LinkData = filewin.Name
-            AddHandler linkLabelItem.LinkClicked, AddressOf lljd_LinkClicked
+            AddHandler linkLabelItem.LinkClicked, AddressOf template_LinkClicked
         Next
         Label1.Text = ""
     End Sub
