@@ -180,12 +180,12 @@ Public Class ECCM_Main
     ''' the name the user typed.
     ''' </summary>
     Private Sub template_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        Dim filename As XmlDocument
-        filename = New XmlDocument
+        Dim doc As XmlDocument
+        doc = New XmlDocument
         Dim node As XmlNode
-        filename.PreserveWhitespace = True
-        filename.Load(subdir + e.Link.LinkData.ToString)
-        node = filename.DocumentElement
+        doc.PreserveWhitespace = True
+        doc.Load(subdir + e.Link.LinkData.ToString)
+        node = doc.DocumentElement
         TextBox1.Text = e.Link.LinkData.ToString.Substring(0, e.Link.LinkData.ToString.IndexOf(".xml"))
         ' The body is the value of the root's first child, the single text node that save writes.
         TextBox2.Text = node.ChildNodes.Item(0).Value.ToString
