@@ -15,8 +15,8 @@ Public Class ECCM_Main
         Dim filename As String
         Dim Pattern As String
         Dim rgx As Regex
-        Dim idx As Integer
-        idx = 1
+        Dim proceed As Integer
+        proceed = 1
         Label6.Text = " "
         ' Any non-empty string compares greater than "", so this only rejects empty boxes.
         ' Whitespace-only input passes.
@@ -45,12 +45,12 @@ Public Class ECCM_Main
                         , MessageBoxIcon.None _
                         , MessageBoxDefaultButton.Button2)
                 If MESSAGE = Windows.Forms.DialogResult.Cancel Then
-                    idx = 0
+                    proceed = 0
                 End If
-            Else : idx = 1
+            Else : proceed = 1
             End If
 
-            If idx = 1 Then
+            If proceed = 1 Then
                 ' A Nothing encoding makes the writer use UTF-8. The file is created or truncated.
                 Dim xtw As XmlTextWriter = New XmlTextWriter(filename, Nothing)
                 With xtw
