@@ -110,7 +110,7 @@ Public Class ECCM_Main
     ''' </summary>
     Private Sub ECCM_Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim df As DirectoryInfo
-        Dim filewin As FileInfo
+        Dim template_file As FileInfo
         Dim fi As FileInfo()
         Dim linkLabelItem As LinkLabel
 
@@ -149,18 +149,18 @@ Public Class ECCM_Main
             ' A search holding characters no file name can hold, such as "|" or "<", matches none.
             fi = New FileInfo() {}
         End Try
-        For Each filewin In fi
+        For Each template_file In fi
             linkLabelItem = New LinkLabel
             ' The label shows the file name cut at ".xml". For example, "Thanks.xml" becomes
             ' "Thanks".
-            linkLabelItem.Name = filewin.Name.Substring(0, filewin.Name.IndexOf(".xml"))
-            linkLabelItem.Text = filewin.Name.Substring(0, filewin.Name.IndexOf(".xml"))
+            linkLabelItem.Name = template_file.Name.Substring(0, template_file.Name.IndexOf(".xml"))
+            linkLabelItem.Text = template_file.Name.Substring(0, template_file.Name.IndexOf(".xml"))
             linkLabelItem.AutoSize = True
             Me.FlowLayoutPanel1.Controls.Add(linkLabelItem)
             linkLabelItem.Font = New System.Drawing.Font("Sans Serif", 10, FontStyle.Regular)
             ' LinkData keeps the full file name with its extension. The click handler rebuilds the
             ' path from it.
-            linkLabelItem.Links(0).LinkData = filewin.Name
+            linkLabelItem.Links(0).LinkData = template_file.Name
             AddHandler linkLabelItem.LinkClicked, AddressOf template_LinkClicked
         Next
         ' The default template is filled in only when both boxes are empty, so typed text survives
@@ -280,7 +280,7 @@ Public Class ECCM_Main
     ''' </summary>
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim df As DirectoryInfo
-        Dim filewin As FileInfo
+        Dim template_file As FileInfo
         Dim fi As FileInfo()
         Dim linkLabelItem As LinkLabel
         FlowLayoutPanel1.Controls.Clear()
@@ -292,14 +292,14 @@ Public Class ECCM_Main
             ' A search holding characters no file name can hold, such as "|" or "<", matches none.
             fi = New FileInfo() {}
         End Try
-        For Each filewin In fi
+        For Each template_file In fi
             linkLabelItem = New LinkLabel
-            linkLabelItem.Name = filewin.Name.Substring(0, filewin.Name.IndexOf(".xml"))
-            linkLabelItem.Text = filewin.Name.Substring(0, filewin.Name.IndexOf(".xml"))
+            linkLabelItem.Name = template_file.Name.Substring(0, template_file.Name.IndexOf(".xml"))
+            linkLabelItem.Text = template_file.Name.Substring(0, template_file.Name.IndexOf(".xml"))
             linkLabelItem.AutoSize = True
             Me.FlowLayoutPanel1.Controls.Add(linkLabelItem)
             linkLabelItem.Font = New System.Drawing.Font("Sans Serif", 10, FontStyle.Regular)
-            linkLabelItem.Links(0).LinkData = filewin.Name
+            linkLabelItem.Links(0).LinkData = template_file.Name
             AddHandler linkLabelItem.LinkClicked, AddressOf template_LinkClicked
         Next
         Label1.Text = ""
