@@ -56,7 +56,7 @@ Public Class ECCM_Main
                 With xtw
                     .Formatting = Formatting.Indented
                     .WriteStartDocument()
-                    .WriteStartElement(Replace("Email", " ", "_"))
+                    .WriteStartElement("Email")
                     ' WriteString escapes markup characters, so the body is stored as one text
                     ' node. The loader reads that node back as the element's first child.
                     .WriteString(TextBox2.Text)
@@ -95,7 +95,7 @@ Public Class ECCM_Main
             With xtw
                 .Formatting = Formatting.Indented
                 .WriteStartDocument()
-                .WriteStartElement(Replace("Email", " ", "_"))
+                .WriteStartElement("Email")
                 .WriteString(body)
                 .WriteEndElement()
                 .WriteEndDocument()
