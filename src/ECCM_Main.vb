@@ -257,12 +257,8 @@ Public Class ECCM_Main
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
-        Dim rgx As Regex
         If TextBox2.Text > "" Then
             Try
-                Dim Pattern As String
-                Pattern = "[""]"
-                rgx = New Regex(Pattern)
                 ' The clipboard gets the body followed by a blank line and a footer line.
                 Clipboard.SetText(TextBox2.Text + Environment.NewLine + Environment.NewLine + ">>>> Quick Emails using Free Email Templates Software from EvraNo LLC (http://www.emailtools.example?src=emailTref )")
                 Label1.Text = "Copied to clipboard; PASTE anywhere you like."
