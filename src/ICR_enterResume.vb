@@ -95,9 +95,9 @@ Public Class ICR_enterResume
 
         ComboBox1.Items.Clear()
 
-        Dim PDFDir As New System.IO.DirectoryInfo(ICR_main.subdirresumes) 'Set the directory
+        Dim resume_dir As New System.IO.DirectoryInfo(ICR_main.subdirresumes) 'Set the directory
         Dim [resume] As System.IO.FileInfo
-        For Each [resume] In PDFDir.GetFiles("*.txt")
+        For Each [resume] In resume_dir.GetFiles("*.txt")
             ComboBox1.Items.Add([resume].Name.Substring(0, [resume].Name.ToString.IndexOf(".txt")))
         Next
 
