@@ -17,7 +17,7 @@ Public Class ICR_enterResume
             Dim proceed As Boolean
             Dim r As Regex = New Regex("[^A-Za-z0-9]")
             resumename = r.Replace(resumename, " ")
-            If File.Exists(ICR_main.subdirresumes & r.Replace(resumename, " ") & ".txt") Then
+            If File.Exists(ICR_main.subdirresumes & resumename & ".txt") Then
                 If MsgBox("File with same name already exists, Overwrite?", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
                     proceed = True
                 Else
@@ -98,13 +98,13 @@ Public Class ICR_enterResume
         Dim resume_dir As New System.IO.DirectoryInfo(ICR_main.subdirresumes) 'Set the directory
         Dim [resume] As System.IO.FileInfo
         For Each [resume] In resume_dir.GetFiles("*.txt")
-            ComboBox1.Items.Add([resume].Name.Substring(0, [resume].Name.ToString.IndexOf(".txt")))
+            ComboBox1.Items.Add([resume].Name.Substring(0, [resume].Name.IndexOf(".txt")))
         Next
 
         If ICR_main.selected_resumename > "" Then
             ' Setting SelectedItem can fire ComboBox1_SelectedIndexChanged, which reloads the
             ' file. The next line then overwrites the box with the stored text.
-            ComboBox1.SelectedItem = ICR_main.selected_resumename.Substring(0, ICR_main.selected_resumename.ToString.IndexOf(".txt"))
+            ComboBox1.SelectedItem = ICR_main.selected_resumename.Substring(0, ICR_main.selected_resumename.IndexOf(".txt"))
             TextBox1.Text = ICR_main.selected_resume
         Else
             ComboBox1.SelectedItem = "Sample Resume"
