@@ -15,8 +15,8 @@ Public Class ECCM_Main
         Dim filename As String
         Dim Pattern As String
         Dim rgx As Regex
-        Dim idx As Integer
-        idx = 1
+        Dim proceed As Integer
+        proceed = 1
         Label6.Text = " "
         ' Any non-empty string compares greater than "", so this only rejects empty boxes.
         ' Whitespace-only input passes.
@@ -45,18 +45,18 @@ Public Class ECCM_Main
                         , MessageBoxIcon.None _
                         , MessageBoxDefaultButton.Button2)
                 If MESSAGE = Windows.Forms.DialogResult.Cancel Then
-                    idx = 0
+                    proceed = 0
                 End If
-            Else : idx = 1
+            Else : proceed = 1
             End If
 
-            If idx = 1 Then
+            If proceed = 1 Then
                 ' A Nothing encoding makes the writer use UTF-8. The file is created or truncated.
                 Dim xtw As XmlTextWriter = New XmlTextWriter(filename, Nothing)
                 With xtw
                     .Formatting = Formatting.Indented
                     .WriteStartDocument()
-                    .WriteStartElement(Replace("Email", " ", "_"))
+                    .WriteStartElement("Email")
                     ' WriteString escapes markup characters, so the body is stored as one text
                     ' node. The loader reads that node back as the element's first child.
                     .WriteString(TextBox2.Text)
@@ -95,7 +95,7 @@ Public Class ECCM_Main
             With xtw
                 .Formatting = Formatting.Indented
                 .WriteStartDocument()
-                .WriteStartElement(Replace("Email", " ", "_"))
+                .WriteStartElement("Email")
                 .WriteString(body)
                 .WriteEndElement()
                 .WriteEndDocument()
@@ -110,7 +110,7 @@ Public Class ECCM_Main
     ''' </summary>
     Private Sub ECCM_Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim df As DirectoryInfo
-        Dim filewin As FileInfo
+        Dim template_file As FileInfo
         Dim fi As FileInfo()
         Dim linkLabelItem As LinkLabel
 
@@ -149,19 +149,19 @@ Public Class ECCM_Main
             ' A search holding characters no file name can hold, such as "|" or "<", matches none.
             fi = New FileInfo() {}
         End Try
-        For Each filewin In fi
+        For Each template_file In fi
             linkLabelItem = New LinkLabel
             ' The label shows the file name cut at ".xml". For example, "Thanks.xml" becomes
             ' "Thanks".
-            linkLabelItem.Name = filewin.Name.Substring(0, filewin.Name.IndexOf(".xml"))
-            linkLabelItem.Text = filewin.Name.Substring(0, filewin.Name.IndexOf(".xml"))
+            linkLabelItem.Name = template_file.Name.Substring(0, template_file.Name.IndexOf(".xml"))
+            linkLabelItem.Text = template_file.Name.Substring(0, template_file.Name.IndexOf(".xml"))
             linkLabelItem.AutoSize = True
             Me.FlowLayoutPanel1.Controls.Add(linkLabelItem)
             linkLabelItem.Font = New System.Drawing.Font("Sans Serif", 10, FontStyle.Regular)
             ' LinkData keeps the full file name with its extension. The click handler rebuilds the
             ' path from it.
-            linkLabelItem.Links(0).LinkData = filewin.Name
-            AddHandler linkLabelItem.LinkClicked, AddressOf lljd_LinkClicked
+            linkLabelItem.Links(0).LinkData = template_file.Name
+            AddHandler linkLabelItem.LinkClicked, AddressOf template_LinkClicked
         Next
         ' The default template is filled in only when both boxes are empty, so typed text survives
         ' a reload.
@@ -179,13 +179,13 @@ Public Class ECCM_Main
     ''' Loads the clicked template. The name shown is the file name, so it is the filtered form of
     ''' the name the user typed.
     ''' </summary>
-    Private Sub lljd_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        Dim filename As XmlDocument
-        filename = New XmlDocument
+    Private Sub template_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+        Dim doc As XmlDocument
+        doc = New XmlDocument
         Dim node As XmlNode
-        filename.PreserveWhitespace = True
-        filename.Load(subdir + e.Link.LinkData.ToString)
-        node = filename.DocumentElement
+        doc.PreserveWhitespace = True
+        doc.Load(subdir + e.Link.LinkData.ToString)
+        node = doc.DocumentElement
         TextBox1.Text = e.Link.LinkData.ToString.Substring(0, e.Link.LinkData.ToString.IndexOf(".xml"))
         ' The body is the value of the root's first child, the single text node that save writes.
         TextBox2.Text = node.ChildNodes.Item(0).Value.ToString
@@ -257,12 +257,8 @@ Public Class ECCM_Main
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
-        Dim rgx As Regex
         If TextBox2.Text > "" Then
             Try
-                Dim Pattern As String
-                Pattern = "[""]"
-                rgx = New Regex(Pattern)
                 ' The clipboard gets the body followed by a blank line and a footer line.
                 Clipboard.SetText(TextBox2.Text + Environment.NewLine + Environment.NewLine + ">>>> Quick Emails using Free Email Templates Software from EvraNo LLC (http://www.emailtools.example?src=emailTref )")
                 Label1.Text = "Copied to clipboard; PASTE anywhere you like."
@@ -280,7 +276,7 @@ Public Class ECCM_Main
     ''' </summary>
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim df As DirectoryInfo
-        Dim filewin As FileInfo
+        Dim template_file As FileInfo
         Dim fi As FileInfo()
         Dim linkLabelItem As LinkLabel
         FlowLayoutPanel1.Controls.Clear()
@@ -292,15 +288,15 @@ Public Class ECCM_Main
             ' A search holding characters no file name can hold, such as "|" or "<", matches none.
             fi = New FileInfo() {}
         End Try
-        For Each filewin In fi
+        For Each template_file In fi
             linkLabelItem = New LinkLabel
-            linkLabelItem.Name = filewin.Name.Substring(0, filewin.Name.IndexOf(".xml"))
-            linkLabelItem.Text = filewin.Name.Substring(0, filewin.Name.IndexOf(".xml"))
+            linkLabelItem.Name = template_file.Name.Substring(0, template_file.Name.IndexOf(".xml"))
+            linkLabelItem.Text = template_file.Name.Substring(0, template_file.Name.IndexOf(".xml"))
             linkLabelItem.AutoSize = True
             Me.FlowLayoutPanel1.Controls.Add(linkLabelItem)
             linkLabelItem.Font = New System.Drawing.Font("Sans Serif", 10, FontStyle.Regular)
-            linkLabelItem.Links(0).LinkData = filewin.Name
-            AddHandler linkLabelItem.LinkClicked, AddressOf lljd_LinkClicked
+            linkLabelItem.Links(0).LinkData = template_file.Name
+            AddHandler linkLabelItem.LinkClicked, AddressOf template_LinkClicked
         Next
         Label1.Text = ""
     End Sub
