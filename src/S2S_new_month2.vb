@@ -3,14 +3,14 @@ Public Class S2S_new_month2
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim overwrite_choice As Boolean
-        Dim cur_month As String
+        Dim last_month As String
         ' The previous month's folder name is the year followed by the month number. January rolls
         ' back to "12" of the prior year. Other months are not zero-padded, so month 5 yields the
         ' year followed by "4".
         If CInt(S2S_main.sel_month) = 1 Then
-            cur_month = CInt(S2S_main.sel_year) - 1 & "12"
+            last_month = CInt(S2S_main.sel_year) - 1 & "12"
         Else
-            cur_month = S2S_main.sel_year & CInt(S2S_main.sel_month) - 1
+            last_month = S2S_main.sel_year & CInt(S2S_main.sel_month) - 1
         End If
         ' Unchecked means nothing is written and the dialog just closes.
         If CheckBox1.Checked = True Then
@@ -33,15 +33,15 @@ Public Class S2S_new_month2
             If overwrite_choice = True Then
                 ' The spending and saving subfolders of the previous month are read only when its
                 ' base folder exists. Otherwise the default set is created instead.
-                If System.IO.Directory.Exists(S2S_main.data1_dir_base & cur_month) Then
-                    Dim data_info As New DirectoryInfo(S2S_main.data1_dir_base & cur_month & "\" & "spending" & "\")
+                If System.IO.Directory.Exists(S2S_main.data1_dir_base & last_month) Then
+                    Dim data_info As New DirectoryInfo(S2S_main.data1_dir_base & last_month & "\" & "spending" & "\")
                     Dim file_list As FileInfo() = data_info.GetFiles("*.xml")
                     Dim file As FileInfo
                     For Each file In file_list
-                        System.IO.File.Copy(S2S_main.data1_dir_base & cur_month & "\" & "spending" & "\" & file.Name, S2S_main.data1_dir_spending & file.Name, True)
+                        System.IO.File.Copy(S2S_main.data1_dir_base & last_month & "\" & "spending" & "\" & file.Name, S2S_main.data1_dir_spending & file.Name, True)
                     Next
 
-                    Dim data_info2 As New DirectoryInfo(S2S_main.data1_dir_base & cur_month & "\" & "saving" & "\")
+                    Dim data_info2 As New DirectoryInfo(S2S_main.data1_dir_base & last_month & "\" & "saving" & "\")
                     Dim file_list2 As FileInfo() = data_info2.GetFiles("*.xml")
                     Dim file2 As FileInfo
                     For Each file2 In file_list2
@@ -55,7 +55,7 @@ Public Class S2S_new_month2
                         Next
                         ' Each file is empty. The category and amount live in the name as
                         ' description___amount.xml.
-                        System.IO.File.Copy(S2S_main.data1_dir_base & cur_month & "\" & "saving" & "\" & file2.Name, S2S_main.data1_dir_saving & file2.Name, True)
+                        System.IO.File.Copy(S2S_main.data1_dir_base & last_month & "\" & "saving" & "\" & file2.Name, S2S_main.data1_dir_saving & file2.Name, True)
                         Dim tmp_amt As Int32 = amt(file2.Name)
                         Dim data_info3 As New DirectoryInfo(S2S_main.data1_dir_saving_acc)
                         ' The running balance for a saving category is one file in the accumulator
