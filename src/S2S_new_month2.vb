@@ -177,7 +177,7 @@ Public Class S2S_new_month2
 
     End Sub
 
-    Private Sub new_month1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub new_month2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Pressing Enter runs Continue.
         Me.AcceptButton = Button1
     End Sub
