@@ -162,11 +162,9 @@ Public Class S2S_new_month2
         Me.Close()
     End Sub
     Private Function amt(ByVal str) As Int32
-        Dim num As Int32
         ' This takes the text between "___" and ".xml" and converts it to Int32.
         ' "Groceries___250.xml" gives 250. A non-numeric amount makes the conversion throw.
-        num = str.Substring(str.IndexOf("___") + 3).Substring(0, str.Substring(str.IndexOf("___") + 3).IndexOf(".xml"))
-        Return num
+        Return str.Substring(str.IndexOf("___") + 3).Substring(0, str.Substring(str.IndexOf("___") + 3).IndexOf(".xml"))
     End Function
     Private Function desc(ByVal str) As String
         ' "Groceries___250.xml" gives "Groceries". A name without "___" makes Substring throw.
