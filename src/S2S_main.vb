@@ -404,17 +404,13 @@ Public Class S2S_main
     ''' "Car___1200.xml" gives "1200".
     ''' </summary>
     Private Function amt(ByVal str As Object) As String
-        Dim parsed_desc As String
-        parsed_desc = str.Substring(str.IndexOf("___") + 3).Substring(0, str.Substring(str.IndexOf("___") + 3).IndexOf(".xml"))
-        Return CInt(parsed_desc)
+        Return CInt(str.Substring(str.IndexOf("___") + 3).Substring(0, str.Substring(str.IndexOf("___") + 3).IndexOf(".xml")))
     End Function
     ''' <summary>
     ''' Returns the part before "___"; "Car___1200.xml" gives "Car".
     ''' </summary>
     Private Function desc(ByVal str As Object) As String
-        Dim parsed_desc As String
-        parsed_desc = str.Substring(0, str.IndexOf("___"))
-        Return parsed_desc
+        Return str.Substring(0, str.IndexOf("___"))
     End Function
 
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExitToolStripMenuItem.Click
