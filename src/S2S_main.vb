@@ -358,7 +358,7 @@ Public Class S2S_main
 
     Private Sub LinkLabel5_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel5.LinkClicked
         Dim income As String
-        Dim income2 As String
+        Dim income_file As String
         Dim income_write As Boolean
         income = InputBox("Enter New Total Take-home Income:", "", "")
         If income > "" Then
@@ -367,12 +367,12 @@ Public Class S2S_main
                 Return
             End If
             ' Only whole amounts within the Integer range get here, so CInt keeps the amount typed.
-            income2 = data1_dir_income & "Income___" & CInt(income) & ".xml"
+            income_file = data1_dir_income & "Income___" & CInt(income) & ".xml"
             total_income = CInt(income)
 
             ' The prompt appears only when a file with the same amount already exists. A different
             ' amount replaces the old one without asking.
-            If File.Exists(income2) Then 'checks if a .xml file for the income already exists, then ask for overwrite
+            If File.Exists(income_file) Then 'checks if a .xml file for the income already exists, then ask for overwrite
                 If (MsgBox("Overwrite existing income value?", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok) Then
                     income_write = True
                 Else
@@ -388,7 +388,7 @@ Public Class S2S_main
                     For Each di_file_del In Directory.GetFiles(data1_dir_income)
                         File.Delete(di_file_del)
                     Next
-                    Dim inc_f_new As New StreamWriter(income2, False)
+                    Dim inc_f_new As New StreamWriter(income_file, False)
                     inc_f_new.Close()
                     load_top_bar()
                     Call load_list_exp()
