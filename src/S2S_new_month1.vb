@@ -17,10 +17,10 @@ Public Class S2S_new_month1
 
             ' The amount lives in the file name, "Income___<amount>.xml", not in its contents.
             ' Only whole amounts within the Integer range get here, so CInt keeps the amount typed.
-            Dim dataName As String = S2S_main.data1_dir_income & "Income___" & CInt(TextBox3.Text.ToString) & ".xml"
+            Dim dataName As String = S2S_main.data1_dir_income & "Income___" & CInt(TextBox3.Text) & ".xml"
             ' This is set before the overwrite prompt, so it stays changed even if the user
             ' cancels.
-            S2S_main.total_income = CInt(TextBox3.Text.ToString)
+            S2S_main.total_income = CInt(TextBox3.Text)
 
             ' Any income file already saved for the month is found, whatever its amount.
             If IO.Directory.GetFiles(S2S_main.data1_dir_income).Length > 0 Then
