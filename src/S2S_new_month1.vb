@@ -36,7 +36,6 @@ Public Class S2S_new_month1
             If bolSave = True Then
                 If IsNumeric(TextBox3.Text) Then
                     'Create file
-                    Dim objAlphaNumericPattern As New Regex("[^A-Za-z0-9]")
                     ' The income saved before is replaced, so the month holds one income.
                     For Each old_income As String In IO.Directory.GetFiles(S2S_main.data1_dir_income)
                         File.Delete(old_income)
