@@ -32,21 +32,21 @@ Public Class S2s_allocate
         count = 0
 
         Dim dir_info As New DirectoryInfo(S2S_main.data1_dir_spending)
-        Dim directoryInfo1 As DirectoryInfo
-        Dim fileSubInfo1, fileSubInfo3 As FileInfo
-        Dim fileSubInfo2() As FileInfo
+        Dim save_dir_info As DirectoryInfo
+        Dim save_file, spend_file As FileInfo
+        Dim save_files() As FileInfo
         Dim files() As FileInfo = dir_info.GetFiles("*.xml")
         Dim lvi, lvi2 As ListViewItem
         Dim tot_sa As Integer = 0
         Dim tot_sp As Integer = 0
-        For Each fileSubInfo3 In files
+        For Each spend_file In files
             ' Takes the text before the first "___" as the description and the text between "___"
             ' and ".xml" as the amount. For example, "Rent___1200.xml" gives "Rent" and 1200.
-            lvi = ListView1.Items.Add(fileSubInfo3.Name.Substring(0, fileSubInfo3.Name.IndexOf("___")))
+            lvi = ListView1.Items.Add(spend_file.Name.Substring(0, spend_file.Name.IndexOf("___")))
             lvi.BackColor = Color.LightCyan
-            lvi.SubItems.Add(fileSubInfo3.Name.Substring(fileSubInfo3.Name.IndexOf("___") + 3).Substring(0, fileSubInfo3.Name.Substring(fileSubInfo3.Name.IndexOf("___") + 3).IndexOf(".xml")))
+            lvi.SubItems.Add(spend_file.Name.Substring(spend_file.Name.IndexOf("___") + 3).Substring(0, spend_file.Name.Substring(spend_file.Name.IndexOf("___") + 3).IndexOf(".xml")))
 
-            tot_sp = tot_sp + CInt(fileSubInfo3.Name.Substring(fileSubInfo3.Name.IndexOf("___") + 3).Substring(0, fileSubInfo3.Name.Substring(fileSubInfo3.Name.IndexOf("___") + 3).IndexOf(".xml")))
+            tot_sp = tot_sp + CInt(spend_file.Name.Substring(spend_file.Name.IndexOf("___") + 3).Substring(0, spend_file.Name.Substring(spend_file.Name.IndexOf("___") + 3).IndexOf(".xml")))
         Next
 
         ListView2.Columns.Clear()
@@ -63,13 +63,13 @@ Public Class S2s_allocate
         ListView2.Columns.Add("This month Saving", 150, HorizontalAlignment.Left)
 
 
-        directoryInfo1 = New DirectoryInfo(S2S_main.data1_dir_saving)
-        fileSubInfo2 = directoryInfo1.GetFiles("*.xml")
-        For Each fileSubInfo1 In fileSubInfo2
-            lvi2 = ListView2.Items.Add(desc(fileSubInfo1.Name))
+        save_dir_info = New DirectoryInfo(S2S_main.data1_dir_saving)
+        save_files = save_dir_info.GetFiles("*.xml")
+        For Each save_file In save_files
+            lvi2 = ListView2.Items.Add(desc(save_file.Name))
             lvi2.BackColor = Color.LightGreen
-            lvi2.SubItems.Add(amt(fileSubInfo1.Name))
-            tot_sa = tot_sa + CInt(amt(fileSubInfo1.Name))
+            lvi2.SubItems.Add(amt(save_file.Name))
+            tot_sa = tot_sa + CInt(amt(save_file.Name))
         Next
 
         ' Unallocated is income minus savings minus spending. For example, 3000 - 500 - 2000 gives
