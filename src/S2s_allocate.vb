@@ -221,13 +221,13 @@ Public Class S2s_allocate
     Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
         If ListView1.FocusedItem Is Nothing = False Then
             If MsgBox("Delete " + ListView1.FocusedItem.SubItems(0).Text + ", Yes to confirm", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                Dim temp_reg As String
+                Dim file_name As String
                 ' The file name is rebuilt from the displayed description and amount. The
                 ' category's spent ".txt" file is removed along with it, whatever its amount.
-                temp_reg = ListView1.FocusedItem.SubItems(0).Text + "___" + ListView1.FocusedItem.SubItems(1).Text + ".xml"
-                File.Delete(S2S_main.data1_dir_spending + temp_reg)
-                For Each temp_reg In Directory.GetFiles(S2S_main.data1_dir_spending, ListView1.FocusedItem.SubItems(0).Text + "___*.txt")
-                    File.Delete(temp_reg)
+                file_name = ListView1.FocusedItem.SubItems(0).Text + "___" + ListView1.FocusedItem.SubItems(1).Text + ".xml"
+                File.Delete(S2S_main.data1_dir_spending + file_name)
+                For Each file_name In Directory.GetFiles(S2S_main.data1_dir_spending, ListView1.FocusedItem.SubItems(0).Text + "___*.txt")
+                    File.Delete(file_name)
                 Next
                 load_list_exp()
             End If
@@ -242,9 +242,9 @@ Public Class S2s_allocate
             ' this month's amount back out of the accumulated total.
             If CInt(ListView2.FocusedItem.SubItems(1).Text) = 0 Then
                 If MsgBox("Delete " + ListView2.FocusedItem.SubItems(0).Text + ", Yes to confirm", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                    Dim temp_reg As String
-                    temp_reg = ListView2.FocusedItem.SubItems(0).Text + "___" + ListView2.FocusedItem.SubItems(1).Text + ".xml"
-                    File.Delete(S2S_main.data1_dir_saving + temp_reg)
+                    Dim file_name As String
+                    file_name = ListView2.FocusedItem.SubItems(0).Text + "___" + ListView2.FocusedItem.SubItems(1).Text + ".xml"
+                    File.Delete(S2S_main.data1_dir_saving + file_name)
                     load_list_exp()
                 End If
             Else
