@@ -312,7 +312,7 @@ Public Class S2s_allocate
         copy_categories()
     End Sub
     Private Sub copy_categories()
-        Dim procc As Boolean
+        Dim proceed As Boolean
         Dim last_month As String
         ' Builds the previous month's folder name as the year followed by the month number, with
         ' no zero padding. January rolls back to the previous year plus "12"; month 5 gives the
@@ -326,14 +326,14 @@ Public Class S2s_allocate
         ' extension.
         If Directory.GetFiles(S2S_main.data1_dir_spending).Length > 0 Or Directory.GetFiles(S2S_main.data1_dir_saving).Length > 0 Then
             If MsgBox("Categories already exist, Overwrite with last months descriptions and budget numbers?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                procc = True
+                proceed = True
             Else
-                procc = False
+                proceed = False
             End If
         Else
-            procc = True
+            proceed = True
         End If
-        If procc = True Then
+        If proceed = True Then
             ' If the previous month's folder is missing, the current categories are left
             ' untouched.
             If Directory.Exists(S2S_main.data1_dir_base + last_month) Then
