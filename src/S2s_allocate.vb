@@ -337,7 +337,7 @@ Public Class S2s_allocate
             ' If the previous month's folder is missing, the current categories are left
             ' untouched.
             If Directory.Exists(S2S_main.data1_dir_base + last_month) Then
-                Dim file1, file2 As DirectoryInfo
+                Dim spend_dir_info, save_dir_info As DirectoryInfo
                 Dim fileod As FileInfo
                 Dim filed As FileInfo
                 Dim filesd() As FileInfo
@@ -350,8 +350,8 @@ Public Class S2s_allocate
                     File.Delete(files1)
                 Next
 
-                file1 = New DirectoryInfo(S2S_main.data1_dir_base + last_month + "\spending\")
-                filesd = file1.GetFiles("*.xml")
+                spend_dir_info = New DirectoryInfo(S2S_main.data1_dir_base + last_month + "\spending\")
+                filesd = spend_dir_info.GetFiles("*.xml")
                 For Each fileod In filesd
                     ' Spending categories are copied with their budget amounts.
                     File.Copy(S2S_main.data1_dir_base + last_month + "\spending\" + fileod.Name, S2S_main.data1_dir_spending + fileod.Name, True)
@@ -366,8 +366,8 @@ Public Class S2s_allocate
                     File.Delete(files2)
                 Next
 
-                file2 = New DirectoryInfo(S2S_main.data1_dir_base + last_month + "\saving\")
-                filesd = file2.GetFiles("*.xml")
+                save_dir_info = New DirectoryInfo(S2S_main.data1_dir_base + last_month + "\saving\")
+                filesd = save_dir_info.GetFiles("*.xml")
                 For Each filed In filesd
                     ' Saving categories keep only their descriptions and restart at 0. Accumulated
                     ' saving files lost this month's amounts above.
