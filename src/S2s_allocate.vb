@@ -338,40 +338,40 @@ Public Class S2s_allocate
             ' untouched.
             If Directory.Exists(S2S_main.data1_dir_base + last_month) Then
                 Dim spend_dir_info, save_dir_info As DirectoryInfo
-                Dim fileod As FileInfo
-                Dim filed As FileInfo
-                Dim filesd() As FileInfo
-                Dim files1, files2 As String
+                Dim spend_file As FileInfo
+                Dim save_file As FileInfo
+                Dim last_files() As FileInfo
+                Dim spend_path, save_path As String
                 Dim writer As StreamWriter
 
                 ' Every file in the current spending folder is deleted first, including ".txt"
                 ' files, so no old categories remain mixed in.
-                For Each files1 In Directory.GetFiles(S2S_main.data1_dir_spending)
-                    File.Delete(files1)
+                For Each spend_path In Directory.GetFiles(S2S_main.data1_dir_spending)
+                    File.Delete(spend_path)
                 Next
 
                 spend_dir_info = New DirectoryInfo(S2S_main.data1_dir_base + last_month + "\spending\")
-                filesd = spend_dir_info.GetFiles("*.xml")
-                For Each fileod In filesd
+                last_files = spend_dir_info.GetFiles("*.xml")
+                For Each spend_file In last_files
                     ' Spending categories are copied with their budget amounts.
-                    File.Copy(S2S_main.data1_dir_base + last_month + "\spending\" + fileod.Name, S2S_main.data1_dir_spending + fileod.Name, True)
+                    File.Copy(S2S_main.data1_dir_base + last_month + "\spending\" + spend_file.Name, S2S_main.data1_dir_spending + spend_file.Name, True)
                 Next
-                For Each files2 In Directory.GetFiles(S2S_main.data1_dir_saving)
+                For Each save_path In Directory.GetFiles(S2S_main.data1_dir_saving)
                     ' This month's saving leaves the accumulated total along with its file.
-                    For Each filed In New DirectoryInfo(S2S_main.data1_dir_saving_acc).GetFiles(desc(Path.GetFileName(files2)) + "___*.xml")
-                        File.Delete(filed.FullName)
-                        writer = New StreamWriter(S2S_main.data1_dir_saving_acc + desc(filed.Name) + "___" + CStr(CInt(amt(filed.Name)) - CInt(amt(Path.GetFileName(files2)))) + ".xml")
+                    For Each save_file In New DirectoryInfo(S2S_main.data1_dir_saving_acc).GetFiles(desc(Path.GetFileName(save_path)) + "___*.xml")
+                        File.Delete(save_file.FullName)
+                        writer = New StreamWriter(S2S_main.data1_dir_saving_acc + desc(save_file.Name) + "___" + CStr(CInt(amt(save_file.Name)) - CInt(amt(Path.GetFileName(save_path)))) + ".xml")
                         writer.Close()
                     Next
-                    File.Delete(files2)
+                    File.Delete(save_path)
                 Next
 
                 save_dir_info = New DirectoryInfo(S2S_main.data1_dir_base + last_month + "\saving\")
-                filesd = save_dir_info.GetFiles("*.xml")
-                For Each filed In filesd
+                last_files = save_dir_info.GetFiles("*.xml")
+                For Each save_file In last_files
                     ' Saving categories keep only their descriptions and restart at 0. Accumulated
                     ' saving files lost this month's amounts above.
-                    writer = New StreamWriter(S2S_main.data1_dir_saving + desc(filed.Name) + "___0.xml")
+                    writer = New StreamWriter(S2S_main.data1_dir_saving + desc(save_file.Name) + "___0.xml")
                     writer.Close()
                 Next
 
