@@ -92,23 +92,23 @@ Public Class S2s_allocate
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        Dim sl As String
-        sl = InputBox("Enter Description:")
+        Dim description As String
+        description = InputBox("Enter Description:")
         ' Every character that is not a letter or digit becomes a space, including "_". A
         ' description therefore can never contain "___", and splitting on the first "___" stays
         ' unambiguous.
         Dim rgx As New Regex("[^A-Za-z0-9]")
-        If sl > "" Then
+        If description > "" Then
             Dim dir_info As New DirectoryInfo(S2S_main.data1_dir_spending)
             ' The duplicate check matches on the description alone, whatever amount the existing
             ' file carries.
-            Dim files() As FileInfo = dir_info.GetFiles(rgx.Replace(sl, " ") + "___*.xml")
+            Dim files() As FileInfo = dir_info.GetFiles(rgx.Replace(description, " ") + "___*.xml")
             If files.Count > 0 Then
                 MsgBox("This description already exists")
             Else
                 Dim writer As StreamWriter
                 ' A new category starts at amount 0.
-                writer = New StreamWriter(S2S_main.data1_dir_spending + rgx.Replace(sl, " ") + "___0.xml")
+                writer = New StreamWriter(S2S_main.data1_dir_spending + rgx.Replace(description, " ") + "___0.xml")
                 writer.Close()
                 load_list_exp()
             End If
@@ -199,17 +199,17 @@ Public Class S2s_allocate
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
-        Dim sl As String
-        sl = InputBox("Enter Description:")
+        Dim description As String
+        description = InputBox("Enter Description:")
         Dim rgx As New Regex("[^A-Za-z0-9]")
-        If sl > "" Then
+        If description > "" Then
             Dim dir_info As New DirectoryInfo(S2S_main.data1_dir_saving)
-            Dim files() As FileInfo = dir_info.GetFiles(rgx.Replace(sl, " ") + "___*.xml")
+            Dim files() As FileInfo = dir_info.GetFiles(rgx.Replace(description, " ") + "___*.xml")
             If files.Count > 0 Then
                 MsgBox("This description already exists")
             Else
                 Dim writer As StreamWriter
-                writer = New StreamWriter(S2S_main.data1_dir_saving + rgx.Replace(sl, " ") + "___0.xml")
+                writer = New StreamWriter(S2S_main.data1_dir_saving + rgx.Replace(description, " ") + "___0.xml")
                 writer.Close()
                 load_list_exp()
             End If
