@@ -32,21 +32,21 @@ Public Class S2s_allocate
         count = 0
 
         Dim dir_info As New DirectoryInfo(S2S_main.data1_dir_spending)
-        Dim directoryInfo1 As DirectoryInfo
-        Dim fileSubInfo1, fileSubInfo3 As FileInfo
-        Dim fileSubInfo2() As FileInfo
+        Dim save_dir_info As DirectoryInfo
+        Dim save_file, spend_file As FileInfo
+        Dim save_files() As FileInfo
         Dim files() As FileInfo = dir_info.GetFiles("*.xml")
         Dim lvi, lvi2 As ListViewItem
         Dim tot_sa As Integer = 0
         Dim tot_sp As Integer = 0
-        For Each fileSubInfo3 In files
+        For Each spend_file In files
             ' Takes the text before the first "___" as the description and the text between "___"
             ' and ".xml" as the amount. For example, "Rent___1200.xml" gives "Rent" and 1200.
-            lvi = ListView1.Items.Add(fileSubInfo3.Name.Substring(0, fileSubInfo3.Name.IndexOf("___")))
+            lvi = ListView1.Items.Add(spend_file.Name.Substring(0, spend_file.Name.IndexOf("___")))
             lvi.BackColor = Color.LightCyan
-            lvi.SubItems.Add(fileSubInfo3.Name.Substring(fileSubInfo3.Name.IndexOf("___") + 3).Substring(0, fileSubInfo3.Name.Substring(fileSubInfo3.Name.IndexOf("___") + 3).IndexOf(".xml")))
+            lvi.SubItems.Add(spend_file.Name.Substring(spend_file.Name.IndexOf("___") + 3).Substring(0, spend_file.Name.Substring(spend_file.Name.IndexOf("___") + 3).IndexOf(".xml")))
 
-            tot_sp = tot_sp + CInt(fileSubInfo3.Name.Substring(fileSubInfo3.Name.IndexOf("___") + 3).Substring(0, fileSubInfo3.Name.Substring(fileSubInfo3.Name.IndexOf("___") + 3).IndexOf(".xml")))
+            tot_sp = tot_sp + CInt(spend_file.Name.Substring(spend_file.Name.IndexOf("___") + 3).Substring(0, spend_file.Name.Substring(spend_file.Name.IndexOf("___") + 3).IndexOf(".xml")))
         Next
 
         ListView2.Columns.Clear()
@@ -63,13 +63,13 @@ Public Class S2s_allocate
         ListView2.Columns.Add("This month Saving", 150, HorizontalAlignment.Left)
 
 
-        directoryInfo1 = New DirectoryInfo(S2S_main.data1_dir_saving)
-        fileSubInfo2 = directoryInfo1.GetFiles("*.xml")
-        For Each fileSubInfo1 In fileSubInfo2
-            lvi2 = ListView2.Items.Add(desc(fileSubInfo1.Name))
+        save_dir_info = New DirectoryInfo(S2S_main.data1_dir_saving)
+        save_files = save_dir_info.GetFiles("*.xml")
+        For Each save_file In save_files
+            lvi2 = ListView2.Items.Add(desc(save_file.Name))
             lvi2.BackColor = Color.LightGreen
-            lvi2.SubItems.Add(amt(fileSubInfo1.Name))
-            tot_sa = tot_sa + CInt(amt(fileSubInfo1.Name))
+            lvi2.SubItems.Add(amt(save_file.Name))
+            tot_sa = tot_sa + CInt(amt(save_file.Name))
         Next
 
         ' Unallocated is income minus savings minus spending. For example, 3000 - 500 - 2000 gives
@@ -92,23 +92,23 @@ Public Class S2s_allocate
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        Dim sl As String
-        sl = InputBox("Enter Description:")
+        Dim description As String
+        description = InputBox("Enter Description:")
         ' Every character that is not a letter or digit becomes a space, including "_". A
         ' description therefore can never contain "___", and splitting on the first "___" stays
         ' unambiguous.
         Dim rgx As New Regex("[^A-Za-z0-9]")
-        If sl > "" Then
+        If description > "" Then
             Dim dir_info As New DirectoryInfo(S2S_main.data1_dir_spending)
             ' The duplicate check matches on the description alone, whatever amount the existing
             ' file carries.
-            Dim files() As FileInfo = dir_info.GetFiles(rgx.Replace(sl, " ") + "___*.xml")
+            Dim files() As FileInfo = dir_info.GetFiles(rgx.Replace(description, " ") + "___*.xml")
             If files.Count > 0 Then
                 MsgBox("This description already exists")
             Else
                 Dim writer As StreamWriter
                 ' A new category starts at amount 0.
-                writer = New StreamWriter(S2S_main.data1_dir_spending + rgx.Replace(sl, " ") + "___0.xml")
+                writer = New StreamWriter(S2S_main.data1_dir_spending + rgx.Replace(description, " ") + "___0.xml")
                 writer.Close()
                 load_list_exp()
             End If
@@ -199,17 +199,17 @@ Public Class S2s_allocate
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
-        Dim sl As String
-        sl = InputBox("Enter Description:")
+        Dim description As String
+        description = InputBox("Enter Description:")
         Dim rgx As New Regex("[^A-Za-z0-9]")
-        If sl > "" Then
+        If description > "" Then
             Dim dir_info As New DirectoryInfo(S2S_main.data1_dir_saving)
-            Dim files() As FileInfo = dir_info.GetFiles(rgx.Replace(sl, " ") + "___*.xml")
+            Dim files() As FileInfo = dir_info.GetFiles(rgx.Replace(description, " ") + "___*.xml")
             If files.Count > 0 Then
                 MsgBox("This description already exists")
             Else
                 Dim writer As StreamWriter
-                writer = New StreamWriter(S2S_main.data1_dir_saving + rgx.Replace(sl, " ") + "___0.xml")
+                writer = New StreamWriter(S2S_main.data1_dir_saving + rgx.Replace(description, " ") + "___0.xml")
                 writer.Close()
                 load_list_exp()
             End If
@@ -221,13 +221,13 @@ Public Class S2s_allocate
     Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
         If ListView1.FocusedItem Is Nothing = False Then
             If MsgBox("Delete " + ListView1.FocusedItem.SubItems(0).Text + ", Yes to confirm", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                Dim temp_reg As String
+                Dim file_name As String
                 ' The file name is rebuilt from the displayed description and amount. The
                 ' category's spent ".txt" file is removed along with it, whatever its amount.
-                temp_reg = ListView1.FocusedItem.SubItems(0).Text + "___" + ListView1.FocusedItem.SubItems(1).Text + ".xml"
-                File.Delete(S2S_main.data1_dir_spending + temp_reg)
-                For Each temp_reg In Directory.GetFiles(S2S_main.data1_dir_spending, ListView1.FocusedItem.SubItems(0).Text + "___*.txt")
-                    File.Delete(temp_reg)
+                file_name = ListView1.FocusedItem.SubItems(0).Text + "___" + ListView1.FocusedItem.SubItems(1).Text + ".xml"
+                File.Delete(S2S_main.data1_dir_spending + file_name)
+                For Each file_name In Directory.GetFiles(S2S_main.data1_dir_spending, ListView1.FocusedItem.SubItems(0).Text + "___*.txt")
+                    File.Delete(file_name)
                 Next
                 load_list_exp()
             End If
@@ -242,9 +242,9 @@ Public Class S2s_allocate
             ' this month's amount back out of the accumulated total.
             If CInt(ListView2.FocusedItem.SubItems(1).Text) = 0 Then
                 If MsgBox("Delete " + ListView2.FocusedItem.SubItems(0).Text + ", Yes to confirm", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                    Dim temp_reg As String
-                    temp_reg = ListView2.FocusedItem.SubItems(0).Text + "___" + ListView2.FocusedItem.SubItems(1).Text + ".xml"
-                    File.Delete(S2S_main.data1_dir_saving + temp_reg)
+                    Dim file_name As String
+                    file_name = ListView2.FocusedItem.SubItems(0).Text + "___" + ListView2.FocusedItem.SubItems(1).Text + ".xml"
+                    File.Delete(S2S_main.data1_dir_saving + file_name)
                     load_list_exp()
                 End If
             Else
@@ -312,7 +312,7 @@ Public Class S2s_allocate
         copy_categories()
     End Sub
     Private Sub copy_categories()
-        Dim procc As Boolean
+        Dim proceed As Boolean
         Dim last_month As String
         ' Builds the previous month's folder name as the year followed by the month number, with
         ' no zero padding. January rolls back to the previous year plus "12"; month 5 gives the
@@ -326,52 +326,52 @@ Public Class S2s_allocate
         ' extension.
         If Directory.GetFiles(S2S_main.data1_dir_spending).Length > 0 Or Directory.GetFiles(S2S_main.data1_dir_saving).Length > 0 Then
             If MsgBox("Categories already exist, Overwrite with last months descriptions and budget numbers?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                procc = True
+                proceed = True
             Else
-                procc = False
+                proceed = False
             End If
         Else
-            procc = True
+            proceed = True
         End If
-        If procc = True Then
+        If proceed = True Then
             ' If the previous month's folder is missing, the current categories are left
             ' untouched.
             If Directory.Exists(S2S_main.data1_dir_base + last_month) Then
-                Dim file1, file2 As DirectoryInfo
-                Dim fileod As FileInfo
-                Dim filed As FileInfo
-                Dim filesd() As FileInfo
-                Dim files1, files2 As String
+                Dim spend_dir_info, save_dir_info As DirectoryInfo
+                Dim spend_file As FileInfo
+                Dim save_file As FileInfo
+                Dim last_files() As FileInfo
+                Dim spend_path, save_path As String
                 Dim writer As StreamWriter
 
                 ' Every file in the current spending folder is deleted first, including ".txt"
                 ' files, so no old categories remain mixed in.
-                For Each files1 In Directory.GetFiles(S2S_main.data1_dir_spending)
-                    File.Delete(files1)
+                For Each spend_path In Directory.GetFiles(S2S_main.data1_dir_spending)
+                    File.Delete(spend_path)
                 Next
 
-                file1 = New DirectoryInfo(S2S_main.data1_dir_base + last_month + "\spending\")
-                filesd = file1.GetFiles("*.xml")
-                For Each fileod In filesd
+                spend_dir_info = New DirectoryInfo(S2S_main.data1_dir_base + last_month + "\spending\")
+                last_files = spend_dir_info.GetFiles("*.xml")
+                For Each spend_file In last_files
                     ' Spending categories are copied with their budget amounts.
-                    File.Copy(S2S_main.data1_dir_base + last_month + "\spending\" + fileod.Name, S2S_main.data1_dir_spending + fileod.Name, True)
+                    File.Copy(S2S_main.data1_dir_base + last_month + "\spending\" + spend_file.Name, S2S_main.data1_dir_spending + spend_file.Name, True)
                 Next
-                For Each files2 In Directory.GetFiles(S2S_main.data1_dir_saving)
+                For Each save_path In Directory.GetFiles(S2S_main.data1_dir_saving)
                     ' This month's saving leaves the accumulated total along with its file.
-                    For Each filed In New DirectoryInfo(S2S_main.data1_dir_saving_acc).GetFiles(desc(Path.GetFileName(files2)) + "___*.xml")
-                        File.Delete(filed.FullName)
-                        writer = New StreamWriter(S2S_main.data1_dir_saving_acc + desc(filed.Name) + "___" + CStr(CInt(amt(filed.Name)) - CInt(amt(Path.GetFileName(files2)))) + ".xml")
+                    For Each save_file In New DirectoryInfo(S2S_main.data1_dir_saving_acc).GetFiles(desc(Path.GetFileName(save_path)) + "___*.xml")
+                        File.Delete(save_file.FullName)
+                        writer = New StreamWriter(S2S_main.data1_dir_saving_acc + desc(save_file.Name) + "___" + CStr(CInt(amt(save_file.Name)) - CInt(amt(Path.GetFileName(save_path)))) + ".xml")
                         writer.Close()
                     Next
-                    File.Delete(files2)
+                    File.Delete(save_path)
                 Next
 
-                file2 = New DirectoryInfo(S2S_main.data1_dir_base + last_month + "\saving\")
-                filesd = file2.GetFiles("*.xml")
-                For Each filed In filesd
+                save_dir_info = New DirectoryInfo(S2S_main.data1_dir_base + last_month + "\saving\")
+                last_files = save_dir_info.GetFiles("*.xml")
+                For Each save_file In last_files
                     ' Saving categories keep only their descriptions and restart at 0. Accumulated
                     ' saving files lost this month's amounts above.
-                    writer = New StreamWriter(S2S_main.data1_dir_saving + desc(filed.Name) + "___0.xml")
+                    writer = New StreamWriter(S2S_main.data1_dir_saving + desc(save_file.Name) + "___0.xml")
                     writer.Close()
                 Next
 
