@@ -2,9 +2,9 @@ Imports System.IO
 Imports System.Threading
 
 Public Class photo_rate
-    Dim int As Integer = 0
+    Dim photo_index As Integer = 0
     Dim dInfo As DirectoryInfo
-    Dim files21() As FileInfo
+    Dim photo_files() As FileInfo
     Dim dInfo99 As DirectoryInfo
     Dim files99() As FileInfo
     Public dir1 As String = Applist.photo_data_dir
@@ -18,24 +18,24 @@ Public Class photo_rate
     End Sub
 
     ''' <summary>
-    ''' Needs at least one photo in Applist.book_for_folder, since files21(0) is used unchecked.
+    ''' Needs at least one photo in Applist.book_for_folder, since photo_files(0) is used unchecked.
     ''' Other files there (subs.photos leaves them out) are never opened as images.
     ''' </summary>
     Private Sub Form3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim str As String
-        int = 0
+        photo_index = 0
         Label7.Text = ""
         TextBox1.Select()
         Me.Text = "EvraNo Photo Organizer on your PC - " & Applist.sel_tag
         get_tag_list()
 
         dInfo = New DirectoryInfo(Applist.book_for_folder)
-        files21 = subs.photos(dInfo.GetFiles("*.*", SearchOption.TopDirectoryOnly))
+        photo_files = subs.photos(dInfo.GetFiles("*.*", SearchOption.TopDirectoryOnly))
 
         ' Portrait photos get 450 px width, others 800, with the height keeping the ratio:
         ' 3000x4000 gives 450x600, and 4000x3000 gives 800x600.
-        PictureBox1.ImageLocation = files21(0).FullName
-        Dim img As Image = Image.FromFile(files21(0).FullName)
+        PictureBox1.ImageLocation = photo_files(0).FullName
+        Dim img As Image = Image.FromFile(photo_files(0).FullName)
         If img.Width < img.Height Then
             PictureBox1.Width = 450
             PictureBox1.Height = (450 * img.Height) / img.Width
@@ -46,18 +46,18 @@ Public Class photo_rate
         ' The image is opened only to read its size and is disposed at once so the file is not
         ' held open.
         img.Dispose()
-        Label4.Text = " of " & files21.Count()
+        Label4.Text = " of " & photo_files.Count()
         ComboBox1.Items.Clear()
-        ' The list holds 1-based Integer photo numbers, while int is the 0-based index into
-        ' files21. Photo number n is files21(n - 1).
-        For i As Integer = 0 To files21.Count - 1
+        ' The list holds 1-based Integer photo numbers, while photo_index is the 0-based index into
+        ' photo_files. Photo number n is photo_files(n - 1).
+        For i As Integer = 0 To photo_files.Count - 1
             ComboBox1.Items.Add(i + 1)
         Next
-        ComboBox1.SelectedIndex = int
+        ComboBox1.SelectedIndex = photo_index
         ComboBox2.SelectedIndex = 1
 
         str = ""
-        str = read_file(Applist.book_for_folder & "\captions\" & files21(0).Name.Substring(0, files21(0).Name.IndexOf(files21(0).Extension)) & ".txt", 0)
+        str = read_file(Applist.book_for_folder & "\captions\" & photo_files(0).Name.Substring(0, photo_files(0).Name.IndexOf(photo_files(0).Extension)) & ".txt", 0)
         TextBox1.Text = str
 
     End Sub
@@ -105,13 +105,13 @@ Public Class photo_rate
         ' A caption is written if there is text or a caption file already exists, so clearing the
         ' text empties an old caption. The name drops the extension as read_file's callers do:
         ' "beach.jpeg" becomes "beach.txt".
-        If TextBox1.Text > "" Or File.Exists(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt") Then
+        If TextBox1.Text > "" Or File.Exists(Applist.book_for_folder & "\captions\" & photo_files(photo_index).Name.Substring(0, photo_files(photo_index).Name.IndexOf(photo_files(photo_index).Extension)) & ".txt") Then
             If Not Directory.Exists(Applist.book_for_folder & "\captions\") Then
                 Directory.CreateDirectory(Applist.book_for_folder & "\captions\")
             End If
 
             ' FileMode.Create replaces any earlier caption.
-            realfile21 = New FileStream(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt", FileMode.Create, FileAccess.Write)
+            realfile21 = New FileStream(Applist.book_for_folder & "\captions\" & photo_files(photo_index).Name.Substring(0, photo_files(photo_index).Name.IndexOf(photo_files(photo_index).Extension)) & ".txt", FileMode.Create, FileAccess.Write)
             realwrite = New StreamWriter(realfile21)
             realwrite.WriteLine(TextBox1.Text)
             realwrite.Close()
@@ -120,27 +120,27 @@ Public Class photo_rate
 
     End Sub
     ''' <summary>
-    ''' Shows files21(int + 1), so callers set int to one less than the index they want. With int =
-    ''' 3 it shows files21(4) and selects number 5.
+    ''' Shows photo_files(photo_index + 1), so callers set photo_index to one less than the index
+    ''' they want. With photo_index = 3 it shows photo_files(4) and selects number 5.
     ''' </summary>
     Private Sub load_next_photo()
         Dim str As String
 
         TextBox1.Text = ""
-        ComboBox1.SelectedItem = int + 2
+        ComboBox1.SelectedItem = photo_index + 2
 
-        ' Past the last photo, int moves beyond the end of files21 and the window closes.
-        If int >= files21.Count - 1 Then
+        ' Past the last photo, photo_index moves beyond the end of photo_files and the window closes.
+        If photo_index >= photo_files.Count - 1 Then
             PictureBox1.ImageLocation = Nothing
-            int = int + 1
+            photo_index = photo_index + 1
             MsgBox("No more photos in this folder. Press Ok to continue.")
             Me.Close()
         Else
-            int = int + 1
+            photo_index = photo_index + 1
             PictureBox1.ImageLocation = Nothing
-            If File.Exists(files21(int).FullName) Then
-                PictureBox1.Load(files21(int).FullName)
-                Dim img As Image = Image.FromFile(files21(int).FullName)
+            If File.Exists(photo_files(photo_index).FullName) Then
+                PictureBox1.Load(photo_files(photo_index).FullName)
+                Dim img As Image = Image.FromFile(photo_files(photo_index).FullName)
 
                 If img.Width < img.Height Then
                     PictureBox1.Width = 450
@@ -152,11 +152,11 @@ Public Class photo_rate
                 img.Dispose()
 
                 str = ""
-                str = read_file(files21(int).DirectoryName & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt", 0)
+                str = read_file(photo_files(photo_index).DirectoryName & "\captions\" & photo_files(photo_index).Name.Substring(0, photo_files(photo_index).Name.IndexOf(photo_files(photo_index).Extension)) & ".txt", 0)
                 TextBox1.Text = str
 
             Else
-                ' Reached when a listed file was moved away after files21 was read, for example by
+                ' Reached when a listed file was moved away after photo_files was read, for example by
                 ' the Move button.
                 MsgBox("This photo is no longer available in this PhotoBook. It may have been moved to another Book or the Recycle Bin")
             End If
@@ -206,9 +206,9 @@ Public Class photo_rate
         TextBox1.Select()
         'reduce by 1, to display a photo which is taken earlier
 
-        If int >= 1 Then
-            ' int minus 2, plus the 1 that load_next_photo adds, shows the previous photo.
-            int = int - 2
+        If photo_index >= 1 Then
+            ' photo_index minus 2, plus the 1 that load_next_photo adds, shows the previous photo.
+            photo_index = photo_index - 2
             load_next_photo()
 
         Else
@@ -233,8 +233,8 @@ Public Class photo_rate
         TextBox1.Select()
 
         ' Keeps the chosen number between 1 and the photo count before using it.
-        If ComboBox1.SelectedItem > files21.Count Then
-            ComboBox1.SelectedItem = files21.Count
+        If ComboBox1.SelectedItem > photo_files.Count Then
+            ComboBox1.SelectedItem = photo_files.Count
         End If
 
         If ComboBox1.SelectedItem < 0 Then
@@ -246,9 +246,9 @@ Public Class photo_rate
         End If
 
         If ComboBox1.SelectedItem >= 1 Then
-            ' int = n - 2, plus 1 in load_next_photo, shows photo number n, which is files21(n -
+            ' photo_index = n - 2, plus 1 in load_next_photo, shows photo number n, which is photo_files(n -
             ' 1).
-            int = ComboBox1.SelectedItem - 2
+            photo_index = ComboBox1.SelectedItem - 2
             load_next_photo()
         Else
             MsgBox("First photo is already displayed")
@@ -257,13 +257,13 @@ Public Class photo_rate
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
-        ' The selected number is the photo now shown. Setting int to n - 1 moves to photo n + 1,
+        ' The selected number is the photo now shown. Setting photo_index to n - 1 moves to photo n + 1,
         ' and the timer stops once the last photo is selected.
-        If ComboBox1.SelectedItem >= 1 And ComboBox1.SelectedItem <= files21.Count Then
-            If ComboBox1.SelectedItem = files21.Count Then
+        If ComboBox1.SelectedItem >= 1 And ComboBox1.SelectedItem <= photo_files.Count Then
+            If ComboBox1.SelectedItem = photo_files.Count Then
                 Timer1.Stop()
             Else
-                int = ComboBox1.SelectedItem - 1
+                photo_index = ComboBox1.SelectedItem - 1
                 load_next_photo()
             End If
         End If
@@ -281,13 +281,13 @@ Public Class photo_rate
         'move function. 
         Save_caption()
         subs.cd(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr)
-        If Not File.Exists(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\" & files21(int).Name) Then
-            File.Move(files21(int).FullName, dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\" & files21(int).Name)
+        If Not File.Exists(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\" & photo_files(photo_index).Name) Then
+            File.Move(photo_files(photo_index).FullName, dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\" & photo_files(photo_index).Name)
 
 
         Else
             ' A photo of that name is already there, so this one and its caption stay put.
-            MsgBox("A photo named " & files21(int).Name & " is already in " & ComboBox3.SelectedItem.ToString & ", so this photo was not moved")
+            MsgBox("A photo named " & photo_files(photo_index).Name & " is already in " & ComboBox3.SelectedItem.ToString & ", so this photo was not moved")
             Exit Sub
         End If
 
@@ -296,9 +296,9 @@ Public Class photo_rate
 
         End If
         ' The caption moves with the photo into the target's captions folder.
-        If File.Exists(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt") Then
+        If File.Exists(Applist.book_for_folder & "\captions\" & photo_files(photo_index).Name.Substring(0, photo_files(photo_index).Name.IndexOf(photo_files(photo_index).Extension)) & ".txt") Then
 
-            File.Move(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt", dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt")
+            File.Move(Applist.book_for_folder & "\captions\" & photo_files(photo_index).Name.Substring(0, photo_files(photo_index).Name.IndexOf(photo_files(photo_index).Extension)) & ".txt", dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\" & photo_files(photo_index).Name.Substring(0, photo_files(photo_index).Name.IndexOf(photo_files(photo_index).Extension)) & ".txt")
         End If
 
         ' The moved photo is gone from this folder, so the next one is shown.
@@ -311,17 +311,17 @@ Public Class photo_rate
         'copy file
         subs.cd(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr)
         ' Copies skip files already at the target, and the same goes for captions.
-        If Not File.Exists(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\" & files21(int).Name) Then
-            File.Copy(files21(int).FullName, dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\" & files21(int).Name, True)
+        If Not File.Exists(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\" & photo_files(photo_index).Name) Then
+            File.Copy(photo_files(photo_index).FullName, dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\" & photo_files(photo_index).Name, True)
         End If
 
         If Not Directory.Exists(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\") Then
             Directory.CreateDirectory(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\")
         End If
-        If File.Exists(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt") Then
-            If Not File.Exists(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt") Then
+        If File.Exists(Applist.book_for_folder & "\captions\" & photo_files(photo_index).Name.Substring(0, photo_files(photo_index).Name.IndexOf(photo_files(photo_index).Extension)) & ".txt") Then
+            If Not File.Exists(dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\" & photo_files(photo_index).Name.Substring(0, photo_files(photo_index).Name.IndexOf(photo_files(photo_index).Extension)) & ".txt") Then
 
-                File.Copy(Applist.book_for_folder & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt", dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\" & files21(int).Name.Substring(0, files21(int).Name.IndexOf(files21(int).Extension)) & ".txt")
+                File.Copy(Applist.book_for_folder & "\captions\" & photo_files(photo_index).Name.Substring(0, photo_files(photo_index).Name.IndexOf(photo_files(photo_index).Extension)) & ".txt", dir1 & ComboBox3.SelectedItem.ToString & "\" & Applist.sel_yr & "\captions\" & photo_files(photo_index).Name.Substring(0, photo_files(photo_index).Name.IndexOf(photo_files(photo_index).Extension)) & ".txt")
             End If
         End If
         Label7.Text = "Copied"
