@@ -21,7 +21,7 @@ Public Class photo_rate
     ''' Needs at least one photo in Applist.book_for_folder, since photo_files(0) is used unchecked.
     ''' Other files there (subs.photos leaves them out) are never opened as images.
     ''' </summary>
-    Private Sub Form3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub photo_rate_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim str As String
         photo_index = 0
         Label7.Text = ""
