@@ -5,8 +5,8 @@ Public Class photo_rate
     Dim photo_index As Integer = 0
     Dim dInfo As DirectoryInfo
     Dim photo_files() As FileInfo
-    Dim dInfo99 As DirectoryInfo
-    Dim files99() As FileInfo
+    Dim slide_dir As DirectoryInfo
+    Dim slide_files() As FileInfo
     Public dir1 As String = Applist.photo_data_dir
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.Close()
@@ -83,9 +83,9 @@ Public Class photo_rate
     End Sub
 
     Private Sub slideshow(ByVal rating As Object, ByVal seconds As Object)
-        dInfo99 = New DirectoryInfo(dir1 & rating & "\")
-        files99 = dInfo99.GetFiles("*.jpg", SearchOption.AllDirectories)
-        For Each file1 As FileInfo In files99
+        slide_dir = New DirectoryInfo(dir1 & rating & "\")
+        slide_files = slide_dir.GetFiles("*.jpg", SearchOption.AllDirectories)
+        For Each file1 As FileInfo In slide_files
             PictureBox1.ImageLocation = file1.FullName
             Thread.Sleep(seconds * 1000)
         Next
@@ -99,7 +99,7 @@ Public Class photo_rate
 
     End Sub
     Private Sub Save_caption()
-        Dim realfile21 As FileStream
+        Dim caption_file As FileStream
         Dim realwrite As StreamWriter
 
         ' A caption is written if there is text or a caption file already exists, so clearing the
@@ -111,11 +111,11 @@ Public Class photo_rate
             End If
 
             ' FileMode.Create replaces any earlier caption.
-            realfile21 = New FileStream(Applist.book_for_folder & "\captions\" & photo_files(photo_index).Name.Substring(0, photo_files(photo_index).Name.IndexOf(photo_files(photo_index).Extension)) & ".txt", FileMode.Create, FileAccess.Write)
-            realwrite = New StreamWriter(realfile21)
+            caption_file = New FileStream(Applist.book_for_folder & "\captions\" & photo_files(photo_index).Name.Substring(0, photo_files(photo_index).Name.IndexOf(photo_files(photo_index).Extension)) & ".txt", FileMode.Create, FileAccess.Write)
+            realwrite = New StreamWriter(caption_file)
             realwrite.WriteLine(TextBox1.Text)
             realwrite.Close()
-            realfile21.Close()
+            caption_file.Close()
         End If
 
     End Sub
@@ -336,11 +336,11 @@ Public Class photo_rate
 
         If Directory.Exists(Applist.book_for_folder) Then
 
-            Dim dinfotest As DirectoryInfo
-            dinfotest = New DirectoryInfo(Applist.book_for_folder)
-            Dim filestest() As FileInfo
-            filestest = subs.photos(dinfotest.GetFiles("*.*"))
-            If filestest.Count > 0 Then
+            Dim book_dir As DirectoryInfo
+            book_dir = New DirectoryInfo(Applist.book_for_folder)
+            Dim book_files() As FileInfo
+            book_files = subs.photos(book_dir.GetFiles("*.*"))
+            If book_files.Count > 0 Then
                 Dim realwrite As StreamWriter = New StreamWriter(Applist.photo_data_dir & "photobook.html")
                 Dim capt As String
                 Dim width, height As Integer
@@ -348,12 +348,12 @@ Public Class photo_rate
                 height = 338
                 realwrite.Write("<html><head><title>Photo Organizer PhotoBook by EvraNo LLC</title></head><body><table border=0 cellpadding=5>")
                 ' Two photos per table row. With an odd count the last row has one cell.
-                For i As Integer = 0 To filestest.Count - 1 Step 2
+                For i As Integer = 0 To book_files.Count - 1 Step 2
                     realwrite.Write("<tr>")
                     capt = ""
-                    capt = read_file(filestest(i).DirectoryName & "\captions\" & filestest(i).Name.Substring(0, filestest(i).Name.IndexOf(filestest(i).Extension)) & ".txt", 1)
+                    capt = read_file(book_files(i).DirectoryName & "\captions\" & book_files(i).Name.Substring(0, book_files(i).Name.IndexOf(book_files(i).Extension)) & ".txt", 1)
 
-                    Dim img As Image = Image.FromFile(filestest(i).FullName)
+                    Dim img As Image = Image.FromFile(book_files(i).FullName)
                     ' Sizes fit a 450 px cell. 4000x3000 gives 450x338. For portrait, 3000x4000
                     ' gives height 450*3000/4000 = 338 after rounding, then width 338*3000/4000 =
                     ' 254.
@@ -366,11 +366,11 @@ Public Class photo_rate
                     End If
                     img.Dispose()
 
-                    realwrite.WriteLine("<td valign=top width=450> <img src=""file:///" & filestest(i).FullName & """ width=" & width & " height=" & height & " ><br>" & capt & "</td>")
-                    If i < filestest.Count - 1 Then
+                    realwrite.WriteLine("<td valign=top width=450> <img src=""file:///" & book_files(i).FullName & """ width=" & width & " height=" & height & " ><br>" & capt & "</td>")
+                    If i < book_files.Count - 1 Then
                         capt = ""
-                        capt = read_file(filestest(i + 1).DirectoryName & "\captions\" & filestest(i + 1).Name.Substring(0, filestest(i + 1).Name.IndexOf(filestest(i + 1).Extension)) & ".txt", 1)
-                        Dim img1 As Image = Image.FromFile(filestest(i + 1).FullName)
+                        capt = read_file(book_files(i + 1).DirectoryName & "\captions\" & book_files(i + 1).Name.Substring(0, book_files(i + 1).Name.IndexOf(book_files(i + 1).Extension)) & ".txt", 1)
+                        Dim img1 As Image = Image.FromFile(book_files(i + 1).FullName)
                         If img1.Width < img1.Height Then
                             height = (450 * img1.Width) / img1.Height
                             width = (height * img1.Width) / img1.Height
@@ -379,7 +379,7 @@ Public Class photo_rate
                             width = 450
                         End If
                         img1.Dispose()
-                        realwrite.WriteLine("<td valign=top width=450><img src=""file:///" & filestest(i + 1).FullName & """ width=" & width & " height=" & height & " ><br>" & capt & "</td>")
+                        realwrite.WriteLine("<td valign=top width=450><img src=""file:///" & book_files(i + 1).FullName & """ width=" & width & " height=" & height & " ><br>" & capt & "</td>")
                     End If
                     realwrite.Write("</tr>")
                 Next
