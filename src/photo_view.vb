@@ -41,15 +41,15 @@ Public Class photo_view
             ' Row 0 holds the headers, so album r goes in row r+1.
             TableLayoutPanel1.Controls.Add(l1, 0, r + 1)
 
-            Dim xx As Integer = 1
+            Dim col_num As Integer = 1
             ' This loop runs 20 times, from the current year down to the current year minus 19.
             For i = Today.Year To Today.Year - 19 Step -1
                 If Directory.Exists(dir1 & subdirs(r).Name & "\" & i) = True Then
-                    Call create_link(subdirs(r).Name, i, r + 1, xx)
+                    Call create_link(subdirs(r).Name, i, r + 1, col_num)
                 End If
-                ' xx advances even when the year folder is missing, so each link stays under its
+                ' col_num advances even when the year folder is missing, so each link stays under its
                 ' own year header. Column 1 is the current year.
-                xx = xx + 1
+                col_num = col_num + 1
             Next
         Next
         TableLayoutPanel1.Visible = True
