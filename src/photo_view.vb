@@ -215,22 +215,22 @@ Public Class photo_view
     Private Function read_file(ByVal sfilename, ByVal html) As String
         Dim file_data As String = ""
         If System.IO.File.Exists(sfilename) = True Then
-            Dim objReader2 As String = ""
+            Dim sline As String = ""
             Dim fs As New System.IO.FileStream(sfilename, IO.FileMode.Open, IO.FileAccess.Read)
             Dim sr As New System.IO.StreamReader(fs)
             sr.BaseStream.Seek(0, SeekOrigin.Begin)
-            objReader2 = sr.ReadLine()
+            sline = sr.ReadLine()
 
-            file_data = objReader2
-            objReader2 = sr.ReadLine()
-            Do While Not objReader2 Is Nothing
+            file_data = sline
+            sline = sr.ReadLine()
+            Do While Not sline Is Nothing
                 ' html is untyped, so a caller passing 1 counts as True.
                 If html Then
-                    file_data = file_data & "<br>" & objReader2
+                    file_data = file_data & "<br>" & sline
                 Else
-                    file_data = file_data & vbCrLf & objReader2
+                    file_data = file_data & vbCrLf & sline
                 End If
-                objReader2 = sr.ReadLine()
+                sline = sr.ReadLine()
             Loop
             sr.Close()
             fs.Close()
