@@ -98,7 +98,6 @@ Public Class photo_book
     Private Sub b1_click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         If MsgBox("Confirm removal of photo from PhotoBook", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
-            Dim b1 As Button = CType(sender, Button)
             If (File.Exists(sender.Name)) Then
                 File.Delete(sender.Name)
                 ' Captions are saved before the reload rebuilds the text boxes, so unsaved edits

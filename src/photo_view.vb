@@ -137,7 +137,6 @@ Public Class photo_view
         Dim year_select As ComboBox
         ' A control named "Year" must exist inside the table, otherwise a1(0) throws.
         Dim a1() As Control = TableLayoutPanel1.Controls.Find("Year", True)
-        year_select = New ComboBox
         year_select = a1(0)
 
         Applist.sel_yr = year_select.SelectedItem.ToString
