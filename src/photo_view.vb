@@ -164,19 +164,19 @@ Public Class photo_view
                     ' The caption is read from captions\<photo name without extension>.txt in the
                     ' photo's folder. A 1 here makes the caption lines join with <br>.
                     tdata_str = read_file(fileinfo(x).DirectoryName & "\captions\" & fileinfo(x).Name.Substring(0, fileinfo(x).Name.IndexOf(fileinfo(x).Extension)) & ".txt", 1)
-                    Dim image11 As Image = Image.FromFile(fileinfo(x).FullName)
+                    Dim image0 As Image = Image.FromFile(fileinfo(x).FullName)
 
                     ' Landscape photos are fixed at 450 wide, with height = 450*H/W, so 3000x2000
                     ' gives 450x300. Portrait photos get height = 450*W/H and width = height*W/H,
                     ' so 2000x3000 gives 200x300.
-                    If image11.Width < image11.Height Then
-                        height = CInt((450 * (image11.Width) / (image11.Height)))
-                        width = (height * (image11.Width) / (image11.Height))
+                    If image0.Width < image0.Height Then
+                        height = CInt((450 * (image0.Width) / (image0.Height)))
+                        width = (height * (image0.Width) / (image0.Height))
                     Else
-                        height = CInt((450 * (image11.Height) / (image11.Width)))
+                        height = CInt((450 * (image0.Height) / (image0.Width)))
                         width = 450
                     End If
-                    image11.Dispose()
+                    image0.Dispose()
                     photobook.WriteLine("<td valign=top width=450> <img src=" & """" & "file:///" & fileinfo(x).FullName & """" & " width=" & width & """" & " height=" & height & " ><br>" & tdata_str & "</td>")
                     If x < fileinfo.Count - 1 Then
                         tdata_str = ""
