@@ -41,15 +41,15 @@ Public Class photo_view
             ' Row 0 holds the headers, so album r goes in row r+1.
             TableLayoutPanel1.Controls.Add(l1, 0, r + 1)
 
-            Dim xx As Integer = 1
+            Dim col_num As Integer = 1
             ' This loop runs 20 times, from the current year down to the current year minus 19.
             For i = Today.Year To Today.Year - 19 Step -1
                 If Directory.Exists(dir1 & subdirs(r).Name & "\" & i) = True Then
-                    Call create_link(subdirs(r).Name, i, r + 1, xx)
+                    Call create_link(subdirs(r).Name, i, r + 1, col_num)
                 End If
-                ' xx advances even when the year folder is missing, so each link stays under its
+                ' col_num advances even when the year folder is missing, so each link stays under its
                 ' own year header. Column 1 is the current year.
-                xx = xx + 1
+                col_num = col_num + 1
             Next
         Next
         TableLayoutPanel1.Visible = True
@@ -137,7 +137,6 @@ Public Class photo_view
         Dim year_select As ComboBox
         ' A control named "Year" must exist inside the table, otherwise a1(0) throws.
         Dim a1() As Control = TableLayoutPanel1.Controls.Find("Year", True)
-        year_select = New ComboBox
         year_select = a1(0)
 
         Applist.sel_yr = year_select.SelectedItem.ToString
@@ -165,19 +164,19 @@ Public Class photo_view
                     ' The caption is read from captions\<photo name without extension>.txt in the
                     ' photo's folder. A 1 here makes the caption lines join with <br>.
                     tdata_str = read_file(fileinfo(x).DirectoryName & "\captions\" & fileinfo(x).Name.Substring(0, fileinfo(x).Name.IndexOf(fileinfo(x).Extension)) & ".txt", 1)
-                    Dim image11 As Image = Image.FromFile(fileinfo(x).FullName)
+                    Dim image0 As Image = Image.FromFile(fileinfo(x).FullName)
 
                     ' Landscape photos are fixed at 450 wide, with height = 450*H/W, so 3000x2000
                     ' gives 450x300. Portrait photos get height = 450*W/H and width = height*W/H,
                     ' so 2000x3000 gives 200x300.
-                    If image11.Width < image11.Height Then
-                        height = CInt((450 * (image11.Width) / (image11.Height)))
-                        width = (height * (image11.Width) / (image11.Height))
+                    If image0.Width < image0.Height Then
+                        height = CInt((450 * (image0.Width) / (image0.Height)))
+                        width = (height * (image0.Width) / (image0.Height))
                     Else
-                        height = CInt((450 * (image11.Height) / (image11.Width)))
+                        height = CInt((450 * (image0.Height) / (image0.Width)))
                         width = 450
                     End If
-                    image11.Dispose()
+                    image0.Dispose()
                     photobook.WriteLine("<td valign=top width=450> <img src=" & """" & "file:///" & fileinfo(x).FullName & """" & " width=" & width & """" & " height=" & height & " ><br>" & tdata_str & "</td>")
                     If x < fileinfo.Count - 1 Then
                         tdata_str = ""
@@ -215,22 +214,22 @@ Public Class photo_view
     Private Function read_file(ByVal sfilename, ByVal html) As String
         Dim file_data As String = ""
         If System.IO.File.Exists(sfilename) = True Then
-            Dim objReader2 As String = ""
+            Dim sline As String = ""
             Dim fs As New System.IO.FileStream(sfilename, IO.FileMode.Open, IO.FileAccess.Read)
             Dim sr As New System.IO.StreamReader(fs)
             sr.BaseStream.Seek(0, SeekOrigin.Begin)
-            objReader2 = sr.ReadLine()
+            sline = sr.ReadLine()
 
-            file_data = objReader2
-            objReader2 = sr.ReadLine()
-            Do While Not objReader2 Is Nothing
+            file_data = sline
+            sline = sr.ReadLine()
+            Do While Not sline Is Nothing
                 ' html is untyped, so a caller passing 1 counts as True.
                 If html Then
-                    file_data = file_data & "<br>" & objReader2
+                    file_data = file_data & "<br>" & sline
                 Else
-                    file_data = file_data & vbCrLf & objReader2
+                    file_data = file_data & vbCrLf & sline
                 End If
-                objReader2 = sr.ReadLine()
+                sline = sr.ReadLine()
             Loop
             sr.Close()
             fs.Close()
